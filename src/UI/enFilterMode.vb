@@ -1,0 +1,18 @@
+Namespace UI
+
+    ''' <summary>
+    ''' Each value is one bit so modes combine with Or; Byte leaves room for two more.
+    ''' </summary>
+    <Flags()> Public Enum enFilterMode As Byte
+
+        Tutti = 0
+        TremcardsRifiuto = 1 '//i tre grandi campi di gestione delle schede
+        TremcardsMateria = 2
+        CalcoliEsenzione = 4
+        Classificazioni = 8 '//cestino non direttamente accessibile dalla UI, è il checkbox della query RIfiuti che lo determina
+        Cestino = 16
+        Guasti = 32
+
+    End Enum
+
+End Namespace

@@ -1,0 +1,51 @@
+Partial Class mdiMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents mnuHelpSearch As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSep16 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuHelpNor As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuHelpNor010 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuHelpNor020 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuHelpNor040 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuHelpNor050 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSep17 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuHelpNorClassi As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuHelpNorKemler As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuHelpNorCP As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuHelpOnline As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSep18 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuHelpAbout As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuFileOpen As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuFileOpenArchivio As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSep01 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuFileOpenRifiuto As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuFileOpenMateria As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuFileOpenCalcolo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSep02 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuFileOpenDoc As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuFileOpenTrash As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuFileNewRifiuto As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuFileNewMateria As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuFileNewCalcolo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator21 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuSep13 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuViewEtichette As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuFileOpenClass As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSep03 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents panMain As System.Windows.Forms.ToolStripPanel
+    Friend WithEvents barMain As System.Windows.Forms.ToolStrip
+    Friend WithEvents tbrNewRifiuto As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tbrNewMateria As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tbrNewCalcolo As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tbrArchivio As System.Windows.Forms.ToolStripSplitButton
+    Friend WithEvents mnuArchivioMostra As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSep19 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuArchivioRifiuto As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuArchivioMateria As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuArchivioCalcolo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSep20 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuArchivioClass As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuArchivioTrash As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSep21 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuArchivioDoc As System.Windows.Forms.ToolStripMenuItem
+End Class
