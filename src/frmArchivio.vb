@@ -3,7 +3,7 @@ Imports Jallavik.Framework.App
 Imports Jallavik.ADR.UI
 
 Public Class frmArchivio
-    Implements IAppWinStyle
+    Implements IAppWinStylePrint
     ''' <summary>
     ''' Gestore dei report
     ''' </summary>
@@ -143,7 +143,7 @@ Public Class frmArchivio
 
                     End Select
 
-                    Dim drCur As Data.DataRow = priLoadRow(gKey, sTipo)
+                    Dim drCur As DataRow = priLoadRow(gKey, sTipo)
 
                     ' Se la riga corrente non c'è
                     If drCur Is Nothing Then
@@ -283,7 +283,7 @@ Public Class frmArchivio
 
                         End Select
 
-                        Dim drCur As Data.DataRow = priLoadRow(gKey, sTipo)
+                        Dim drCur As DataRow = priLoadRow(gKey, sTipo)
 
                         ' Se la riga corrente non c'è
                         If drCur Is Nothing Then
@@ -407,7 +407,7 @@ Public Class frmArchivio
 
                     End Select
 
-                    Dim drCur As Data.DataRow = priLoadRow(gKey, sTipo)
+                    Dim drCur As DataRow = priLoadRow(gKey, sTipo)
 
                     ' Se la riga corrente non c'è
                     If drCur Is Nothing Then
@@ -489,7 +489,7 @@ Public Class frmArchivio
                             'Solo in questo caso possiamo tradurre o quanto meno riutilizzare
 
                             'Accede alla scheda richiesta
-                            Dim drCur As Data.DataRow = priLoadRow(gKey, sTipo)
+                            Dim drCur As DataRow = priLoadRow(gKey, sTipo)
 
                             ' Se la riga corrente non c'è
                             If drCur Is Nothing Then
@@ -681,11 +681,11 @@ Public Class frmArchivio
     ''' avverrà sempre sia sulle tabelle padri (documentazione di tipo con titolo) sia
     ''' su quelle figlie (documenti accessori ed estesi)
     ''' </summary>
-    Private Function priLoadRow(ByVal gGUID As Guid, ByVal sTipo As String) As Data.DataRow
+    Private Function priLoadRow(ByVal gGUID As Guid, ByVal sTipo As String) As DataRow
         ' Returns the row for gGUID from the table that matches sTipo, loading it and its related
         ' rows into dsADR when it is not already there. It returns Nothing for an unknown type, a
         ' GUID not found, or any exception, which is logged.
-        Dim drTarget As Data.DataRow = Nothing
+        Dim drTarget As DataRow = Nothing
 
         Try
             'E carica il dettaglio
@@ -864,12 +864,12 @@ Public Class frmArchivio
         Return bRes
     End Function
 
-    Public Overridable Function PrintPreview() As Boolean Implements IAppWinStyle.PrintPreview
+    Public Overridable Function PrintPreview() As Boolean Implements IAppWinStylePrint.PrintPreview
         Dim bRes As Boolean = False
 
         Dim dctSel As Dictionary(Of Guid, String) = grdDoc.SelectedItems
         Dim sTipo As String = grdDoc.SelectedTipo
-        Dim dsRP As DataSet = BaseApp(Of App.ADRApp).Current.LocalReportDataSource
+        Dim dsRP As DataSet = BaseApp(Of ADRApp).Current.LocalReportDataSource
 
         ' SelectedTipo is a single code for the whole selection, with "*" standing for several
         ' kinds at once. Only DOC, ESE and CLA have reports.
@@ -924,12 +924,12 @@ Public Class frmArchivio
         Return bRes
     End Function
 
-    Public Overridable Function PrintMe() As Boolean Implements IAppWinStyle.PrintMe
+    Public Overridable Function PrintMe() As Boolean Implements IAppWinStylePrint.PrintMe
         Dim bRes As Boolean = False
 
         Dim dctSel As Dictionary(Of Guid, String) = grdDoc.SelectedItems
         Dim sTipo As String = grdDoc.SelectedTipo
-        Dim dsRP As DataSet = BaseApp(Of App.ADRApp).Current.LocalReportDataSource
+        Dim dsRP As DataSet = BaseApp(Of ADRApp).Current.LocalReportDataSource
         Select Case sTipo
             Case "DOC", "ESE", "CLA"
 
@@ -975,12 +975,12 @@ Public Class frmArchivio
         Return bRes
     End Function
 
-    Public Overridable Function ExportMe() As Boolean Implements IAppWinStyle.ExportMe
+    Public Overridable Function ExportMe() As Boolean Implements IAppWinStylePrint.ExportMe
         Dim bRes As Boolean = False
 
         Dim dctSel As Dictionary(Of Guid, String) = grdDoc.SelectedItems
         Dim sTipo As String = grdDoc.SelectedTipo
-        Dim dsRP As DataSet = BaseApp(Of App.ADRApp).Current.LocalReportDataSource
+        Dim dsRP As DataSet = BaseApp(Of ADRApp).Current.LocalReportDataSource
         Select Case sTipo
             Case "DOC", "ESE", "CLA"
 

@@ -340,7 +340,7 @@ Public Class frmCercaONU
         If Not String.IsNullOrEmpty(sNome) AndAlso priPrepareDataForReport() Then
 
             If sNome.EndsWith(".en") Then
-                Dim dsLocalisation As DataSet = BaseApp(Of App.ADRApp).Current.LocalReportDataSource
+                Dim dsLocalisation As DataSet = BaseApp(Of ADRApp).Current.LocalReportDataSource
                 rptManager.ReportParameter("LocalisationTable") = dsLocalisation.Tables("LocalReportONU")
                 rptManager.ReportParameter("LocaleDestination") = "en"
             Else
@@ -373,7 +373,7 @@ Public Class frmCercaONU
         If Not String.IsNullOrEmpty(sNome) AndAlso priPrepareDataForReport() Then
 
             If sNome.EndsWith(".en") Then
-                Dim dsLocalisation As DataSet = BaseApp(Of App.ADRApp).Current.LocalReportDataSource
+                Dim dsLocalisation As DataSet = BaseApp(Of ADRApp).Current.LocalReportDataSource
                 rptManager.ReportParameter("LocalisationTable") = dsLocalisation.Tables("LocalReportONU")
                 rptManager.ReportParameter("LocaleDestination") = "en"
             Else
@@ -403,7 +403,7 @@ Public Class frmCercaONU
         If Not String.IsNullOrEmpty(sNome) AndAlso priPrepareDataForReport() Then
 
             If sNome.EndsWith(".en") Then
-                Dim dsLocalisation As DataSet = BaseApp(Of App.ADRApp).Current.LocalReportDataSource
+                Dim dsLocalisation As DataSet = BaseApp(Of ADRApp).Current.LocalReportDataSource
                 rptManager.ReportParameter("LocalisationTable") = dsLocalisation.Tables("LocalReportONU")
                 rptManager.ReportParameter("LocaleDestination") = "en"
             Else

@@ -82,7 +82,7 @@ Public Class frmClass
         End If
     End Sub
 
-    Private Sub buClassSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub buClassSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles buClassSave.Click
         If Not Me.buClassAVA.Checked Then
             Me.uClass.CreaRicerca()
         Else
@@ -150,7 +150,7 @@ Public Class frmClass
             .CERDS = Me.uClassAva.CERDS
             .StatoFisico = Me.uClassAva.StatoFisico
             .CP = Me.uClassAva.CP
-            .CPSec = Me.uClass.CPSec
+            .CPSec = Me.uClassAva.CPSec
             .ONU = Me.uClassAva.ONU
             .Classe = Me.uClassAva.Classe
             .ONUDS = Me.uClassAva.ONUDS

@@ -1427,7 +1427,7 @@ Public Class frmEditCalcolo
 
                             'special
                             If Nomeclasse.EndsWith(".en") Then
-                                Dim ds As DataSet = BaseApp(Of App.ADRApp).Current.LocalReportDataSource
+                                Dim ds As DataSet = BaseApp(Of ADRApp).Current.LocalReportDataSource
                                 rptManager.ReportParameter("LocalisationTable") = ds.Tables.Item("LocalReportESE")
                                 rptManager.ReportParameter("LocaleDestination") = "en"
                             Else
@@ -1479,7 +1479,7 @@ Public Class frmEditCalcolo
 
                     'special
                     If Nomeclasse.EndsWith(".en") Then
-                        Dim ds As DataSet = BaseApp(Of App.ADRApp).Current.LocalReportDataSource
+                        Dim ds As DataSet = BaseApp(Of ADRApp).Current.LocalReportDataSource
                         rptManager.ReportParameter("LocalisationTable") = ds.Tables.Item("LocalReportESE")
                         rptManager.ReportParameter("LocaleDestination") = "en"
                     Else
@@ -1513,7 +1513,7 @@ Public Class frmEditCalcolo
                     priupdlogo()
 
                     If Nomeclasse.EndsWith(".en") Then
-                        Dim ds As DataSet = BaseApp(Of App.ADRApp).Current.LocalReportDataSource
+                        Dim ds As DataSet = BaseApp(Of ADRApp).Current.LocalReportDataSource
                         rptManager.ReportParameter("LocalisationTable") = ds.Tables.Item("LocalReportESE")
                         rptManager.ReportParameter("LocaleDestination") = "en"
                     Else

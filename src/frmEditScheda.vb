@@ -680,7 +680,7 @@ Public Class frmEditScheda
                     rptManager.NomeClasse = sRPTName
                     rptManager.DataSetSource = dsADR
                     rptManager.DefaultFileName = Me.sDefaultFileName
-                    rptManager.ReportParameter("LocalReportDataSource") = App.ADRApp.Current.LocalReportDataSource
+                    rptManager.ReportParameter("LocalReportDataSource") = BaseApp(Of ADRApp).Current.LocalReportDataSource
                     uPrw = CType(rptManager.PrintPreviewControl(P4), Reports.ucPreview)
                     boInitPreview = Not uPrw Is Nothing
                     boRet = boInitPreview
@@ -775,7 +775,7 @@ Public Class frmEditScheda
             priupdlogo()
             rptManager.NomeClasse = sRPTName
             rptManager.DataSetSource = dsADR
-            rptManager.ReportParameter("LocalReportDataSource") = App.ADRApp.Current.LocalReportDataSource
+            rptManager.ReportParameter("LocalReportDataSource") = BaseApp(Of ADRApp).Current.LocalReportDataSource
             boRet = rptManager.PrintReport()
         Else
             ' A cancelled report choice counts as success.
@@ -798,7 +798,7 @@ Public Class frmEditScheda
             rptManager.DataSetSource = dsADR
             ' Unlike printing, export passes the default file name built in Aggiorna.
             rptManager.DefaultFileName = Me.sDefaultFileName
-            rptManager.ReportParameter("LocalReportDataSource") = App.ADRApp.Current.LocalReportDataSource
+            rptManager.ReportParameter("LocalReportDataSource") = BaseApp(Of ADRApp).Current.LocalReportDataSource
             boRet = rptManager.ExportReport(Me)
         Else
             boRet = True

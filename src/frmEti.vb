@@ -6,7 +6,7 @@ Imports Jallavik.Framework
 
 Public Partial Class frmEti
     Inherits System.Windows.Forms.Form
-    Implements Jallavik.Framework.App.IAppWinStyle
+    Implements Jallavik.Framework.App.IAppWinStylePrint
 
     Protected rptManager As absReportMan
 
@@ -48,7 +48,7 @@ Public Partial Class frmEti
         Return res
     End Function
 
-    Public Overridable Function PrintPreview() As Boolean Implements Jallavik.Framework.App.IAppWinStyle.PrintPreview
+    Public Overridable Function PrintPreview() As Boolean Implements Jallavik.Framework.App.IAppWinStylePrint.PrintPreview
         Dim res As Boolean = False
 
         ' One report manager is created lazily and shared by preview, print and export, with
@@ -67,7 +67,7 @@ Public Partial Class frmEti
                 ' A report class ending in ".en" prints English texts using the app's localisation
                 ' table.
                 If strClasse.EndsWith(".en") Then
-                    Dim dsTrans As DataSet = BaseApp(Of App.ADRApp).Current.LocalReportDataSource
+                    Dim dsTrans As DataSet = BaseApp(Of ADRApp).Current.LocalReportDataSource
                     Me.rptManager.ReportParameter("LocalisationTable") = dsTrans.Tables("LocalReportX")
                     Me.rptManager.ReportParameter("LocaleDestination") = "en"
                 Else
@@ -89,7 +89,7 @@ Public Partial Class frmEti
         Return res
     End Function
 
-    Public Overridable Function PrintMe() As Boolean Implements Jallavik.Framework.App.IAppWinStyle.PrintMe
+    Public Overridable Function PrintMe() As Boolean Implements Jallavik.Framework.App.IAppWinStylePrint.PrintMe
         Dim res As Boolean = False
 
         If rptManager Is Nothing Then
@@ -103,7 +103,7 @@ Public Partial Class frmEti
 
             If Not Me.priPrepareDataForReport(strClasse, CType(dsData, adrfuDataSet)) Then
                 If strClasse.EndsWith(".en") Then
-                    Dim dsTrans As DataSet = BaseApp(Of App.ADRApp).Current.LocalReportDataSource
+                    Dim dsTrans As DataSet = BaseApp(Of ADRApp).Current.LocalReportDataSource
                     Me.rptManager.ReportParameter("LocalisationTable") = dsTrans.Tables("LocalReportX")
                     Me.rptManager.ReportParameter("LocaleDestination") = "en"
                 Else
@@ -122,7 +122,7 @@ Public Partial Class frmEti
         Return res
     End Function
 
-    Public Overridable Function ExportMe() As Boolean Implements Jallavik.Framework.App.IAppWinStyle.ExportMe
+    Public Overridable Function ExportMe() As Boolean Implements Jallavik.Framework.App.IAppWinStylePrint.ExportMe
         Dim res As Boolean = False
 
         If rptManager Is Nothing Then
@@ -136,7 +136,7 @@ Public Partial Class frmEti
 
             If Not Me.priPrepareDataForReport(strClasse, CType(dsData, adrfuDataSet)) Then
                 If strClasse.EndsWith(".en") Then
-                    Dim dsTrans As DataSet = BaseApp(Of App.ADRApp).Current.LocalReportDataSource
+                    Dim dsTrans As DataSet = BaseApp(Of ADRApp).Current.LocalReportDataSource
                     Me.rptManager.ReportParameter("LocalisationTable") = dsTrans.Tables("LocalReportX")
                     Me.rptManager.ReportParameter("LocaleDestination") = "en"
                 Else

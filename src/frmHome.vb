@@ -10,7 +10,7 @@ Public Class frmHome
 #Region "Variables"
 
     Private pnl As UI.ucTransPanel = Nothing
-    Private tTip As UI.Html.HtmlToolTip = Nothing
+    Private tTip As HtmlToolTip = Nothing
     Private dblOpacityIncrement As Double = 0.05
     Private dblOpacityDecrement As Double = 0.08
     Private Const TIMER_INTERVAL As Integer = 50
@@ -267,7 +267,7 @@ Public Class frmHome
         Me.Text &= " - " & BaseApp.Current.WindowsTitle
 
         'Setup tooltip
-        tTip = New UI.Html.HtmlToolTip
+        tTip = New HtmlToolTip
         tTip.OwnerDraw = True
         tTip.TableClass = "htmltooltipbackgroundnoradius"
         tTip.Tag = String.Empty

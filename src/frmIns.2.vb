@@ -276,7 +276,7 @@ Partial Public Class frmIns
     End Sub
 
     Private Sub ToolStripButton6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton6.Click
-        Dim frm As New UI.EasyRender.frmEasyRenderEditor(Framework.App.BaseApp.Current.ThemeMan)
+        Dim frm As New Framework.UI.EasyRender.frmEasyRenderEditor(Framework.App.BaseApp.Current.ThemeMan)
         ' The editor is modeless and owned by this form, so this code does not wait for it to
         ' close.
         frm.Show(Me)

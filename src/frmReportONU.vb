@@ -304,7 +304,7 @@ Public Class frmReportONU
                     ' localisation table and destination locale. Every other report clears the
                     ' destination.
                     If sDefaultReport.EndsWith(".en") Then
-                        Dim oDataSet As System.Data.DataSet = Jallavik.Framework.App.BaseApp(Of Jallavik.ADR.App.ADRApp).Current.LocalReportDataSource
+                        Dim oDataSet As System.Data.DataSet = Jallavik.Framework.App.BaseApp(Of Jallavik.ADR.ADRApp).Current.LocalReportDataSource
 
 
                         rptManager.ReportParameter("LocalisationTable") = oDataSet.Tables("LocalReportONU")
@@ -348,7 +348,7 @@ Public Class frmReportONU
         If rptManager Is Nothing Then rptManager = New Reports.clReportMan("ONU", If(String.IsNullOrEmpty(Jallavik.Framework.App.BaseApp.Localisation), "it", Jallavik.Framework.App.BaseApp.Localisation))
         If priPrepareDataForReport() Then
             If sDefaultReport.EndsWith(".en") Then
-                Dim oDataSet As System.Data.DataSet = Jallavik.Framework.App.BaseApp(Of Jallavik.ADR.App.ADRApp).Current.LocalReportDataSource
+                Dim oDataSet As System.Data.DataSet = Jallavik.Framework.App.BaseApp(Of Jallavik.ADR.ADRApp).Current.LocalReportDataSource
                 rptManager.ReportParameter("LocalisationTable") = oDataSet.Tables("LocalReportONU")
 
                 rptManager.ReportParameter("LocaleDestination") = "en"
@@ -371,7 +371,7 @@ Public Class frmReportONU
         If rptManager Is Nothing Then rptManager = New Reports.clReportMan("ONU", If(String.IsNullOrEmpty(Jallavik.Framework.App.BaseApp.Localisation), "it", Jallavik.Framework.App.BaseApp.Localisation))
         If priPrepareDataForReport() Then
             If sDefaultReport.EndsWith(".en") Then
-                Dim oDataSet As System.Data.DataSet = Jallavik.Framework.App.BaseApp(Of Jallavik.ADR.App.ADRApp).Current.LocalReportDataSource
+                Dim oDataSet As System.Data.DataSet = Jallavik.Framework.App.BaseApp(Of Jallavik.ADR.ADRApp).Current.LocalReportDataSource
                 rptManager.ReportParameter("LocalisationTable") = oDataSet.Tables("LocalReportONU")
 
                 rptManager.ReportParameter("LocaleDestination") = "en"

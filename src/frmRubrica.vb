@@ -252,7 +252,7 @@ Public Class frmRubrica
         ' errors.
         If Not (String.IsNullOrEmpty(strName)) Then
             If strName.EndsWith(".en") Then
-                Dim dstTradotto As DataSet = BaseApp(Of App.ADRApp).Current.LocalReportDataSource
+                Dim dstTradotto As DataSet = BaseApp(Of ADRApp).Current.LocalReportDataSource
                 Me.rptManager.ReportParameter("LocalisationTable") = dstTradotto.Tables("LocalReportX")
                 Me.rptManager.ReportParameter("LocaleDestination") = "en"
             Else
@@ -280,7 +280,7 @@ Public Class frmRubrica
         Dim strName As String = Me.rptManager.ChooseReport(Me)
         If Not (String.IsNullOrEmpty(strName)) Then
             If strName.EndsWith(".en") Then
-                Dim dstTradotto As DataSet = BaseApp(Of App.ADRApp).Current.LocalReportDataSource
+                Dim dstTradotto As DataSet = BaseApp(Of ADRApp).Current.LocalReportDataSource
                 Me.rptManager.ReportParameter("LocalisationTable") = dstTradotto.Tables("LocalReportX")
                 Me.rptManager.ReportParameter("LocaleDestination") = "en"
             Else
@@ -306,7 +306,7 @@ Public Class frmRubrica
         Dim strName As String = Me.rptManager.ChooseReport(Me)
         If Not (String.IsNullOrEmpty(strName)) Then
             If strName.EndsWith(".en") Then
-                Dim dstTradotto As DataSet = BaseApp(Of App.ADRApp).Current.LocalReportDataSource
+                Dim dstTradotto As DataSet = BaseApp(Of ADRApp).Current.LocalReportDataSource
                 Me.rptManager.ReportParameter("LocalisationTable") = dstTradotto.Tables("LocalReportX")
                 Me.rptManager.ReportParameter("LocaleDestination") = "en"
             Else

@@ -318,7 +318,7 @@ Partial Public Class mdiMain
                 ' Report names ending in ".en" get the English localisation table and destination
                 ' locale. All others get a Nothing destination.
                 If strReportName.EndsWith(".en") Then
-                    Dim dsX As DataSet = BaseApp(Of App.ADRApp).Current.LocalReportDataSource
+                    Dim dsX As DataSet = BaseApp(Of ADRApp).Current.LocalReportDataSource
 
                     rptManager.ReportParameter("LocalisationTable") = dsX.Tables("LocalReportX")
                     rptManager.ReportParameter("LocaleDestination") = "en"

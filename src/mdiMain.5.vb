@@ -93,8 +93,8 @@ Partial Public Class mdiMain
     End Sub
 
     Private Sub f_frmMyHome_eApriRecente(ByVal sTipoDOC As String, ByVal gGUID As System.Guid) Handles f_frmMyHome.eApriRecente
-        ' Only "DOC" opens a record; any other type opens a calculation.
-        If sTipoDOC = "DOC" Then
+        ' The type is the document's Stato: calculations (ES..) open as a calculation, sheets as a record.
+        If Not sTipoDOC.StartsWith("ES") Then
             OpenScheda(gGUID)
         Else
             OpenCalcolo(gGUID)

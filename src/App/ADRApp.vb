@@ -12,7 +12,6 @@ Imports Jallavik.Framework.UI.EasyRender
 Imports Jallavik.Framework.UI.SplashScreen
 Imports Jallavik.Framework.Core.Events
 
-Namespace App
 Public Class ADRApp
     Inherits BaseApp
     Private boShowSplashScreen As Boolean = True
@@ -466,4 +465,3 @@ Public Class ADRThemeManager
     End Property
 
 End Class
-End Namespace

@@ -12,6 +12,16 @@ Namespace UI
         Classificazioni = 8 '//cestino non direttamente accessibile dalla UI, è il checkbox della query RIfiuti che lo determina
         Cestino = 16
         Guasti = 32
+        cnDocumento = TremcardsRifiuto Or TremcardsMateria
+        cnRifiuto = TremcardsRifiuto
+        cnMateria = TremcardsMateria
+        cnCalcolo = CalcoliEsenzione
+        cnClassificazione = Classificazioni
+        cnDeleted = Cestino
+        CER = TremcardsRifiuto
+        [ON] = TremcardsMateria
+        CL = Classificazioni
+        ES = CalcoliEsenzione
 
     End Enum
 

@@ -12,6 +12,9 @@ Namespace UI
         ''' Sits outside the one-to-six step order; values seven to nine stay unused.
         ''' </summary>
         P10ScelteCPSecondarie = 10
+        P3SceltaFisico = P3BisognaScegliereCP
+        P4ClassiPrincipali = P4BisognaScegliereClasse
+        P5DefinizioneONU = P5BisognaScegliereONU
     End Enum
 
 End Namespace

@@ -6,7 +6,7 @@ Imports Jallavik.Framework.UI.RTF
 Namespace UI
 Public Class ucCassNavibar
 
-    Implements Jallavik.Framework.App.IAppWinIndication
+    Implements Jallavik.Framework.App.IAppWinIndicationText
 
 
     Dim iBeforeWD As Integer = 0
@@ -110,7 +110,7 @@ Public Class ucCassNavibar
         End Set
     End Property
 
-    Public WriteOnly Property IndicateControlsText(ByVal sKey As String) As String Implements IAppWinIndication.IndicateControlsText
+    Public WriteOnly Property IndicateControlsText(ByVal sKey As String) As String Implements IAppWinIndicationText.IndicateControlsText
         Set(ByVal value As String)
             ' An empty key, or "rtf" in any case, sends the value to all three help boxes; any
             ' other key is ignored.
