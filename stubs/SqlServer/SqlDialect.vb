@@ -6,6 +6,7 @@ Friend Module SqlDialect
     Private ReadOnly rxGuid As New Regex("^[0-9a-fA-F]{8}-(?:[0-9a-fA-F]{4}-){3}[0-9a-fA-F]{12}$")
     Private ReadOnly rxDate As New Regex("^\d{4}-\d{2}-\d{2}(?:[ T]\d{2}:\d{2}(?::\d{2}(?:\.\d{1,7})?)?)?$")
     Private ReadOnly rxTop As New Regex("\bTOP\s*(?:\(\s*(\d+)\s*\)|(\d+))\s*", RegexOptions.IgnoreCase)
+    Private ReadOnly rxStatementStart As New Regex("\G(INSERT|UPDATE|DELETE|CREATE|DROP|ALTER)\b(?<!\bON\s+\w+)", RegexOptions.IgnoreCase)
     Private ReadOnly rxCast As New Regex("\b(CAST|CONVERT)\s*\(", RegexOptions.IgnoreCase)
     Private ReadOnly rxColumn As New Regex("^(\s*(?:\[[^\]]+\]|""[^""]+""|\w+)\s+)(\w+)(?:\s*\(\s*(\w+)\s*(?:,\s*(\d+)\s*)?\))?(.*)$", RegexOptions.Singleline)
     Private ReadOnly TextTypes As String() = {"NVARCHAR", "VARCHAR", "NCHAR", "CHAR", "NTEXT", "TEXT", "UNIQUEIDENTIFIER"}
@@ -24,12 +25,36 @@ Friend Module SqlDialect
     Public Function ToStatements(sBatch As String) As List(Of String)
         Dim literals As New List(Of Object)
         Dim statements As New List(Of String)
-        For Each s In Lex(sBatch, literals).Split(";"c)
+        For Each s In SplitStatements(Lex(sBatch, literals))
             If s.Trim().Length = 0 Then Continue For
             s = Rewrite(s.Trim())
             statements.Add(rxPlaceholder.Replace(s, Function(m) Quote(literals(CInt(m.Groups(1).Value)))))
         Next
         Return statements
+    End Function
+
+    ' T-SQL needs no ";" between statements: a new one also starts at INSERT, UPDATE, DELETE, CREATE, DROP or
+    ' ALTER outside parentheses (not after ON, as in ON DELETE CASCADE).
+    Private Function SplitStatements(s As String) As List(Of String)
+        Dim parts As New List(Of String)
+        Dim iDepth As Integer = 0
+        Dim iStart As Integer = 0
+        For i As Integer = 0 To s.Length - 1
+            Select Case s(i)
+                Case "("c : iDepth += 1
+                Case ")"c : iDepth -= 1
+                Case ";"c
+                    parts.Add(s.Substring(iStart, i - iStart))
+                    iStart = i + 1
+                Case Else
+                    If iDepth = 0 AndAlso i > iStart AndAlso Not IsWordChar(s(i - 1)) AndAlso rxStatementStart.IsMatch(s, i) Then
+                        parts.Add(s.Substring(iStart, i - iStart))
+                        iStart = i
+                    End If
+            End Select
+        Next
+        parts.Add(s.Substring(iStart))
+        Return parts
     End Function
 
     Private Function Quote(o As Object) As String

@@ -23,6 +23,8 @@ Friend Class TdsColumn
     Private Const DayTicks300 As Integer = 300 * 86400
     ' How dates are kept in SQLite: sortable text.
     Public Const DateFormat As String = "yyyy-MM-dd HH:mm:ss.fff"
+    Private Shared ReadOnly rxStoredDate As New Regex("^\d{4}-\d{2}-\d{2} \d{2}:\d{2}:\d{2}\.\d{3}$")
+    Private Shared ReadOnly rxStoredGuid As New Regex("^[0-9A-F]{8}-(?:[0-9A-F]{4}-){3}[0-9A-F]{12}$")
 
     Public Name As String
     Public Kind As enKind
@@ -65,14 +67,19 @@ Friend Class TdsColumn
         Return col
     End Function
 
-    ' The column for an expression, from the values SQLite gave (integer, real, text, blob or NULL).
+    ' The column for an expression, from the values SQLite gave (integer, real, text, blob or NULL); text that is
+    ' all in the stored form of dates or GUIDs (e.g. ISNULL(dtDoc, dtCreazione)) gives DateTime or Guid.
     Public Shared Function FromValues(sName As String, rows As List(Of Object()), i As Integer) As TdsColumn
         Dim col As New TdsColumn With {.Name = sName, .Kind = enKind.Int}
         Dim boAny As Boolean = False
+        Dim boDates As Boolean = True
+        Dim boGuids As Boolean = True
         For Each row In rows
             Dim o = row(i)
             If o Is DBNull.Value Then Continue For
             boAny = True
+            boDates = boDates AndAlso TypeOf o Is String AndAlso rxStoredDate.IsMatch(CStr(o))
+            boGuids = boGuids AndAlso TypeOf o Is String AndAlso rxStoredGuid.IsMatch(CStr(o))
             If TypeOf o Is Byte() Then
                 col.Kind = enKind.VarBinary
             ElseIf col.Kind = enKind.VarBinary Then
@@ -85,7 +92,13 @@ Friend Class TdsColumn
                 col.Kind = enKind.BigInt
             End If
         Next
-        If Not boAny Then col.Kind = enKind.NVarChar
+        If Not boAny Then
+            col.Kind = enKind.NVarChar
+        ElseIf boDates Then
+            col.Kind = enKind.DateTime
+        ElseIf boGuids Then
+            col.Kind = enKind.Guid
+        End If
         col.Length = If(col.Kind = enKind.NVarChar, 4000, 8000)
         Return col
     End Function

@@ -150,7 +150,9 @@ Friend Class TdsSession
                 iCount += 1
             Next
         Catch ex As Exception
-            oOut.Error(If(TypeOf ex Is TdsException, DirectCast(ex, TdsException).Number, 50000), ex.Message, 1)
+            ' SQLite's messages start with a line naming the result code; the line after it says what failed.
+            Dim sMessage = If(TypeOf ex Is SqliteException, ex.Message.Substring(ex.Message.LastIndexOf(vbLf) + 1), ex.Message)
+            oOut.Error(If(TypeOf ex Is TdsException, DirectCast(ex, TdsException).Number, 50000), sMessage, 1)
             oOut.Done(If(boRpc, TdsWriter.TokDoneProc, TdsWriter.TokDone), TdsWriter.DoneError, 0, 0)
             Return
         End Try
