@@ -8,8 +8,8 @@ Friend Module SqlDialect
     Private ReadOnly rxTop As New Regex("\bTOP\s*(?:\(\s*(\d+)\s*\)|(\d+))\s*", RegexOptions.IgnoreCase)
     Private ReadOnly rxStatementStart As New Regex("\G(INSERT|UPDATE|DELETE|CREATE|DROP|ALTER)\b(?<!\bON\s+\w+)", RegexOptions.IgnoreCase)
     Private ReadOnly rxCast As New Regex("\b(CAST|CONVERT)\s*\(", RegexOptions.IgnoreCase)
-    Private ReadOnly rxColumn As New Regex("^(\s*(?:\[[^\]]+\]|""[^""]+""|\w+)\s+)(\w+)(?:\s*\(\s*(\w+)\s*(?:,\s*(\d+)\s*)?\))?(.*)$", RegexOptions.Singleline)
-    Private ReadOnly TextTypes As String() = {"NVARCHAR", "VARCHAR", "NCHAR", "CHAR", "NTEXT", "TEXT", "UNIQUEIDENTIFIER"}
+    Private ReadOnly rxColumn As New Regex("^(\s*(?:\[[^\]]+\]|""[^""]+""|\w+)\s+)\[?(\w+)\]?(?:\s*\(\s*(\w+)\s*(?:,\s*(\d+)\s*)?\))?(.*)$", RegexOptions.Singleline)
+    Private ReadOnly NocaseTypes As String() = {"NVARCHAR", "VARCHAR", "NCHAR", "CHAR", "NTEXT", "TEXT", "UNIQUEIDENTIFIER"}
     Private Const SqliteNow As String = "strftime('%Y-%m-%d %H:%M:%f','now','localtime')"
 
     ' The batches of a script, separated by lines holding only GO.
@@ -259,7 +259,7 @@ Friend Module SqlDialect
                     If sType.EndsWith("INT") Then sType = "INTEGER"
                 End If
                 sDef = m.Groups(1).Value & sType & If(sArgs.Length > 0, "(" & sArgs & ")", "") &
-                    If(Array.IndexOf(TextTypes, sType) >= 0, " COLLATE NOCASE", "") & sRest
+                    If(Array.IndexOf(NocaseTypes, sType) >= 0, " COLLATE NOCASE", "") & sRest
             End If
             defs.Add(sDef)
         Next

@@ -123,7 +123,7 @@ Public Class TdsServer
                                     cmd.ExecuteNonQuery()
                                 End Using
                             Catch ex As SqliteException
-                                Throw New TdsException(5133, String.Format("Database ""{0}"" cannot be created: {1}, batch {2}: {3}", sName, sScript, iBatch, ex.Message))
+                                Throw New TdsException(5133, String.Format("Database ""{0}"" cannot be created: {1}, batch {2}: {3}", sName, sScript, iBatch, TdsSession.MessageOf(ex)))
                             End Try
                         Next
                     Next

@@ -30,6 +30,11 @@ Friend Class TdsSession
         If db IsNot Nothing Then db.Dispose()
     End Sub
 
+    ' SQLite's messages start with a line naming the result code; the line after it says what failed.
+    Public Shared Function MessageOf(ex As Exception) As String
+        Return If(TypeOf ex Is SqliteException, ex.Message.Substring(ex.Message.LastIndexOf(vbLf) + 1), ex.Message)
+    End Function
+
     ' SET options: accepted and ignored.
     Public Shared Function IsSet(sStatement As String) As Boolean
         Return Regex.IsMatch(sStatement, "^SET\s", RegexOptions.IgnoreCase)
@@ -150,9 +155,7 @@ Friend Class TdsSession
                 iCount += 1
             Next
         Catch ex As Exception
-            ' SQLite's messages start with a line naming the result code; the line after it says what failed.
-            Dim sMessage = If(TypeOf ex Is SqliteException, ex.Message.Substring(ex.Message.LastIndexOf(vbLf) + 1), ex.Message)
-            oOut.Error(If(TypeOf ex Is TdsException, DirectCast(ex, TdsException).Number, 50000), sMessage, 1)
+            oOut.Error(If(TypeOf ex Is TdsException, DirectCast(ex, TdsException).Number, 50000), MessageOf(ex), 1)
             oOut.Done(If(boRpc, TdsWriter.TokDoneProc, TdsWriter.TokDone), TdsWriter.DoneError, 0, 0)
             Return
         End Try
