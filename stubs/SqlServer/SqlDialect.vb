@@ -47,7 +47,7 @@ Friend Module SqlDialect
                     parts.Add(s.Substring(iStart, i - iStart))
                     iStart = i + 1
                 Case Else
-                    If iDepth = 0 AndAlso i > iStart AndAlso Not IsWordChar(s(i - 1)) AndAlso rxStatementStart.IsMatch(s, i) Then
+                    If iDepth = 0 AndAlso i > iStart AndAlso (Char.IsWhiteSpace(s(i - 1)) OrElse s(i - 1) = ")"c) AndAlso rxStatementStart.IsMatch(s, i) Then
                         parts.Add(s.Substring(iStart, i - iStart))
                         iStart = i
                     End If
