@@ -44,16 +44,14 @@ Namespace Jallavik.Framework.UI
             End If
             clFrameworkSettings.SetValue("ProxyManual", chkManual.Checked.ToString)
             clFrameworkSettings.SetValue("ProxyAddress", txtAddress.Text.Trim)
-            ApplySaved()
+            If chkManual.Checked Then ApplySaved() Else WebRequest.DefaultWebProxy = WebRequest.GetSystemWebProxy
             DialogResult = DialogResult.OK
         End Sub
 
-        ''' <summary>Makes the saved proxy the one of every web request.</summary>
+        ''' <summary>Makes the saved proxy, if one was typed, the one of every web request.</summary>
         Friend Shared Sub ApplySaved()
             If clFrameworkSettings.GetValue("ProxyManual", "False") = "True" Then
                 WebRequest.DefaultWebProxy = New WebProxy(clFrameworkSettings.GetValue("ProxyAddress", String.Empty), True)
-            Else
-                WebRequest.DefaultWebProxy = WebRequest.GetSystemWebProxy
             End If
         End Sub
 

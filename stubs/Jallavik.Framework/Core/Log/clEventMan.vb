@@ -123,9 +123,12 @@ Namespace Jallavik.Framework.Core.Log
             Return enRet
         End Function
 
-        ''' <summary>At program exit: shows whatever is still queued, so no message is lost.</summary>
+        ''' <summary>At program exit: records the exit in the event log; messages never shown are dropped.</summary>
         Public Sub GenerateExitMessage()
-            Display()
+            SyncLock lstQueue
+                lstQueue.Clear()
+            End SyncLock
+            priWriteLog(0, MessageBoxIcon.Information.ToString, App.BaseApp.GetString("Uscita dal programma"), Nothing)
         End Sub
 
     End Class
