@@ -101,10 +101,11 @@ Namespace Jallavik.Framework.Data
 
         ''' <summary>
         ''' There is no local database file here: the database lives in the server stand-in. So this answers whether
-        ''' that server answers on the default connection.
+        ''' that server answers on the default connection (waiting 2 seconds at most).
         ''' </summary>
         Public Function CheckDatabaseFile() As Boolean
-            Return TestConnection(DefaultLocalConnection, False)
+            Dim csb As New SqlConnectionStringBuilder(DefaultLocalConnection.ConnectionString) With {.ConnectTimeout = 2}
+            Return TestConnection(New clConnectionInfo(csb.ConnectionString), False)
         End Function
 
         ''' <summary>
