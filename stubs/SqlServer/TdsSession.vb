@@ -13,8 +13,8 @@ End Class
 Friend Class TdsSession
     Implements IDisposable
 
-    Private Shared ReadOnly rxBackup As New Regex("^BACKUP\s+DATABASE\s+\[?(\w+)\]?\s+TO\s+DISK\s*=\s*'((?:[^']|'')*)'", RegexOptions.IgnoreCase)
-    Private Shared ReadOnly rxRestore As New Regex("^RESTORE\s+DATABASE\s+\[?(\w+)\]?\s+FROM\s+DISK\s*=\s*'((?:[^']|'')*)'", RegexOptions.IgnoreCase)
+    Private Shared ReadOnly rxBackup As New Regex("^BACKUP\s+DATABASE\s+\[?(\w+)\]?\s+TO\s+DISK\s*=\s*(?:N?'((?:[^']|'')*)'|(@\w+))", RegexOptions.IgnoreCase)
+    Private Shared ReadOnly rxRestore As New Regex("^RESTORE\s+DATABASE\s+\[?(\w+)\]?\s+FROM\s+DISK\s*=\s*(?:N?'((?:[^']|'')*)'|(@\w+))", RegexOptions.IgnoreCase)
     Private ReadOnly oServer As TdsServer
     Private ReadOnly oStream As Stream
     Private ReadOnly oOut As New TdsWriter()
@@ -167,6 +167,12 @@ Friend Class TdsSession
         End If
     End Sub
 
+    ' The file of BACKUP/RESTORE: a literal, or the value of the named parameter.
+    Private Shared Function DiskFile(m As Match, params As List(Of KeyValuePair(Of String, Object))) As String
+        If Not m.Groups(3).Success Then Return m.Groups(2).Value.Replace("''", "'")
+        Return CStr(params.First(Function(p) String.Equals(p.Key, m.Groups(3).Value, StringComparison.OrdinalIgnoreCase)).Value)
+    End Function
+
     Private Sub RunStatement(sStatement As String, params As List(Of KeyValuePair(Of String, Object)), bDone As Byte)
         If IsSet(sStatement) Then
             oOut.Done(bDone, 0, 0, 0)
@@ -174,7 +180,7 @@ Friend Class TdsSession
         End If
         Dim m = rxBackup.Match(sStatement)
         If m.Success Then
-            oServer.Backup(m.Groups(1).Value, m.Groups(2).Value.Replace("''", "'"))
+            oServer.Backup(m.Groups(1).Value, DiskFile(m, params))
             oOut.Done(bDone, 0, 0, 0)
             Return
         End If
@@ -184,7 +190,7 @@ Friend Class TdsSession
             Dim boOwn = String.Equals(m.Groups(1).Value, sDatabase, StringComparison.OrdinalIgnoreCase)
             If boOwn Then db.Close()
             Try
-                oServer.Restore(m.Groups(1).Value, m.Groups(2).Value.Replace("''", "'"))
+                oServer.Restore(m.Groups(1).Value, DiskFile(m, params))
             Finally
                 If boOwn Then db = oServer.OpenDatabase(sDatabase)
             End Try
