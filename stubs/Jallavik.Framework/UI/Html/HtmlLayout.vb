@@ -42,6 +42,7 @@ Namespace Jallavik.Framework.UI.Html
         Public Text As String
         Public Font As Font
         Public Color As Color
+        Public Underline As Boolean
         Public Image As Image
         Public BackColor As Color = Color.Empty
         Public Border() As Single
@@ -347,7 +348,8 @@ Namespace Jallavik.Framework.UI.Html
                     If words(i) <> String.Empty Then
                         Dim sz As SizeF = g.MeasureString(words(i), fnt, PointF.Empty, StringFormat.GenericTypographic)
                         priAddItem(New HtmlDrawItem With {.Text = words(i), .Font = fnt, .Color = styParent.Color, .Href = sHref,
-                                   .Bounds = New RectangleF(0, 0, sz.Width, fnt.GetHeight(g))})
+                                   .Underline = (styParent.FontStyle And FontStyle.Underline) <> 0,
+                                   .Bounds = New RectangleF(0, 0, sz.Width, CSng(Math.Ceiling(fnt.GetHeight(g))))})
                     End If
                 Next
                 Exit Sub
@@ -377,11 +379,13 @@ Namespace Jallavik.Framework.UI.Html
             Return img
         End Function
 
+        ''' <summary>The font of a style, without underline (Paint draws underlines itself: GDI+ may drop them).</summary>
         Private Function priFont(sty As HtmlStyle) As Font
-            Dim sKey As String = sty.FontFamily & "|" & sty.FontSize & "|" & CInt(sty.FontStyle)
+            Dim fs As FontStyle = sty.FontStyle And Not FontStyle.Underline
+            Dim sKey As String = sty.FontFamily & "|" & sty.FontSize & "|" & CInt(fs)
             Dim fnt As Font = Nothing
             If Not dicFonts.TryGetValue(sKey, fnt) Then
-                fnt = New Font(sty.FontFamily, Math.Max(1, sty.FontSize), sty.FontStyle, GraphicsUnit.Point)
+                fnt = New Font(sty.FontFamily, Math.Max(1, sty.FontSize), fs, GraphicsUnit.Point)
                 dicFonts(sKey) = fnt
             End If
             Return fnt
@@ -420,15 +424,15 @@ Namespace Jallavik.Framework.UI.Html
         ''' </summary>
         Private Function priEndLine(fntEmptyLine As Font) As Single
             If lstLine.Count = 0 Then
-                If fntEmptyLine IsNot Nothing Then sngLineTop += fntEmptyLine.GetHeight(g)
+                If fntEmptyLine IsNot Nothing Then sngLineTop += CSng(Math.Ceiling(fntEmptyLine.GetHeight(g)))
             Else
-                Dim sngHeight As Single = lstLine.Max(Function(it) it.Bounds.Height)
+                Dim sngHeight As Single = CSng(Math.Ceiling(lstLine.Max(Function(it) it.Bounds.Height)))
                 Dim sngShift As Single = 0
                 If sLineAlign = "center" Then sngShift = (sngLineWidth - sngLineX) / 2
                 If sLineAlign = "right" Then sngShift = sngLineWidth - sngLineX
                 For Each it As HtmlDrawItem In lstLine
-                    it.Bounds.X += sngLineLeft + Math.Max(0, sngShift)
-                    it.Bounds.Y = sngLineTop + sngHeight - it.Bounds.Height
+                    it.Bounds.X = CSng(Math.Round(it.Bounds.X + sngLineLeft + Math.Max(0, sngShift)))
+                    it.Bounds.Y = CSng(Math.Round(sngLineTop + sngHeight - it.Bounds.Height))
                     Items.Add(it)
                 Next
                 lstLine.Clear()
@@ -450,6 +454,12 @@ Namespace Jallavik.Framework.UI.Html
                 ElseIf it.Text IsNot Nothing Then
                     Using br As New SolidBrush(it.Color)
                         gPaint.DrawString(it.Text, it.Font, br, rc.Location, StringFormat.GenericTypographic)
+                        If it.Underline Then
+                            Dim ff As FontFamily = it.Font.FontFamily
+                            Dim sngPixels As Single = it.Font.SizeInPoints * gPaint.DpiY / 72
+                            Dim sngAscent As Single = sngPixels * ff.GetCellAscent(it.Font.Style) / ff.GetEmHeight(it.Font.Style)
+                            gPaint.FillRectangle(br, rc.X, CSng(Math.Round(rc.Y + sngAscent + 1)), rc.Width, Math.Max(1, CSng(Math.Round(sngPixels / 14))))
+                        End If
                     End Using
                 Else
                     If Not it.BackColor.IsEmpty Then

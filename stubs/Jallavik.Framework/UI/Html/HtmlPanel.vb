@@ -50,13 +50,21 @@ Namespace Jallavik.Framework.UI.Html
             priLayout()
         End Sub
 
+        ''' <summary>
+        ''' Lays the document out at the width inside the scroll bar; a second pass follows when showing or hiding the
+        ''' scroll bar changed that width.
+        ''' </summary>
         Private Sub priLayout()
-            If mLayout Is Nothing OrElse ClientSize.Width = mLaidOutWidth Then Exit Sub
-            mLaidOutWidth = ClientSize.Width
-            Using bmp As New Bitmap(1, 1), g As Graphics = Graphics.FromImage(bmp)
-                mLayout.Layout(g, Font, ForeColor, Math.Max(1, ClientSize.Width))
-            End Using
-            AutoScrollMinSize = New Size(0, CInt(Math.Ceiling(mLayout.Height)))
+            If mLayout Is Nothing Then Exit Sub
+            For iPass As Integer = 1 To 2
+                Dim iWidth As Integer = Math.Max(1, DisplayRectangle.Width)
+                If iWidth = mLaidOutWidth Then Exit For
+                mLaidOutWidth = iWidth
+                Using bmp As New Bitmap(1, 1), g As Graphics = Graphics.FromImage(bmp)
+                    mLayout.Layout(g, Font, ForeColor, iWidth)
+                End Using
+                AutoScrollMinSize = New Size(0, CInt(Math.Ceiling(mLayout.Height)))
+            Next
         End Sub
 
         Protected Overrides Sub OnPaint(e As PaintEventArgs)

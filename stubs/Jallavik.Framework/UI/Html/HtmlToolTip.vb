@@ -16,9 +16,16 @@ Namespace Jallavik.Framework.UI.Html
         Public Property Width As Integer = 300
         Public Property TableClass As String = String.Empty
 
+        ''' <summary>Shows the HTML text just below the mouse pointer (not under it, which would count as leaving the control).</summary>
         Public Overloads Sub Show(text As String, window As IWin32Window)
             sHtml = text
-            MyBase.Show(text, window)
+            Dim ctl = TryCast(window, Control)
+            If ctl Is Nothing Then
+                MyBase.Show(text, window)
+            Else
+                Dim pt As Point = ctl.PointToClient(Control.MousePosition)
+                MyBase.Show(text, window, New Point(pt.X, pt.Y + 20))
+            End If
         End Sub
 
         Private Sub HtmlToolTip_Popup(sender As Object, e As PopupEventArgs) Handles Me.Popup
