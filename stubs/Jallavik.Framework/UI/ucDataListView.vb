@@ -33,6 +33,7 @@ Namespace Jallavik.Framework.UI
         ''' <summary>Index of the unchecked radio image in SmallImageList (the checked one follows it); -1: not added.</summary>
         Private iRadioImage As Integer = -1
         Private boSyncing As Boolean
+        Private boRefillPending As Boolean
         ''' <summary>PrimaryKeyName value of the row last made current, to find it again after the list is rebuilt.</summary>
         Private oCurrentKey As Object
 
@@ -92,6 +93,18 @@ Namespace Jallavik.Framework.UI
         Private Sub priListChanged(sender As Object, e As ComponentModel.ListChangedEventArgs)
             If e.ListChangedType = ComponentModel.ListChangedType.PropertyDescriptorAdded OrElse e.ListChangedType = ComponentModel.ListChangedType.PropertyDescriptorChanged OrElse
                e.ListChangedType = ComponentModel.ListChangedType.PropertyDescriptorDeleted Then Exit Sub
+            ' the change may come while the list handles a click (a bound box writing back): refill once that is over
+            If Not IsHandleCreated Then
+                priRefill()
+            ElseIf Not boRefillPending Then
+                boRefillPending = True
+                BeginInvoke(New MethodInvoker(AddressOf priRefill))
+            End If
+        End Sub
+
+        ''' <summary>Lists the rows of the binding source again, keeping the row with the same primary key current.</summary>
+        Private Sub priRefill()
+            boRefillPending = False
             boSyncing = True
             Try
                 SetObjects(bsData.Cast(Of Object).OfType(Of DataRowView).ToList)
@@ -110,16 +123,22 @@ Namespace Jallavik.Framework.UI
             If Not boSyncing Then priShowCurrent()
         End Sub
 
+        ''' <summary>The binding source's current row (Nothing when there is none or the list holds no rows).</summary>
+        Private Function priCurrent() As DataRowView
+            Dim iPos As Integer = bsData.Position
+            If iPos < 0 OrElse iPos >= bsData.Count Then Return Nothing
+            Return TryCast(bsData(iPos), DataRowView)
+        End Function
+
         ''' <summary>Selects the binding source's current row in the list and moves the radio mark to it.</summary>
         Private Sub priShowCurrent()
-            Dim drv = TryCast(bsData.Current, DataRowView)
+            Dim drv As DataRowView = priCurrent()
             If drv IsNot Nothing AndAlso Not String.IsNullOrEmpty(PrimaryKeyName) AndAlso drv.Row.Table.Columns.Contains(PrimaryKeyName) Then
                 oCurrentKey = drv(PrimaryKeyName)
             End If
+            ' the list may be inside its own selection handling: move the radio mark once that is over
             If colRadio IsNot Nothing Then
-                For Each it As BrightIdeasSoftware.OLVListItem In Items
-                    it.ImageIndex = CInt(priRadioImage(it.RowObject))
-                Next
+                If IsHandleCreated Then BeginInvoke(New MethodInvoker(AddressOf priShowRadio)) Else priShowRadio()
             End If
             If SelectedObject IsNot drv Then
                 boSyncing = True
@@ -129,6 +148,13 @@ Namespace Jallavik.Framework.UI
                     boSyncing = False
                 End Try
             End If
+        End Sub
+
+        Private Sub priShowRadio()
+            If colRadio Is Nothing Then Exit Sub
+            For Each it As BrightIdeasSoftware.OLVListItem In Items
+                it.ImageIndex = CInt(priRadioImage(it.RowObject))
+            Next
         End Sub
 
         Protected Overrides Sub OnItemSelectionChanged(e As ListViewItemSelectionChangedEventArgs)
@@ -169,7 +195,7 @@ Namespace Jallavik.Framework.UI
                 boFirst = False
                 priAddColumn(col)
             Next
-            priListChanged(bsData, New ComponentModel.ListChangedEventArgs(ComponentModel.ListChangedType.Reset, -1))
+            priRefill()
         End Sub
 
         Private Sub priAddColumn(col As BrightIdeasSoftware.OLVColumn)
@@ -184,7 +210,7 @@ Namespace Jallavik.Framework.UI
         End Function
 
         Private Function priRadioImage(rowObject As Object) As Object
-            Return If(rowObject IsNot Nothing AndAlso rowObject Is bsData.Current, iRadioImage + 1, iRadioImage)
+            Return If(rowObject IsNot Nothing AndAlso rowObject Is priCurrent(), iRadioImage + 1, iRadioImage)
         End Function
 
         ''' <summary>Adds the unchecked and checked radio images to SmallImageList (creating one if there is none).</summary>
