@@ -190,7 +190,7 @@ Namespace Jallavik.Framework.UI
             Dim boFirst As Boolean = True
             For Each sColumn As String In dicLayouts(sLayoutKey)
                 Dim arr() As String = sColumn.Split(":"c)
-                Dim col As New BrightIdeasSoftware.OLVColumn With {.AspectName = arr(0), .Text = App.BaseApp.GetString(arr(1)), .Width = CInt(arr(2))}
+                Dim col As New BrightIdeasSoftware.OLVColumn With {.AspectName = arr(0), .Text = Jallavik.Framework.App.BaseApp.GetString(arr(1)), .Width = CInt(arr(2))}
                 If boFirst AndAlso boColumnIconVisible Then col.ImageGetter = AddressOf priImageGetter
                 boFirst = False
                 priAddColumn(col)

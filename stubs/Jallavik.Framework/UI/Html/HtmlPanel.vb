@@ -91,7 +91,7 @@ Namespace Jallavik.Framework.UI.Html
             If e.Button <> MouseButtons.Left OrElse sHref Is Nothing Then Exit Sub
             Dim ev As New NavigatingCancelEventArgs(sHref)
             RaiseEvent Navigating(Me, ev)
-            If Not ev.Cancel Then App.BaseApp.OpenURL(sHref)
+            If Not ev.Cancel Then Jallavik.Framework.App.BaseApp.OpenURL(sHref)
         End Sub
     End Class
 
