@@ -71,7 +71,6 @@ Namespace Jallavik.Framework.UI.Html
         Private ReadOnly lstRules As New List(Of Tuple(Of String, String, Integer, String)) ' tag, class, specificity, declarations
         Private ReadOnly dicFonts As New Dictionary(Of String, Font)
         Private ReadOnly dicImages As New Dictionary(Of String, Image)
-        Private styRoot As HtmlStyle
 
         ''' <summary>The CSS text the document linked or held (so a tool-tip shown over it can use the same classes).</summary>
         Public ReadOnly Property StyleSheet As String = String.Empty
@@ -304,7 +303,7 @@ Namespace Jallavik.Framework.UI.Html
             g = gMeasure
             Items.Clear()
             BackColor = Color.Empty
-            styRoot = New HtmlStyle With {.FontFamily = fntDefault.FontFamily.Name, .FontSize = fntDefault.SizeInPoints, .Color = colDefault}
+            Dim styRoot As New HtmlStyle With {.FontFamily = fntDefault.FontFamily.Name, .FontSize = fntDefault.SizeInPoints, .Color = colDefault}
             Height = priBlock(nodRoot, styRoot, 0, 0, sngWidth)
             g = Nothing
         End Sub
