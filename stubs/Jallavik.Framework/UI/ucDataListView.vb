@@ -157,6 +157,12 @@ Namespace Jallavik.Framework.UI
             Next
         End Sub
 
+        Protected Overrides Sub OnBindingContextChanged(e As EventArgs)
+            MyBase.OnBindingContextChanged(e)
+            ' the base list empties itself when its own DataSource (unused here) is rebound: list the rows again
+            If sLayoutKey IsNot Nothing Then priRefill()
+        End Sub
+
         Protected Overrides Sub OnItemSelectionChanged(e As ListViewItemSelectionChangedEventArgs)
             ' make the selected row current first, so the host's handler sees the binding source on it
             If Not boSyncing AndAlso e.IsSelected Then
@@ -213,17 +219,25 @@ Namespace Jallavik.Framework.UI
             Return If(rowObject IsNot Nothing AndAlso rowObject Is priCurrent(), iRadioImage + 1, iRadioImage)
         End Function
 
-        ''' <summary>Adds the unchecked and checked radio images to SmallImageList (creating one if there is none).</summary>
+        ''' <summary>
+        ''' Adds the unchecked and checked radio images to SmallImageList (creating one if there is none; an empty one is
+        ''' widened to at least 16 × 16, keeping its height, which may set the row height).
+        ''' </summary>
         Private Sub priAddRadioImages()
             If iRadioImage >= 0 AndAlso SmallImageList IsNot Nothing Then Exit Sub
-            If SmallImageList Is Nothing Then SmallImageList = New ImageList With {.ColorDepth = ColorDepth.Depth32Bit, .ImageSize = New Size(16, 16)}
-            iRadioImage = SmallImageList.Images.Count
+            If SmallImageList Is Nothing Then SmallImageList = New ImageList
+            Dim il As ImageList = SmallImageList
+            If il.Images.Count = 0 Then
+                il.ColorDepth = ColorDepth.Depth32Bit
+                il.ImageSize = New Size(Math.Max(16, il.ImageSize.Width), Math.Max(16, il.ImageSize.Height))
+            End If
+            iRadioImage = il.Images.Count
             For Each bs As ButtonState In {ButtonState.Normal, ButtonState.Checked}
-                Dim bmp As New Bitmap(SmallImageList.ImageSize.Width, SmallImageList.ImageSize.Height)
+                Dim bmp As New Bitmap(il.ImageSize.Width, il.ImageSize.Height)
                 Using g As Graphics = Graphics.FromImage(bmp)
-                    ControlPaint.DrawRadioButton(g, 1, 1, bmp.Width - 2, bmp.Height - 2, bs Or ButtonState.Flat)
+                    ControlPaint.DrawRadioButton(g, (bmp.Width - 13) \ 2, (bmp.Height - 13) \ 2, 13, 13, bs Or ButtonState.Flat)
                 End Using
-                SmallImageList.Images.Add(bmp)
+                il.Images.Add(bmp)
             Next
         End Sub
 
