@@ -107,7 +107,7 @@ Namespace Jallavik.Framework.UI
             boRefillPending = False
             boSyncing = True
             Try
-                SetObjects(bsData.Cast(Of Object).OfType(Of DataRowView).ToList)
+                SetObjects(Enumerable.Range(0, bsData.Count).Select(Function(i) bsData(i)).OfType(Of DataRowView).ToList) ' by index: the views the binding source hands out
                 If oCurrentKey IsNot Nothing AndAlso Not String.IsNullOrEmpty(PrimaryKeyName) AndAlso
                    bsData.Count > 0 AndAlso TypeOf bsData(0) Is DataRowView AndAlso CType(bsData(0), DataRowView).Row.Table.Columns.Contains(PrimaryKeyName) Then
                     Dim iFound As Integer = bsData.Find(PrimaryKeyName, oCurrentKey)
@@ -140,7 +140,7 @@ Namespace Jallavik.Framework.UI
             If colRadio IsNot Nothing Then
                 If IsHandleCreated Then BeginInvoke(New MethodInvoker(AddressOf priShowRadio)) Else priShowRadio()
             End If
-            If SelectedObject IsNot drv Then
+            If ObjectToDataRow(SelectedObject) IsNot ObjectToDataRow(drv) Then
                 boSyncing = True
                 Try
                     SelectedObject = drv
@@ -216,7 +216,8 @@ Namespace Jallavik.Framework.UI
         End Function
 
         Private Function priRadioImage(rowObject As Object) As Object
-            Return If(rowObject IsNot Nothing AndAlso rowObject Is priCurrent(), iRadioImage + 1, iRadioImage)
+            Dim drCurrent As DataRow = ObjectToDataRow(priCurrent())
+            Return If(drCurrent IsNot Nothing AndAlso ObjectToDataRow(rowObject) Is drCurrent, iRadioImage + 1, iRadioImage)
         End Function
 
         ''' <summary>
