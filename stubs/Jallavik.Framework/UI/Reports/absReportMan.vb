@@ -81,7 +81,7 @@ Namespace Jallavik.Framework.UI.Reports
         Public Function PrintPreview(owner As Form) As Boolean
             Try
                 Using frm As New Form With {.Text = BaseApp.GetString("Anteprima di stampa") & " - " & BaseApp.GetString(NomeClasse),
-                                            .Size = New Size(760, 900), .StartPosition = FormStartPosition.CenterParent, .ShowInTaskbar = False}
+                                            .Size = New Size(760, Math.Min(900, Screen.PrimaryScreen.WorkingArea.Height)), .StartPosition = FormStartPosition.CenterParent, .ShowInTaskbar = False}
                     Dim viewer As New ucPageViewer With {.Dock = DockStyle.Fill}
                     Dim tbr As New ToolStrip With {.GripStyle = ToolStripGripStyle.Hidden}
                     tbr.Items.Add(BaseApp.GetString("Stampa"), Nothing, Sub() If Not PrintReport() Then BaseApp.Current.EventMan.Display())

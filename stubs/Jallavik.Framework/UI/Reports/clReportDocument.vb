@@ -61,19 +61,23 @@ Namespace Jallavik.Framework.UI.Reports
             Using bmp As New Bitmap(1, 1)
                 bmp.SetResolution(100, 100)
                 Using g As Graphics = Graphics.FromImage(bmp)
-                    Dim y As Single = rectLayout.Bottom
-                    For i As Integer = 0 To lstItems.Count - 1
-                        Dim it As clItem = lstItems(i)
+                    For Each it As clItem In lstItems
                         it.Height = priMeasure(g, it)
-                        ' A new page when the item does not fit; an item taller than a page gets a page of its own.
-                        If y + it.Height > rectLayout.Bottom Then
-                            lstPageStarts.Add(i)
-                            y = rectLayout.Top
-                        End If
-                        y += it.Height
                     Next
                 End Using
             End Using
+            Dim y As Single = rectLayout.Bottom
+            For i As Integer = 0 To lstItems.Count - 1
+                ' A heading stays with the line after it.
+                Dim sNeed As Single = lstItems(i).Height
+                If lstItems(i).Font Is fntHeading AndAlso i + 1 < lstItems.Count Then sNeed += lstItems(i + 1).Height
+                ' A new page when the item does not fit; an item taller than a page gets a page of its own.
+                If y + sNeed > rectLayout.Bottom Then
+                    lstPageStarts.Add(i)
+                    y = rectLayout.Top
+                End If
+                y += lstItems(i).Height
+            Next
             Return PageCount
         End Function
 
