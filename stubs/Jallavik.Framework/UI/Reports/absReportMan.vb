@@ -77,7 +77,7 @@ Namespace Jallavik.Framework.UI.Reports
             Return String.Empty
         End Function
 
-        ''' <summary>Shows the report in a preview window, with print and PDF export.</summary>
+        ''' <summary>Shows the report in a preview window, with a print button.</summary>
         Public Function PrintPreview(owner As Form) As Boolean
             Try
                 Using frm As New Form With {.Text = BaseApp.GetString("Anteprima di stampa") & " - " & BaseApp.GetString(NomeClasse),
@@ -85,7 +85,6 @@ Namespace Jallavik.Framework.UI.Reports
                     Dim viewer As New ucPageViewer With {.Dock = DockStyle.Fill}
                     Dim tbr As New ToolStrip With {.GripStyle = ToolStripGripStyle.Hidden}
                     tbr.Items.Add(BaseApp.GetString("Stampa"), Nothing, Sub() If Not PrintReport() Then BaseApp.Current.EventMan.Display())
-                    tbr.Items.Add(BaseApp.GetString("Esporta PDF"), Nothing, Sub() If Not ExportReport(frm) Then BaseApp.Current.EventMan.Display())
                     frm.Controls.AddRange({viewer, tbr})
                     viewer.Document = CreateDocument()
                     frm.ShowDialog(owner)
