@@ -9,6 +9,7 @@ Imports Jallavik.Framework.TextUtils
 Imports Jallavik.ADR.DS
 Imports System.Text
 Imports System.Data.SqlClient
+Imports SortOrder = System.Windows.Forms.SortOrder
 Imports Jallavik.ADR.DS.ds_DAB
 Imports Jallavik.ADR.DS.ds_Report
 
