@@ -10,10 +10,10 @@ Namespace Jallavik.Framework.Core
         Private Shared dtSettings As DataTable
         Private Shared ReadOnly oLock As New Object
 
-        ''' <summary>Name of the program: the entry assembly, or this one when there is none.</summary>
+        ''' <summary>The program: the assembly of the running application object, else the entry assembly, else this one.</summary>
         Friend Shared ReadOnly Property ProgramAssembly As Assembly
             Get
-                Dim asm As Assembly = Assembly.GetEntryAssembly()
+                Dim asm As Assembly = If(App.BaseApp.Current IsNot Nothing, App.BaseApp.Current.GetType().Assembly, Assembly.GetEntryAssembly())
                 If asm Is Nothing Then asm = GetType(clFrameworkSettings).Assembly
                 Return asm
             End Get
