@@ -209,6 +209,9 @@ Public Class ucgrdONU
             ' The tab caption carries the number of matching rows.
             pagFilter.Text = BaseApp.GetStringFormat("Risultati ricerca ({0})", iRowCount)
             grdList.Refresh()
+            ' The current row may keep its index over new data without a selection change, so the
+            ' host is told about the row now shown there.
+            grdList_SelectionChanged(grdList, EventArgs.Empty)
             boReturn = True
         Catch ex As SqlException
             RaiseEvent eError(ex.GetBaseException)
@@ -231,6 +234,7 @@ Public Class ucgrdONU
         Dim sSQL As String = String.Empty
         Dim sOrderBY As String = " ID ASC "
         Dim sOB As String = String.Empty
+        Dim boReload As Boolean = False
         Try
             ' Find mode shows the whole list; it is loaded once and reused until iRowTOT is reset
             ' to 0.
@@ -245,10 +249,14 @@ Public Class ucgrdONU
                     iRowTOT = .RowCount
                     iColCount = .Columns.Count
                 End With
+                boReload = True
             End If
             iRowCount = iRowTOT
             grdList.RowCount = iRowCount
             grdList.Refresh()
+            If boReload Then
+                grdList_SelectionChanged(grdList, EventArgs.Empty)
+            End If
             If (iRowTOT > 0) AndAlso buFind.Enabled AndAlso Not String.IsNullOrEmpty(WhereADD) Then
                 'Cerco la riga corrente 
                 iPK = If(grdList.CurrentCell Is Nothing, 0, grdList.CurrentCell.RowIndex + 1)
