@@ -159,6 +159,7 @@ Partial Class ucDatiScheda
         '
         resources.ApplyResources(Me.txtdtDoc, "txtdtDoc")
         Me.txtdtDoc.Name = "txtdtDoc"
+        Me.txtdtDoc.ReadOnly = True
         '
         'labCER
         '
@@ -177,6 +178,7 @@ Partial Class ucDatiScheda
         '
         resources.ApplyResources(Me.txtCER, "txtCER")
         Me.txtCER.Name = "txtCER"
+        Me.txtCER.ReadOnly = True
         '
         'txtCERDS
         '
@@ -242,6 +244,7 @@ Partial Class ucDatiScheda
         '
         resources.ApplyResources(Me.txtONU, "txtONU")
         Me.txtONU.Name = "txtONU"
+        Me.txtONU.ReadOnly = True
         '
         'txtONUDS
         '

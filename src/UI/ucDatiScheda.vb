@@ -30,6 +30,9 @@ Public Class ucDatiScheda
                                      Me.txtNaturaPericolo, Me.txtProtIndividuale, Me.txtMisureGenerale,
                                      Me.txtMisureSupplementari, Me.txtIncendio, Me.txtPrimoSoccorso,
                                      Me.txtInfoComplementari, Me.txtUltInformazioni}
+        For Each txt As TextBox In Me.txtCampi.Concat({Me.txtdtDoc, Me.txtCER, Me.txtONU})
+            AddHandler txt.KeyDown, AddressOf Me.txt_KeyDown
+        Next
         Me.ReadOnlyTXT = True
 
     End Sub
@@ -89,7 +92,9 @@ Public Class ucDatiScheda
                 ' A null column shows as an empty box, and an emptied box writes null back.
                 For Each txt As TextBox In Me.txtCampi
                     Dim sCampo As String = CStr(txt.Tag)
-                    Me.binder.AssignField(txt, sCampo, txt.DataBindings.Add("Text", bsref, sCampo, True, DataSourceUpdateMode.OnPropertyChanged, String.Empty))
+                    Dim oBinding As Binding = txt.DataBindings.Add("Text", bsref, sCampo, True, DataSourceUpdateMode.OnPropertyChanged, String.Empty)
+                    AddHandler oBinding.Parse, AddressOf Me.priParseNull
+                    Me.binder.AssignField(txt, sCampo, oBinding)
                     If dtScheda IsNot Nothing AndAlso dtScheda.Columns(sCampo).MaxLength > 0 Then
                         txt.MaxLength = dtScheda.Columns(sCampo).MaxLength
                     End If
@@ -137,6 +142,11 @@ Public Class ucDatiScheda
         RaiseEvent eChange()
     End Sub
 
+    ' Writes null for an emptied box (Mono's Binding keeps the empty string).
+    Private Sub priParseNull(ByVal sender As Object, ByVal e As ConvertEventArgs)
+        If TypeOf e.Value Is String AndAlso CStr(e.Value).Length = 0 Then e.Value = DBNull.Value
+    End Sub
+
     Private Sub buClass_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles buClass.Click
         Dim clScheda As adrfuDataSet.docSchedaRow = Me.CurrentDOC
         If clScheda Is Nothing OrElse clScheda.IsGUIDRicercaNull Then Return
@@ -144,13 +154,12 @@ Public Class ucDatiScheda
     End Sub
 
     ' Esc while editing leaves edit mode; the form then locks the fields.
-    Protected Overrides Function ProcessCmdKey(ByRef msg As Message, ByVal keyData As Keys) As Boolean
-        If keyData = Keys.Escape AndAlso Not Me.boReadOnly Then
+    Private Sub txt_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs)
+        If e.KeyCode = Keys.Escape AndAlso Not Me.boReadOnly Then
+            e.Handled = True
             RaiseEvent eStopEdit()
-            Return True
         End If
-        Return MyBase.ProcessCmdKey(msg, keyData)
-    End Function
+    End Sub
 
 End Class
 End Namespace
