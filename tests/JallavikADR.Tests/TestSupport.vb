@@ -1,0 +1,171 @@
+Imports System.IO
+Imports System.Threading
+Imports Jallavik.Framework.Data
+Imports Jallavik.Framework.Security
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' The program's application object with its start-up steps reachable one by one, as the tests run them.
+''' </summary>
+Public Class TestApp
+    Inherits ADRApp
+
+    Public Function Init() As Boolean
+        Return proInit()
+    End Function
+
+    Public Function Connect() As Boolean
+        Return proConnect()
+    End Function
+End Class
+
+''' <summary>
+''' One UI thread for every test: windows are created, shown and driven there, and modal windows that the code
+''' opens are answered by the handlers queued with WhenModal.
+''' </summary>
+Public Module Ui
+    Private frmHost As Form
+    Private ReadOnly qHandlers As New Queue(Of Action(Of Form))
+    Private ReadOnly lstSeen As New List(Of Form)
+    Private WithEvents timModal As Windows.Forms.Timer
+
+    Private Sub priStart()
+        If frmHost IsNot Nothing Then Exit Sub
+        Dim evReady As New ManualResetEvent(False)
+        Dim th As New Thread(Sub()
+                                 frmHost = New Form With {.ShowInTaskbar = False}
+                                 Dim h = frmHost.Handle
+                                 timModal = New Windows.Forms.Timer With {.Interval = 100}
+                                 timModal.Start()
+                                 evReady.Set()
+                                 Application.Run()
+                             End Sub)
+        th.SetApartmentState(ApartmentState.STA)
+        th.IsBackground = True
+        th.Start()
+        evReady.WaitOne()
+    End Sub
+
+    ''' <summary>Runs fn on the UI thread and returns its result; its exception is thrown here.</summary>
+    Public Function Run(Of T)(fn As Func(Of T)) As T
+        priStart()
+        Dim res As T
+        Dim exRun As Exception = Nothing
+        frmHost.Invoke(New MethodInvoker(Sub()
+                                             Try
+                                                 res = fn()
+                                             Catch ex As Exception
+                                                 exRun = ex
+                                             End Try
+                                         End Sub))
+        If exRun IsNot Nothing Then Throw New Exception(exRun.Message, exRun)
+        Return res
+    End Function
+
+    Public Sub Run(act As Action)
+        Run(Function()
+                act()
+                Return True
+            End Function)
+    End Sub
+
+    ''' <summary>The next modal window that opens is handed to handler (which closes it).</summary>
+    Public Sub WhenModal(handler As Action(Of Form))
+        SyncLock qHandlers
+            qHandlers.Enqueue(handler)
+        End SyncLock
+    End Sub
+
+    ''' <summary>The next modal window (a message box) is answered with res.</summary>
+    Public Sub Answer(res As DialogResult)
+        WhenModal(Sub(f) f.DialogResult = res)
+    End Sub
+
+    ''' <summary>Handlers queued and not used yet (cleared).</summary>
+    Public Function Unused() As Integer
+        SyncLock qHandlers
+            Unused = qHandlers.Count
+            qHandlers.Clear()
+        End SyncLock
+    End Function
+
+    Private Sub timModal_Tick(sender As Object, e As EventArgs) Handles timModal.Tick
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If f.Modal AndAlso f.Visible AndAlso Not lstSeen.Contains(f) Then
+                Dim handler As Action(Of Form) = Nothing
+                SyncLock qHandlers
+                    If qHandlers.Count > 0 Then handler = qHandlers.Dequeue()
+                End SyncLock
+                If handler Is Nothing Then Exit Sub
+                lstSeen.Add(f)
+                handler(f)
+                Exit Sub
+            End If
+        Next
+        lstSeen.RemoveAll(Function(f) f.IsDisposed OrElse Not f.Visible)
+    End Sub
+
+    ''' <summary>Lets queued window messages run (the lists rebuild after the current event).</summary>
+    Public Sub Pump()
+        Run(Sub() Application.DoEvents())
+    End Sub
+End Module
+
+''' <summary>
+''' Starts the SQL Server stand-in on a free port with a new database, and the program's application object
+''' behind the licence check: its start-up steps run, the licence object is created, its answer is not asked.
+''' </summary>
+Public Class AppFixture
+    Implements IDisposable
+
+    Public ReadOnly Server As SqlServerStandIn.TdsServer
+    Public ReadOnly App As TestApp
+    Public ReadOnly DataFolder As String = Path.Combine(Path.GetTempPath(), "jadr-tests-" & Guid.NewGuid().ToString("N"))
+
+    Public Sub New()
+        Dim sBin As String = Path.GetDirectoryName(GetType(AppFixture).Assembly.Location)
+        Directory.CreateDirectory(DataFolder)
+        Server = New SqlServerStandIn.TdsServer(0, DataFolder, Path.Combine(sBin, "Database"))
+        Server.Start()
+        clConnectionMan.ServerPort = Server.Port
+        Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree("Software\Jallavik", False)
+        App = Ui.Run(Function()
+                         Dim oApp As New TestApp With {.ShowSplashScreen = False}
+                         BaseApp.Localisation = "it"
+                         If Not oApp.Init() OrElse Not oApp.Connect() Then Throw New Exception("start-up failed")
+                         oApp.TasteSpicy = clSpicyFactory.Create("ADR.02.150200.DSK")
+                         If Not oApp.RunUpdates() Then Throw New Exception("database version refused")
+                         Return oApp
+                     End Function)
+    End Sub
+
+    ''' <summary>Runs SQL on the test database and returns the first table.</summary>
+    Public Function Query(sql As String, ParamArray args() As Object) As DataTable
+        Using cn As New SqlClient.SqlConnection(App.ConnectionMan.MyConnection.ConnectionString)
+            Using cmd As New SqlClient.SqlCommand(sql, cn)
+                For i As Integer = 0 To args.Length - 1
+                    cmd.Parameters.AddWithValue("@p" & i, args(i))
+                Next
+                Dim dt As New DataTable
+                Using da As New SqlClient.SqlDataAdapter(cmd)
+                    da.Fill(dt)
+                End Using
+                Return dt
+            End Using
+        End Using
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Server.Stop()
+        Try
+            Directory.Delete(DataFolder, True)
+        Catch
+        End Try
+    End Sub
+End Class
+
+<CollectionDefinition("App")>
+Public Class AppCollection
+    Implements ICollectionFixture(Of AppFixture)
+End Class
