@@ -18,4 +18,11 @@ Public Class StartTests
         Assert.Equal(46, fx.App.EventMan.DBVersion)
         Assert.True(fx.App.LocaleDataSet.Tables.Contains("adrPericolo"))
     End Sub
+
+    <Fact>
+    Public Sub MainWindowOpensWithTheWorkingCompany()
+        Dim frm = fx.MainWindow()
+        Assert.Equal("Jallavik ADR 3.2", Ui.Run(Function() frm.Text))
+        Assert.Equal(fx.Query("SELECT TOP 1 RagioneSociale FROM Azienda").Rows(0)(0), Ui.Run(Function() frm.labAzienda.Text))
+    End Sub
 End Class

@@ -140,6 +140,27 @@ Public Class AppFixture
                      End Function)
     End Sub
 
+    Private frmMain As mdiMain
+
+    ''' <summary>
+    ''' The main window as WindowsFormApplicationLoop opens it (shown, not run modally), working on the seed company;
+    ''' opened once and shared.
+    ''' </summary>
+    Public Function MainWindow() As mdiMain
+        Return Ui.Run(Function()
+                          If frmMain Is Nothing OrElse frmMain.IsDisposed Then
+                              frmMain = New mdiMain
+                              Jallavik.Framework.Core.clThreadSafeCalls.MainForm = frmMain
+                              App.EventMan.OwnerForm = frmMain
+                              Dim r As DataRow = Query("SELECT TOP 1 GUID, RagioneSociale FROM Azienda").Rows(0)
+                              frmMain.AziendaLavoro(CType(r("GUID"), Guid), CStr(r("RagioneSociale")))
+                              frmMain.Show()
+                              Application.DoEvents()
+                          End If
+                          Return frmMain
+                      End Function)
+    End Function
+
     ''' <summary>Runs SQL on the test database and returns the first table.</summary>
     Public Function Query(sql As String, ParamArray args() As Object) As DataTable
         Using cn As New SqlClient.SqlConnection(App.ConnectionMan.MyConnection.ConnectionString)

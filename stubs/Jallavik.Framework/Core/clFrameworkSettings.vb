@@ -10,10 +10,17 @@ Namespace Jallavik.Framework.Core
         Private Shared dtSettings As DataTable
         Private Shared ReadOnly oLock As New Object
 
-        ''' <summary>The program: the assembly of the running application object, else the entry assembly, else this one.</summary>
+        ''' <summary>The program: the assembly of the class that inherits BaseApp, else the entry assembly, else this one.</summary>
         Friend Shared ReadOnly Property ProgramAssembly As Assembly
             Get
-                Dim asm As Assembly = If(App.BaseApp.Current IsNot Nothing, App.BaseApp.Current.GetType().Assembly, Assembly.GetEntryAssembly())
+                Dim asm As Assembly = Assembly.GetEntryAssembly()
+                If App.BaseApp.Current IsNot Nothing Then
+                    Dim t As Type = App.BaseApp.Current.GetType()
+                    Do Until t.BaseType Is GetType(App.BaseApp)
+                        t = t.BaseType
+                    Loop
+                    asm = t.Assembly
+                End If
                 If asm Is Nothing Then asm = GetType(clFrameworkSettings).Assembly
                 Return asm
             End Get
