@@ -467,11 +467,11 @@ Partial Class frmIns
     ''' </summary>
     Private Shared Sub priNavigator(ByVal nav As System.Windows.Forms.BindingNavigator, ByVal bs As System.Windows.Forms.BindingSource, _
                                     ByVal ParamArray items() As System.Windows.Forms.ToolStripItem)
+        items(3).AutoSize = False
+        items(3).Size = New System.Drawing.Size(50, 23)
         nav.Items.AddRange(items)
         items(0).Text = "|<"
         items(1).Text = "<"
-        items(3).AutoSize = False
-        items(3).Width = 50
         items(6).Text = ">"
         items(7).Text = ">|"
         items(9).Text = "Nuovo"
@@ -500,12 +500,13 @@ Partial Class frmIns
     ''' <summary>
     ''' Adds a caption and a field in the next row of a field table. The field shows column sColumn of bs (a
     ''' picture box its image, a text box its text; the Campo… columns hold long texts), or stays unbound when bs
-    ''' is Nothing.
+    ''' is Nothing. A typed text reaches the row at once, so the save buttons' EndEdit takes it even where
+    ''' Form.Validate does not commit the focused control (Mono).
     ''' </summary>
     Private Shared Sub priAddField(ByVal tlp As System.Windows.Forms.TableLayoutPanel, ByVal bs As System.Windows.Forms.BindingSource, _
                                    ByVal sColumn As String, ByVal ctl As System.Windows.Forms.Control, Optional ByVal sCaption As String = Nothing)
-        tlp.Controls.Add(New System.Windows.Forms.Label With {.Text = If(sCaption, sColumn), .AutoSize = True, .Anchor = System.Windows.Forms.AnchorStyles.Left})
-        ctl.Anchor = System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right
+        tlp.Controls.Add(New System.Windows.Forms.Label With {.Text = If(sCaption, sColumn), .AutoSize = True, .Margin = New System.Windows.Forms.Padding(3, 6, 3, 0)})
+        ctl.Anchor = System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right
         If TypeOf ctl Is System.Windows.Forms.PictureBox Then
             CType(ctl, System.Windows.Forms.PictureBox).SizeMode = System.Windows.Forms.PictureBoxSizeMode.Zoom
             CType(ctl, System.Windows.Forms.PictureBox).BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
@@ -515,8 +516,10 @@ Partial Class frmIns
             CType(ctl, System.Windows.Forms.TextBox).ScrollBars = System.Windows.Forms.ScrollBars.Vertical
             ctl.Height = 48
         End If
+        tlp.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.AutoSize))
         tlp.Controls.Add(ctl)
-        If bs IsNot Nothing Then ctl.DataBindings.Add(If(TypeOf ctl Is System.Windows.Forms.PictureBox, "Image", "Text"), bs, sColumn, True)
+        If bs IsNot Nothing Then ctl.DataBindings.Add(If(TypeOf ctl Is System.Windows.Forms.PictureBox, "Image", "Text"), bs, sColumn, True, _
+                                                      System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged)
     End Sub
 
 End Class
