@@ -516,7 +516,6 @@ Partial Class frmIns
             CType(ctl, System.Windows.Forms.TextBox).ScrollBars = System.Windows.Forms.ScrollBars.Vertical
             ctl.Height = 48
         End If
-        tlp.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.AutoSize))
         tlp.Controls.Add(ctl)
         If bs IsNot Nothing Then ctl.DataBindings.Add(If(TypeOf ctl Is System.Windows.Forms.PictureBox, "Image", "Text"), bs, sColumn, True, _
                                                       System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged)
