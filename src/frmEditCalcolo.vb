@@ -136,6 +136,16 @@ Public Class frmEditCalcolo
                     colEsenzione.TrueValue = 1
                     colEsenzione.FalseValue = 0
 
+                    ' Same table as bsDoc; only the filter below separates the rows from the
+                    ' header. Made before bsDoc: under Mono, the date picker bound to bsDoc writes
+                    ' back while a row is being added, which breaks a filtered view made after it.
+                    bsRighe = New BindingSource
+                    bsRighe.DataMember = dsADR.docEsenzione.TableName
+                    bsRighe.DataSource = dsADR
+                    ' Header and detail rows live in the same docEsenzione table. The header has a
+                    ' null GUIDP_Testata (see Nuovo), so this filter keeps it out of the grid.
+                    bsRighe.Filter = "GUIDP_Testata is not null"
+
                     'inizializzo il dataset che mi serve per differire gli update DB
                     bsDoc = New BindingSource
                     bsDoc.DataMember = dsADR.docEsenzione.TableName
@@ -146,15 +156,6 @@ Public Class frmEditCalcolo
                     comAzienda.ComboBox.DataBindings.Add("SelectedValue", bsDoc, "GUIDP_Azienda", True, DataSourceUpdateMode.OnPropertyChanged)
                     uAzienda.getTxtTrasportatore.DataBindings.Add("Text", bsDoc, "Trasportatore", True, DataSourceUpdateMode.OnPropertyChanged, String.Empty)
 
-
-                    ' Same table as bsDoc; only the filter below separates the rows from the
-                    ' header.
-                    bsRighe = New BindingSource
-                    bsRighe.DataMember = dsADR.docEsenzione.TableName
-                    bsRighe.DataSource = dsADR
-                    ' Header and detail rows live in the same docEsenzione table. The header has a
-                    ' null GUIDP_Testata (see Nuovo), so this filter keeps it out of the grid.
-                    bsRighe.Filter = "GUIDP_Testata is not null"
 
                     grdRighe.AutoGenerateColumns = False
                     grdRighe.DataSource = bsRighe
