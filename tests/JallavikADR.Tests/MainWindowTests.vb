@@ -35,7 +35,6 @@ Public Class MainWindowTests
     Private Sub Reply(res As DialogResult)
         Ui.WhenModal(Sub(f)
                          lstShown.Add(CStr(Field(f, "msgbox_text")))
-                         IO.File.AppendAllText("/tmp/tbdbg.log", "reply " & res.ToString & " to " & f.GetType.Name & " " & f.Text & " " & CStr(Field(f, "msgbox_text")) & vbLf)
                          f.DialogResult = res
                      End Sub)
     End Sub
@@ -192,12 +191,12 @@ Public Class MainWindowTests
         Dim frm As mdiMain = fx.MainWindow()
         Try
             Ui.Run(Sub()
-                       Raise(frm.mnuView, "DropDownOpening", EventArgs.Empty)
+                       Raise(frm.mnuView, "DropDownShow", EventArgs.Empty)
                        frm.mnuViewBarMain.PerformClick()
                    End Sub)
             Assert.False(Ui.Run(Function() frm.barMain.Visible))
             Assert.False(Settings.MostraBarMain)
-            Ui.Run(Sub() Raise(frm.mnuView, "DropDownOpening", EventArgs.Empty))
+            Ui.Run(Sub() Raise(frm.mnuView, "DropDownShow", EventArgs.Empty))
             Assert.False(Ui.Run(Function() frm.mnuViewBarMain.Checked))
 
             Dim bPanel As Boolean = Ui.Run(Function() frm.mnuFileOpenArchivio.Checked)
@@ -220,14 +219,14 @@ Public Class MainWindowTests
         Dim sBefore As String = fx.App.ThemeMan.ThemeInSettings
         Try
             Dim sTheme As String = Ui.Run(Function()
-                                              Raise(frm.mnuViewTheme, "DropDownOpening", EventArgs.Empty)
+                                              Raise(frm.mnuViewTheme, "DropDownShow", EventArgs.Empty)
                                               Dim tsm As ToolStripMenuItem = frm.mnuViewTheme.DropDownItems.OfType(Of ToolStripMenuItem).First(Function(m) m.Tag IsNot Nothing AndAlso CStr(m.Tag) <> String.Empty)
                                               tsm.PerformClick()
                                               Return CStr(tsm.Tag)
                                           End Function)
             Assert.Equal(sTheme, fx.App.ThemeMan.ThemeInSettings)
             Assert.IsType(Of Jallavik.Framework.UI.EasyRender.EasyRender)(Ui.Run(Function() ToolStripManager.Renderer))
-            Ui.Run(Sub() Raise(frm.mnuViewTheme, "DropDownOpening", EventArgs.Empty))
+            Ui.Run(Sub() Raise(frm.mnuViewTheme, "DropDownShow", EventArgs.Empty))
             Assert.True(Ui.Run(Function() frm.mnuViewTheme.DropDownItems.OfType(Of ToolStripMenuItem).Single(Function(m) CStr(m.Tag) = sTheme).Checked))
             Assert.False(Ui.Run(Function() frm.mnuViewThemeDefault.Checked))
 
@@ -411,7 +410,7 @@ Public Class MainWindowTests
         Dim bBefore As Boolean = fx.App.AutoUpdateServiceEnabled
         Try
             fx.App.AutoUpdateServiceEnabled = True
-            Ui.Run(Sub() Raise(frm.mnuHelp, "DropDownOpening", EventArgs.Empty))
+            Ui.Run(Sub() Raise(frm.mnuHelp, "DropDownShow", EventArgs.Empty))
             Assert.True(Ui.Run(Function() frm.mnuCheckUpdate.Enabled AndAlso frm.mnuDelUpdate.Enabled))
 
             Reply(DialogResult.OK)
@@ -429,7 +428,7 @@ Public Class MainWindowTests
             Ui.Run(Sub() frm.mnuDisableUpdate.PerformClick())
             Assert.False(fx.App.AutoUpdateServiceEnabled)
             Assert.True(Ui.Run(Function() frm.mnuDisableUpdate.Checked))
-            Ui.Run(Sub() Raise(frm.mnuHelp, "DropDownOpening", EventArgs.Empty))
+            Ui.Run(Sub() Raise(frm.mnuHelp, "DropDownShow", EventArgs.Empty))
             Assert.False(Ui.Run(Function() frm.mnuCheckUpdate.Enabled))
             Reply(DialogResult.OK)
             Ui.Run(Sub() frm.mnuDisableUpdate.PerformClick())
@@ -484,7 +483,7 @@ Public Class MainWindowTests
                End Sub)
         Reply(DialogResult.OK)
         Ui.Run(Sub()
-                   Raise(frm.mnuEdit, "DropDownOpening", EventArgs.Empty)
+                   Raise(frm.mnuEdit, "DropDownShow", EventArgs.Empty)
                    frm.mnuEditCopy.PerformClick()
                End Sub)
         Assert.Equal(BaseApp.GetString("Righe copiate negli appunti."), lstShown.Single())
