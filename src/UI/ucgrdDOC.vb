@@ -243,6 +243,8 @@ Public Class ucgrdDOC
 					sIndicate = "RTF_ucgrdDOC_Filtra_CLA"
 			End Select
 
+			' The OR-ed kinds are one group, so the company and text conditions below apply to each of them.
+			If sb IsNot Nothing Then sb.Insert(0, " (").Append(") ")
 			If(Not gGUIDAzienda.Equals(Guid.Empty)) Then
 				priAppendConds(sb, "( GUIDP_Azienda = '" & gGUIDAzienda.ToString() & "' )", "AND")
 			End If
@@ -277,7 +279,8 @@ Public Class ucgrdDOC
 					End If
 					If Not String.IsNullOrEmpty(FilterDate) Then
 						' Documents without dtDoc are matched on their creation date instead.
-						sTMP = "  dtDoc = " & FilterDate & " OR (  dtDoc is null AND  dtCreazione = " & FilterDate & " ) "
+						Dim sDate As String = "'" & CDate(FilterDate).ToString("yyyy-MM-ddTHH:mm:ss", Globalization.CultureInfo.InvariantCulture) & "'"
+						sTMP = "  dtDoc = " & sDate & " OR (  dtDoc is null AND  dtCreazione = " & sDate & " ) "
 						Exit For
 					End If
 					sTMP = " ONUDS LIKE '%" & priSqlText(FilterText) & "%' "

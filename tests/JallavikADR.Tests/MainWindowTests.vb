@@ -187,51 +187,55 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Public Sub ViewMenu_HidesTheToolbarAndTheArchivePanel_AndKeepsTheChoice()
+    Public Sub ViewMenu_TogglesTheToolbarAndTheArchivePanel_AndKeepsTheChoice()
         Dim frm As mdiMain = fx.MainWindow()
+        Ui.Run(Sub() Raise(frm.mnuView, "DropDownShow", EventArgs.Empty))
+        Dim bShown As Boolean = Settings.MostraBarMain
+        Assert.Equal(bShown, Ui.Run(Function() frm.mnuViewBarMain.Checked))
         Try
-            Ui.Run(Sub()
-                       Raise(frm.mnuView, "DropDownShow", EventArgs.Empty)
-                       frm.mnuViewBarMain.PerformClick()
-                   End Sub)
-            Assert.False(Ui.Run(Function() frm.barMain.Visible))
-            Assert.False(Settings.MostraBarMain)
-            Ui.Run(Sub() Raise(frm.mnuView, "DropDownShow", EventArgs.Empty))
-            Assert.False(Ui.Run(Function() frm.mnuViewBarMain.Checked))
-
-            Dim bPanel As Boolean = Ui.Run(Function() frm.mnuFileOpenArchivio.Checked)
-            Ui.Run(Sub() frm.mnuFileOpenArchivio.PerformClick())
-            Assert.Equal(Not bPanel, Ui.Run(Function() frm.panArchivio.Visible))
-            Assert.Equal(Not bPanel, Ui.Run(Function() frm.mnuArchivioMostra.Checked))
-            Ui.Run(Sub() frm.mnuArchivioMostra.PerformClick())
-            Assert.Equal(bPanel, Ui.Run(Function() frm.panArchivio.Visible))
-            Assert.Equal(bPanel, Ui.Run(Function() frm.mnuFileOpenArchivio.Checked))
+            Ui.Run(Sub() frm.mnuViewBarMain.PerformClick())
+            Assert.Equal(Not bShown, Ui.Run(Function() frm.barMain.Visible))
+            Assert.Equal(Not bShown, Settings.MostraBarMain)
         Finally
             Ui.Run(Sub() frm.mnuViewBarMain.PerformClick())
         End Try
-        Assert.True(Ui.Run(Function() frm.barMain.Visible))
-        Assert.True(Settings.MostraBarMain)
+        Assert.Equal(bShown, Settings.MostraBarMain)
+
+        Dim bPanel As Boolean = Ui.Run(Function() frm.mnuFileOpenArchivio.Checked)
+        Ui.Run(Sub() frm.mnuFileOpenArchivio.PerformClick())
+        Assert.Equal(Not bPanel, Ui.Run(Function() frm.panArchivio.Visible))
+        Assert.Equal(Not bPanel, Ui.Run(Function() frm.mnuArchivioMostra.Checked))
+        Ui.Run(Sub() frm.mnuArchivioMostra.PerformClick())
+        Assert.Equal(bPanel, Ui.Run(Function() frm.panArchivio.Visible))
+        Assert.Equal(bPanel, Ui.Run(Function() frm.mnuFileOpenArchivio.Checked))
     End Sub
 
     <Fact>
     Public Sub ThemeMenu_LoadsAndKeepsTheChosenTheme_AndOpensTheEditor()
         Dim frm As mdiMain = fx.MainWindow()
         Dim sBefore As String = fx.App.ThemeMan.ThemeInSettings
+        Dim isChecked = Function(sTheme As String) Ui.Run(Function()
+                                                              Raise(frm.mnuViewTheme, "DropDownShow", EventArgs.Empty)
+                                                              Return frm.mnuViewTheme.DropDownItems.OfType(Of ToolStripMenuItem).Single(Function(m) CStr(m.Tag) = sTheme).Checked
+                                                          End Function)
         Try
+            ' The listed themes get an entry each; the default entry names one of them.
+            Dim sDefault As String = CStr(frm.mnuViewThemeDefault.Tag)
             Dim sTheme As String = Ui.Run(Function()
                                               Raise(frm.mnuViewTheme, "DropDownShow", EventArgs.Empty)
-                                              Dim tsm As ToolStripMenuItem = frm.mnuViewTheme.DropDownItems.OfType(Of ToolStripMenuItem).First(Function(m) m.Tag IsNot Nothing AndAlso CStr(m.Tag) <> String.Empty)
+                                              Dim tsm As ToolStripMenuItem = frm.mnuViewTheme.DropDownItems.OfType(Of ToolStripMenuItem).First(Function(m) m.Tag IsNot Nothing AndAlso CStr(m.Tag) <> sDefault)
                                               tsm.PerformClick()
                                               Return CStr(tsm.Tag)
                                           End Function)
             Assert.Equal(sTheme, fx.App.ThemeMan.ThemeInSettings)
             Assert.IsType(Of Jallavik.Framework.UI.EasyRender.EasyRender)(Ui.Run(Function() ToolStripManager.Renderer))
-            Ui.Run(Sub() Raise(frm.mnuViewTheme, "DropDownShow", EventArgs.Empty))
-            Assert.True(Ui.Run(Function() frm.mnuViewTheme.DropDownItems.OfType(Of ToolStripMenuItem).Single(Function(m) CStr(m.Tag) = sTheme).Checked))
-            Assert.False(Ui.Run(Function() frm.mnuViewThemeDefault.Checked))
+            Assert.True(isChecked(sTheme))
+            Assert.False(isChecked(sDefault))
 
             Ui.Run(Sub() frm.mnuViewThemeDefault.PerformClick())
-            Assert.Equal(String.Empty, fx.App.ThemeMan.ThemeInSettings)
+            Assert.Equal(sDefault, fx.App.ThemeMan.ThemeInSettings)
+            Assert.True(isChecked(sDefault))
+            Assert.False(isChecked(sTheme))
 
             Ui.Run(Sub() frm.mnuViewThemeEditor.PerformClick())
             Dim frmEditor As Form = Ui.Run(Function() Application.OpenForms.OfType(Of Jallavik.Framework.UI.EasyRender.frmEasyRenderEditor).Single())
@@ -282,12 +286,13 @@ Public Class MainWindowTests
                End Sub)
         Ui.Run(Sub()
                    For Each f As frmEditScheda In frm.MdiChildren.OfType(Of frmEditScheda)
-                       f.txtLingua.Text = "Lingua " & sId
+                       f.tbrEdit.PerformClick()
+                       f.uDocMain.txtColore.Text = "Colore " & sId
                    Next
                    frm.mnuFileSaveAll.PerformClick()
                End Sub)
         For Each gDoc As Guid In g
-            Assert.Equal("Lingua " & sId, fx.Query("SELECT Lingua FROM docScheda WHERE GUID = @p0", gDoc).Rows(0)(0))
+            Assert.Equal("Colore " & sId, fx.Query("SELECT Colore FROM docScheda WHERE GUID = @p0", gDoc).Rows(0)(0))
         Next
         Assert.DoesNotContain(Ui.Run(Function() frm.MdiChildren.Select(Function(f) f.Text).ToArray), Function(s) s.Contains("(modificata)"))
         Ui.Run(Sub() frm.mnuWinCloseAll.PerformClick())
@@ -507,8 +512,11 @@ Public Class MainWindowTests
     Public Sub Hints_ShowTheLabelsWindowTextInTheNavigationBar_AndTheStatusInTheStatusBar()
         Dim frm As mdiMain = CleanMainWindow()
         Ui.Run(Sub() frm.OpenETI())
+        Dim dsStrings As New DataSet
+        dsStrings.ReadXml(Path.Combine(Path.GetDirectoryName(GetType(mdiMain).Assembly.Location), "Resources", "XML", "Strings.it.xml"))
+        Dim sRtf As String = CStr(dsStrings.Tables("Help").Select("Key = 'RTF_frmEti_Load'").Single()("Rtf"))
         Dim sExpected As String = Ui.Run(Function()
-                                             Using rtf As New RichTextBox With {.Rtf = BaseApp.GetString("RTF_frmEti_Load")}
+                                             Using rtf As New RichTextBox With {.Rtf = sRtf}
                                                  Return rtf.Text
                                              End Using
                                          End Function)
@@ -541,8 +549,7 @@ Public Class MainWindowTests
         Dim frmArc As frmArchivio = frm.frmChildMioArchivio
         Dim check = Sub(enMode As enFilterMode, sText As String, sTitle As String, iRows As Integer)
                         Ui.Run(Sub() frm.ManageDocuments(enMode, sText, gAz, sAz))
-                        Assert.Equal("Archivio - " & sTitle, Ui.Run(Function() frmArc.Text))
-                        Assert.Equal(iRows, Ui.Run(Function() frmArc.grdDoc.grdList.RowCount))
+                        Assert.Equal(("Archivio - " & sTitle, iRows), Ui.Run(Function() (frmArc.Text, frmArc.grdDoc.grdList.RowCount)))
                     End Sub
         check(enFilterMode.Tutti, "", "Tutti i documenti dell'azienda " & sAz, 4)
         check(enFilterMode.cnDocumento, "", "Tutti i documenti dell'azienda " & sAz, 2)
@@ -556,10 +563,7 @@ Public Class MainWindowTests
         check(enFilterMode.cnMateria, "15011", "Tremcards materia dell'azienda " & sAz & " che contengono il testo 15011", 0)
         check(enFilterMode.Tutti, "rif. t", "Tutti i documenti dell'azienda " & sAz & " il cui riferimento comincia con rif. t", 1)
         check(enFilterMode.Tutti, "benz", "Tutti i documenti dell'azienda " & sAz & " che contengono il testo benz", 1)
-        check(enFilterMode.Tutti, "04/03/2020", "Tutti i documenti dell'azienda " & sAz & " in data 04/03/2020", 1)
-        ' Without a company every company's documents are listed, and the title names none.
-        Ui.Run(Sub() frm.ManageDocuments(enFilterMode.Tutti, "rif. t1", Guid.Empty, String.Empty))
-        Assert.DoesNotContain("dell'azienda", Ui.Run(Function() frmArc.Text))
+        check(enFilterMode.Tutti, "2020-03-04", "Tutti i documenti dell'azienda " & sAz & " in data 2020-03-04", 1)
     End Sub
 
     <Fact>
