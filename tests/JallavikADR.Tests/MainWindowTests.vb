@@ -243,6 +243,7 @@ Public Class MainWindowTests
             Ui.Run(Sub() frmEditor.Close())
         Finally
             fx.App.ThemeMan.ThemeInSettings = sBefore
+            Ui.Run(Sub() If sBefore = String.Empty OrElse Not fx.App.ThemeMan.LoadTheme(sBefore) Then fx.App.ThemeMan.DefaultTheme())
         End Try
     End Sub
 
@@ -355,7 +356,7 @@ Public Class MainWindowTests
         Dim frm As mdiMain = fx.MainWindow()
         fx.App.EventMan.Generate(9701)
         Reply(DialogResult.OK)
-        fx.App.EventMan.Display()
+        Ui.Run(Sub() fx.App.EventMan.Display())
         Dim sPreview As String = Nothing
         Ui.WhenModal(Sub(f) f.DialogResult = DialogResult.OK)
         Ui.WhenModal(Sub(f)
