@@ -1,10 +1,298 @@
-''' <summary>J01–J08: start-up, connection, licence, database version, login, console mode, language, exit.</summary>
+Imports System.IO
+Imports System.Reflection
+Imports System.Threading
+Imports System.Threading.Tasks
+Imports Jallavik.Framework.Data
+Imports Jallavik.Framework.Security
+Imports Microsoft.Win32
+
+''' <summary>The start-up step that TestApp leaves out: the licence check.</summary>
+Public Class StartApp
+    Inherits TestApp
+
+    Public Function Activation() As Boolean
+        Return proActivation()
+    End Function
+End Class
+
+''' <summary>J01–J08 and J49–J51: start-up, connection, licence, database version, login, console mode, language,
+''' exit, database backup/restore, the main window's framework callbacks, the Bridge helpers.</summary>
 <Collection("App")>
 Public Class StartTests
     Private ReadOnly fx As AppFixture
 
     Public Sub New(fx As AppFixture)
         Me.fx = fx
+    End Sub
+
+#Region " Helpers "
+    ''' <summary>Runs act with a new application object as the current one; the fixture's is current again after.</summary>
+    Private Sub WithOwnApp(act As Action(Of StartApp), Optional bSplash As Boolean = False)
+        Try
+            act(Ui.Run(Function() New StartApp With {.ShowSplashScreen = bSplash}))
+        Finally
+            Ui.Run(Sub() Jallavik.Framework.UI.SplashScreen.SplashScreen.CloseForm())
+            GetType(BaseApp).GetField("oCurrent", BindingFlags.NonPublic Or BindingFlags.Static).SetValue(Nothing, fx.App)
+        End Try
+    End Sub
+
+    ''' <summary>The start-up steps as the fixture runs them (licence object created, its answer not asked).</summary>
+    Private Shared Sub StartSteps(app As StartApp)
+        If Not app.Init() OrElse Not app.Connect() Then Throw New Exception("start-up failed")
+        app.TasteSpicy = clSpicyFactory.Create("ADR.02.150200.DSK")
+        If Not app.RunUpdates() Then Throw New Exception("database version refused")
+    End Sub
+
+    ''' <summary>
+    ''' Runs body on an STA thread of its own, as the program's main thread, and drive on this one, then waits for the
+    ''' body to end. A second message loop cannot run inside the UI thread's (under Mono its end ends that one too);
+    ''' the UI thread waits meanwhile, so that one thread alone reads the X server (Mono's X11 driver loses events
+    ''' that another thread reads). drive reaches the body's windows through OnLoop and Answer.
+    ''' </summary>
+    Private Shared Sub RunAsProgram(body As Action, drive As Action)
+        Dim evParked As New ManualResetEvent(False), evDone As New ManualResetEvent(False)
+        Dim tUi = Task.Run(Sub() Ui.Run(Sub()
+                                            evParked.Set()
+                                            evDone.WaitOne()
+                                        End Sub))
+        evParked.WaitOne()
+        Dim exBody As Exception = Nothing
+        Dim th As New Thread(Sub()
+                                 Try
+                                     body()
+                                 Catch ex As Exception
+                                     exBody = ex
+                                 End Try
+                             End Sub) With {.IsBackground = True}
+        th.SetApartmentState(ApartmentState.STA)
+        Try
+            th.Start()
+            drive()
+            Assert.True(th.Join(20000), "the program's thread did not end")
+        Finally
+            evDone.Set()
+            tUi.Wait()
+        End Try
+        If exBody IsNot Nothing Then Throw New Exception(exBody.Message, exBody)
+    End Sub
+
+    ''' <summary>fn run on the thread of frm, a window of RunAsProgram's body.</summary>
+    Private Shared Function OnLoop(Of T)(frm As Form, fn As Func(Of T)) As T
+        Return CType(frm.Invoke(fn), T)
+    End Function
+
+    ''' <summary>Waits (up to 20 s) for a visible window that meets cond.</summary>
+    Private Shared Function WaitForm(cond As Func(Of Form, Boolean)) As Form
+        For i As Integer = 1 To 200
+            Try
+                Dim frm = Application.OpenForms.Cast(Of Form).ToArray.FirstOrDefault(Function(f) f.Visible AndAlso cond(f))
+                If frm IsNot Nothing Then Return frm
+            Catch ex As InvalidOperationException ' the list changed meanwhile
+            End Try
+            Thread.Sleep(100)
+        Next
+        Throw New TimeoutException("no such window")
+    End Function
+
+    ''' <summary>Waits for the modal window of RunAsProgram's body, runs handler on it there, waits till it is gone.</summary>
+    Private Shared Sub Answer(handler As Action(Of Form))
+        Dim frm = WaitForm(Function(f) f.Modal)
+        frm.BeginInvoke(New MethodInvoker(Sub() handler(frm)))
+        For i As Integer = 1 To 200
+            If Not frm.Visible Then Exit Sub
+            Thread.Sleep(100)
+        Next
+        Throw New TimeoutException("the modal window stays open")
+    End Sub
+
+    Private Shared Function MainWindows() As mdiMain()
+        Return Application.OpenForms.OfType(Of mdiMain).ToArray
+    End Function
+
+    Private Shared Function WaitMainWindow(skip As IEnumerable(Of mdiMain)) As mdiMain
+        Return DirectCast(WaitForm(Function(f) TypeOf f Is mdiMain AndAlso Not skip.Contains(f)), mdiMain)
+    End Function
+
+    ''' <summary>The status line of the splash window; Nothing when none is shown.</summary>
+    Private Shared Function SplashText() As String
+        Return Application.OpenForms.Cast(Of Form).ToArray.
+            Where(Function(f) f.FormBorderStyle = FormBorderStyle.None AndAlso f.Visible AndAlso Not TypeOf f Is mdiMain).
+            SelectMany(Function(f) f.Controls.OfType(Of Label)).Select(Function(l) l.Text).FirstOrDefault()
+    End Function
+
+    Private Function EventCount(iCode As Integer) As Integer
+        Return CInt(fx.Query("SELECT COUNT(*) FROM fraEventLog WHERE Codice = @p0", iCode).Rows(0)(0))
+    End Function
+
+    Private Shared Function RegistryConnection() As String
+        Using key = Registry.CurrentUser.OpenSubKey("Software\Jallavik\ADRFUL")
+            Return If(key Is Nothing, Nothing, CStr(key.GetValue("ConnectionString")))
+        End Using
+    End Function
+
+    ''' <summary>A modal handler choosing the company named sName in frmLogin and pressing OK.</summary>
+    Private Shared Function ChooseCompany(sName As String) As Action(Of Form)
+        Return Sub(f)
+                   Application.DoEvents() ' the list fills after the window is shown
+                   Dim frmL = DirectCast(f, frmLogin)
+                   frmL.grdAziende.Items.Cast(Of ListViewItem).First(Function(it) it.Text = sName).Selected = True
+                   frmL.buOk.PerformClick()
+               End Sub
+    End Function
+
+    Private Function NewCompany(sPrefix As String) As (GUID As Guid, Name As String)
+        Dim g = Guid.NewGuid
+        Dim sName = sPrefix & " " & g.ToString("N").Substring(0, 8)
+        fx.Query("INSERT INTO Azienda (GUID, RagioneSociale, Stato) VALUES (@p0, @p1, 'INU')", g, sName)
+        Return (g, sName)
+    End Function
+#End Region
+
+    <Fact>
+    Public Sub StartUpShowsEachStepOnTheSplash_ThenTheMainWindowWithTitleAndCompany()
+        Dim co = NewCompany("Avvio")
+        Dim lstStatus As New List(Of String)
+        WithOwnApp(Sub(app)
+                       Dim skip = MainWindows()
+                       RunAsProgram(Sub()
+                                        app.Init()
+                                        lstStatus.Add(SplashText())
+                                        app.Connect()
+                                        lstStatus.Add(SplashText())
+                                        app.TasteSpicy = clSpicyFactory.Create("ADR.02.150200.DSK")
+                                        app.RunUpdates()
+                                        lstStatus.Add(SplashText())
+                                        If app.Login() Then lstStatus.Add(SplashText())
+                                        app.WindowsFormApplicationLoop()
+                                    End Sub,
+                                    Sub()
+                                        Answer(ChooseCompany(co.Name))
+                                        Dim frm = WaitMainWindow(skip)
+                                        Assert.Equal("Jallavik ADR 3.2", OnLoop(frm, Function() frm.Text))
+                                        Assert.Equal(co.Name, OnLoop(frm, Function() frm.labAzienda.Text))
+                                        Assert.True(OnLoop(frm, Function() frm.labAzienda.Visible))
+                                        Assert.Null(SplashText())
+                                        Assert.Equal(co.GUID, app.CurrentAziendaGuid)
+                                        frm.BeginInvoke(New MethodInvoker(Sub() frm.mnuFileExit.PerformClick()))
+                                    End Sub)
+                   End Sub, True)
+        Assert.Equal({"Inizializzazione dell'applicazione...", "Collegamento al database...", "Aggiornamento del database...",
+                      "Scelta dell'azienda di lavoro..."}, lstStatus)
+    End Sub
+
+    <Fact>
+    Public Sub LicenceCheckRefuses_AndStartUpStopsBeforeTheMainWindow()
+        WithOwnApp(Sub(app)
+                       Dim sSplash As String = Nothing
+                       Ui.WhenModal(Sub(f)
+                                        sSplash = SplashText()
+                                        f.DialogResult = DialogResult.OK
+                                    End Sub)
+                       Dim skip = MainWindows()
+                       Assert.Equal(0, Ui.Run(Function() app.StartWindowsFormApplication({})))
+                       Assert.Equal("Lettura chiave NDJ...", sSplash)
+                       Assert.IsType(Of Jallavik.Framework.Nduja.clNdujaGUI)(app.TasteSpicy)
+                       Assert.Equal(BaseApp.GetString("ndujaWelcome"), app.TasteSpicy.Resource("WelcomeText"))
+                       ' the database version check after the licence never ran, no main window came
+                       Assert.Equal(0, app.EventMan.DBVersion)
+                       Assert.Equal(skip, MainWindows())
+                       ' the check itself answers no, whatever is asked
+                       Ui.Answer(DialogResult.OK)
+                       Assert.False(Ui.Run(Function() app.Activation()))
+                   End Sub, True)
+    End Sub
+
+    <Fact>
+    Public Sub ConnectionOptionsWindow_OkSavesTheConnectionToTheRegistry_CancelKeepsIt()
+        Dim frm = fx.MainWindow()
+        Dim sOld = fx.App.ConnectionMan.MyConnection.ConnectionString
+        Dim sNew = sOld & ";Application Name=testa"
+        Try
+            Ui.WhenModal(Sub(f)
+                             f.Controls.OfType(Of TextBox).Single.Text = "Data Source=127.0.0.1,1;Initial Catalog=none"
+                             f.DialogResult = DialogResult.Cancel
+                         End Sub)
+            Ui.Run(Sub() frm.mnuViewPref.PerformClick())
+            Assert.Equal(sOld, fx.App.ConnectionMan.MyConnection.ConnectionString)
+            Assert.DoesNotContain("127.0.0.1,1;", RegistryConnection())
+
+            Ui.WhenModal(Sub(f)
+                             f.Controls.OfType(Of TextBox).Single.Text = sNew
+                             f.AcceptButton.PerformClick()
+                         End Sub)
+            Ui.Run(Sub() frm.mnuViewPref.PerformClick())
+            Assert.Equal(0, Ui.Unused())
+            Assert.Equal(sNew, fx.App.ConnectionMan.MyConnection.ConnectionString)
+            Assert.Equal(sNew, RegistryConnection())
+        Finally
+            fx.App.ConnectionMan.MyConnection.ConnectionString = sOld
+            fx.App.ConnectionMan.SaveToRegistry()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub StartUpConnection_FailingSettingsShowTheConnectionWindow_CancelStops_NoSettingsUseTheServer()
+        Dim lis As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        lis.Start()
+        Dim sDead = "Data Source=127.0.0.1," & CType(lis.LocalEndpoint, Net.IPEndPoint).Port & ";Initial Catalog=adrfu;User ID=adr;Password=adr;Pooling=false;Connect Timeout=1"
+        lis.Stop()
+        WithOwnApp(Sub(app)
+                       Try
+                           Using key = Registry.CurrentUser.CreateSubKey("Software\Jallavik\ADRFUL")
+                               key.SetValue("ConnectionString", sDead)
+                           End Using
+                           Dim bWindow As Boolean
+                           Ui.Answer(DialogResult.OK) ' cannot connect
+                           Ui.WhenModal(Sub(f)
+                                            bWindow = f.Controls.OfType(Of TextBox).Single.Text = sDead
+                                            f.DialogResult = DialogResult.Cancel
+                                        End Sub)
+                           Assert.False(Ui.Run(Function() app.Connect()))
+                           Assert.True(bWindow)
+                           Assert.Equal(sDead, RegistryConnection())
+
+                           Registry.CurrentUser.DeleteSubKeyTree("Software\Jallavik", False)
+                           Ui.Answer(DialogResult.Cancel)
+                           Assert.True(Ui.Run(Function() app.Connect()))
+                           Assert.Equal(1, Ui.Unused())
+                           Assert.Equal(fx.App.ConnectionMan.MyConnection.ConnectionString, app.ConnectionMan.MyConnection.ConnectionString)
+                           Assert.Equal(app.ConnectionMan.MyConnection.ConnectionString, RegistryConnection())
+                       Finally
+                           fx.App.ConnectionMan.SaveToRegistry()
+                       End Try
+                   End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub DatabaseVersion_46NoPrompt_30OffersTheUpgrade_10IsRefused()
+        Dim SetVersion = Sub(i As Integer) fx.Query("UPDATE fraVersione SET Versione = @p0 WHERE CI = 'ADRFUL'", i)
+        Try
+            Ui.Answer(DialogResult.No)
+            Assert.True(Ui.Run(Function() fx.App.RunUpdates()))
+            Assert.Equal(1, Ui.Unused())
+
+            SetVersion(30)
+            Dim i350 = EventCount(350)
+            Ui.Answer(DialogResult.No)
+            Assert.True(Ui.Run(Function() fx.App.RunUpdates()))
+            Assert.Equal(30, fx.App.EventMan.DBVersion)
+            Ui.Answer(DialogResult.Yes)
+            Assert.True(Ui.Run(Function() fx.App.RunUpdates()))
+            Assert.Equal(0, Ui.Unused())
+            Assert.Equal(i350 + 2, EventCount(350))
+            Assert.Equal(46, fx.App.EventMan.DBVersion)
+            Assert.Equal(46, CInt(fx.Query("SELECT Versione FROM fraVersione WHERE CI = 'ADRFUL'").Rows(0)(0)))
+
+            SetVersion(10)
+            Dim i353 = EventCount(353)
+            Ui.Answer(DialogResult.OK)
+            Assert.False(Ui.Run(Function() fx.App.RunUpdates()))
+            Assert.Equal(0, Ui.Unused())
+            Assert.Equal(i353 + 1, EventCount(353))
+        Finally
+            SetVersion(46)
+            fx.App.EventMan.DBVersion = 46
+        End Try
     End Sub
 
     <Fact>
@@ -24,5 +312,51 @@ Public Class StartTests
         Dim frm = fx.MainWindow()
         Assert.Equal("Jallavik ADR 3.2", Ui.Run(Function() frm.Text))
         Assert.Equal(fx.Query("SELECT TOP 1 RagioneSociale FROM Azienda").Rows(0)(0), Ui.Run(Function() frm.labAzienda.Text))
+    End Sub
+
+    <Fact>
+    Public Sub LanguageEnglish_IsStoredAsks110_AndTheRestartBuildsAnEnglishMainWindow()
+        WithOwnApp(Sub(app)
+                       Try
+                           Dim skip = MainWindows()
+                           Dim i110 = EventCount(110)
+                           RunAsProgram(Sub()
+                                            StartSteps(app)
+                                            app.WindowsFormApplicationLoop()
+                                        End Sub,
+                                        Sub()
+                                            Dim frmIt = WaitMainWindow(skip)
+                                            Assert.Equal("&Esci", OnLoop(frmIt, Function() frmIt.mnuFileExit.Text))
+                                            frmIt.BeginInvoke(New MethodInvoker(Sub() frmIt.mnuViewLocaleEN.PerformClick()))
+                                            Answer(Sub(f) f.DialogResult = DialogResult.Yes)
+                                            Assert.Equal("en", BaseApp.Localisation)
+                                            Assert.Equal(i110 + 1, EventCount(110))
+                                            Dim frmEn = WaitMainWindow(skip.Concat({frmIt}))
+                                            Assert.True(frmIt.IsDisposed)
+                                            Assert.Equal("E&xit", OnLoop(frmEn, Function() frmEn.mnuFileExit.Text))
+                                            Assert.Equal("Waste Tremcards", OnLoop(frmEn, Function() frmEn.mnuSearchOptions.DropDownItems("mnuSearchIn1").Text))
+                                            frmEn.BeginInvoke(New MethodInvoker(Sub() frmEn.mnuFileExit.PerformClick()))
+                                        End Sub)
+                       Finally
+                           Ui.Run(Sub() BaseApp.Localisation = "it")
+                       End Try
+                   End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub FileExitRaisesMustCloseCall_AndTheMainWindowCloses()
+        WithOwnApp(Sub(app)
+                       Ui.Run(Sub() StartSteps(app))
+                       Dim bCalled As Boolean
+                       AddHandler app.MustCloseCall, Sub(s, e) bCalled = True
+                       Dim frm = Ui.Run(Function()
+                                            Dim f As New mdiMain
+                                            f.Show()
+                                            Return f
+                                        End Function)
+                       Ui.Run(Sub() frm.mnuFileExit.PerformClick())
+                       Assert.True(bCalled)
+                       Assert.True(Ui.Run(Function() frm.IsDisposed))
+                   End Sub)
     End Sub
 End Class
