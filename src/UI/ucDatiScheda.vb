@@ -92,6 +92,8 @@ Public Class ucDatiScheda
                 ' A null column shows as an empty box, and an emptied box writes null back.
                 For Each txt As TextBox In Me.txtCampi
                     Dim sCampo As String = CStr(txt.Tag)
+                    ' The binder bound the field by its Tag; this binding (null for an empty box) replaces it.
+                    txt.DataBindings.Clear()
                     Dim oBinding As Binding = txt.DataBindings.Add("Text", bsref, sCampo, True, DataSourceUpdateMode.OnPropertyChanged, String.Empty)
                     AddHandler oBinding.Parse, AddressOf Me.priParseNull
                     Me.binder.AssignField(txt, sCampo, oBinding)

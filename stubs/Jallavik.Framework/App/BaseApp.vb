@@ -86,8 +86,24 @@ Namespace Jallavik.Framework.App
                 If (fnt.Name = "Microsoft Sans Serif" OrElse fnt.Name = "Tahoma") AndAlso fnt.Name <> fntSystem.Name Then
                     ctl.Font = New Font(fntSystem.FontFamily, fnt.SizeInPoints, fnt.Style)
                 End If
+                priDialogResultAfterClick(TryCast(ctl, Button))
                 FixDefaultFont(ctl.Controls)
             Next
+        End Sub
+
+        ''' <summary>
+        ''' Mono closes a modal form as soon as a dialog button sets its DialogResult, before the button's Click
+        ''' handlers run (.NET closes it after them): under Mono the result is set by a Click handler added after the
+        ''' form's own.
+        ''' </summary>
+        Private Shared Sub priDialogResultAfterClick(btn As Button)
+            If btn Is Nothing OrElse btn.DialogResult = DialogResult.None OrElse Type.GetType("Mono.Runtime") Is Nothing Then Exit Sub
+            Dim res As DialogResult = btn.DialogResult
+            btn.DialogResult = DialogResult.None
+            AddHandler btn.Click, Sub()
+                                      Dim frm As Form = btn.FindForm()
+                                      If frm IsNot Nothing Then frm.DialogResult = res
+                                  End Sub
         End Sub
 
         ''' <summary>Shows the form, restores it if minimized and brings it to the front.</summary>

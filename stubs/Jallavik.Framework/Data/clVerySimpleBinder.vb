@@ -20,7 +20,7 @@ Namespace Jallavik.Framework.Data
     ''' <summary>
     ''' Binds controls to the fields of a BindingSource and raises eChangedFieldValue when a control writes a value
     ''' different from the one in the row. Values written while the owner loads (Tag "!") or equal to the row's do
-    ''' not count, so loading data raises nothing.
+    ''' not count, so loading data raises nothing. The owner's controls whose Tag names a field are bound at once.
     ''' </summary>
     Public Class clVerySimpleBinder
         Private ReadOnly ctlOwner As Control
@@ -30,6 +30,21 @@ Namespace Jallavik.Framework.Data
         Public Sub New(ctlOwnerControl As Control, bs As BindingSource)
             ctlOwner = ctlOwnerControl
             BindingSource = bs
+            priAssignTagged(ctlOwner, bs.GetItemProperties(Nothing))
+        End Sub
+
+        ''' <summary>
+        ''' Binds the Text of each control inside ctlParent whose Tag names a field and that has no Text binding yet;
+        ''' nested user controls bind their own fields.
+        ''' </summary>
+        Private Sub priAssignTagged(ctlParent As Control, props As ComponentModel.PropertyDescriptorCollection)
+            For Each ctl As Control In ctlParent.Controls
+                Dim sField As String = TryCast(ctl.Tag, String)
+                If Not String.IsNullOrEmpty(sField) AndAlso props.Find(sField, True) IsNot Nothing AndAlso ctl.DataBindings("Text") Is Nothing Then
+                    AssignField(ctl, sField)
+                End If
+                If Not TypeOf ctl Is UserControl Then priAssignTagged(ctl, props)
+            Next
         End Sub
 
         Public ReadOnly Property BindingSource As BindingSource
