@@ -127,7 +127,9 @@ Namespace Jallavik.Framework.UI.Reports
         Public Function ExportReport(owner As Form) As Boolean
             Try
                 Dim sFile As String
-                Using dlg As New SaveFileDialog With {.Filter = BaseApp.GetString("Documenti PDF") & " (*.pdf)|*.pdf", .DefaultExt = "pdf", .AddExtension = True}
+                ' Starts in the documents folder: Mono's dialog starts in ~/Desktop and refuses every name while that folder is missing.
+                Using dlg As New SaveFileDialog With {.Filter = BaseApp.GetString("Documenti PDF") & " (*.pdf)|*.pdf", .DefaultExt = "pdf", .AddExtension = True,
+                                                      .InitialDirectory = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments)}
                     Dim sName As String = If(DefaultFileName, String.Empty).Trim().TrimEnd("."c)
                     If sName <> String.Empty AndAlso Not sName.EndsWith(".pdf", StringComparison.OrdinalIgnoreCase) Then sName &= ".pdf"
                     dlg.FileName = sName
