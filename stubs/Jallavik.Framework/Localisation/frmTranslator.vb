@@ -65,10 +65,6 @@ Namespace Jallavik.Framework.Localisation
                 .Columns(0).ReadOnly = True
                 .Columns(0).DefaultCellStyle.BackColor = SystemColors.Control
             End With
-            For Each sWord As String In oTranslator.Words
-                grdWords.Rows.Add(sWord, oTranslator.GetWord(sWord))
-            Next
-
             Dim buCancel As New Button With {.Text = BaseApp.GetString("Annulla"), .DialogResult = DialogResult.Cancel}
             Dim panButtons As New FlowLayoutPanel With {.Dock = DockStyle.Bottom, .FlowDirection = FlowDirection.RightToLeft, .AutoSize = True, .Padding = New Padding(6)}
             panButtons.Controls.Add(buCancel)
@@ -84,6 +80,15 @@ Namespace Jallavik.Framework.Localisation
             AddHandler cboOUT.SelectedIndexChanged, AddressOf cboOUT_SelectedIndexChanged
             AddHandler buOK.Click, AddressOf buOK_Click
             priPreselectOUT()
+        End Sub
+
+        ''' <summary>The texts are listed when the dialog opens: the callers register them after creating it.</summary>
+        Protected Overrides Sub OnLoad(e As System.EventArgs)
+            grdWords.Rows.Clear()
+            For Each sWord As String In oTranslator.Words
+                grdWords.Rows.Add(sWord, oTranslator.GetWord(sWord))
+            Next
+            MyBase.OnLoad(e)
         End Sub
 
         ''' <summary>Source locale (e.g. the document's "IT").</summary>
