@@ -140,6 +140,16 @@ Public Class StartTests
                End Sub
     End Function
 
+    ''' <summary>Types sPath into the next file dialog dlg (Mono's own window) and confirms it.</summary>
+    Private Shared Sub ChooseFile(dlg As FileDialog, sPath As String)
+        Dim Field = Function(sName As String) GetType(FileDialog).GetField(sName, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(dlg)
+        dlg.InitialDirectory = Path.GetDirectoryName(sPath)
+        Ui.WhenModal(Sub(f)
+                         DirectCast(Field("fileNameComboBox"), ComboBox).Text = sPath
+                         f.BeginInvoke(New MethodInvoker(AddressOf DirectCast(Field("openSaveButton"), Button).PerformClick))
+                     End Sub)
+    End Sub
+
     Private Function NewCompany(sPrefix As String) As (GUID As Guid, Name As String)
         Dim g = Guid.NewGuid
         Dim sName = sPrefix & " " & g.ToString("N").Substring(0, 8)
@@ -358,5 +368,185 @@ Public Class StartTests
                        Assert.True(bCalled)
                        Assert.True(Ui.Run(Function() frm.IsDisposed))
                    End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub LoginAtStartUp_ListsLiveCompanies_OkGivesTheChosenOne_CancelNone_CloseStops_SwitchedOffSkips()
+        Dim co = NewCompany("Login")
+        Dim coDel = NewCompany("Cancellata")
+        fx.Query("UPDATE Azienda SET Stato = 'DEL' WHERE GUID = @p0", coDel.GUID)
+        WithOwnApp(Sub(app)
+                       Ui.Run(Sub() StartSteps(app))
+                       Dim lstNames As List(Of String) = Nothing
+                       Ui.WhenModal(Sub(f)
+                                        Application.DoEvents()
+                                        lstNames = DirectCast(f, frmLogin).grdAziende.Items.Cast(Of ListViewItem).Select(Function(it) it.Text).ToList
+                                        ChooseCompany(co.Name)(f)
+                                    End Sub)
+                       Assert.True(Ui.Run(Function() app.Login()))
+                       Assert.Contains(co.Name, lstNames)
+                       Assert.DoesNotContain(coDel.Name, lstNames)
+                       Assert.Equal(co.GUID, app.CurrentAziendaGuid)
+                       Assert.Equal(co.Name, app.CurrentAziendaCI)
+
+                       Ui.WhenModal(Sub(f) DirectCast(f, frmLogin).buCancel.PerformClick())
+                       Assert.True(Ui.Run(Function() app.Login()))
+                       Assert.Equal(Guid.Empty, app.CurrentAziendaGuid)
+
+                       Ui.Answer(DialogResult.Cancel) ' the window closed without a button
+                       Assert.False(Ui.Run(Function() app.Login()))
+
+                       Try
+                           Global.Jallavik.ADR.My.MySettings.Default.MostraFrmLogin = False
+                           Ui.Answer(DialogResult.Cancel)
+                           Assert.True(Ui.Run(Function() app.Login()))
+                           Assert.Equal(1, Ui.Unused())
+                           Assert.Equal(Guid.Empty, app.CurrentAziendaGuid)
+                       Finally
+                           Global.Jallavik.ADR.My.MySettings.Default.MostraFrmLogin = True
+                       End Try
+                   End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub LoginFromTheMainWindow_SetsTheCompanyInTheStatusBar_CancelHidesIt()
+        Dim frm = fx.MainWindow()
+        Dim co = NewCompany("Menu")
+        Dim rSeed = fx.Query("SELECT TOP 1 GUID, RagioneSociale FROM Azienda").Rows(0)
+        Try
+            Ui.WhenModal(ChooseCompany(co.Name))
+            Ui.Run(Sub() frm.mnuFileAziendeLogin.PerformClick())
+            Assert.Equal(co.Name, Ui.Run(Function() frm.labAzienda.Text))
+            Assert.True(Ui.Run(Function() frm.labAzienda.Visible))
+            Assert.Equal(co.GUID, Global.Jallavik.ADR.My.MySettings.Default.AziendaCorrenteGUID)
+
+            Ui.WhenModal(Sub(f) DirectCast(f, frmLogin).buCancel.PerformClick())
+            Ui.Run(Sub() frm.mnuFileAziendeLogin.PerformClick())
+            Assert.False(Ui.Run(Function() frm.labAzienda.Visible))
+            Assert.Equal(Guid.Empty, Global.Jallavik.ADR.My.MySettings.Default.AziendaCorrenteGUID)
+        Finally
+            Ui.Run(Sub() frm.AziendaLavoro(CType(rSeed("GUID"), Guid), CStr(rSeed("RagioneSociale"))))
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub LoginNewAndProperties_OpenTheCompanyWindow_CancelLeavesTheCompaniesAsTheyWere()
+        Dim co = NewCompany("Proprieta")
+        Dim iCompanies = CInt(fx.Query("SELECT COUNT(*) FROM Azienda").Rows(0)(0))
+        Dim frmL = Ui.Run(Function()
+                              Dim f As New frmLogin
+                              f.Show()
+                              Application.DoEvents()
+                              Return f
+                          End Function)
+        Try
+            Dim drNew As DataRow = Nothing, sStato As String = Nothing
+            Ui.WhenModal(Sub(f)
+                             drNew = frmL.grdAziende.ObjectToDataRow(frmL.grdAziende.BindingSourceInstance.Current)
+                             sStato = CStr(drNew("Stato"))
+                             f.DialogResult = DialogResult.Cancel
+                         End Sub)
+            Ui.Run(Sub() frmL.tbrNew.PerformClick())
+            Assert.Equal(0, Ui.Unused())
+            Assert.Equal("INU", sStato)
+            Assert.Equal(DataRowState.Detached, drNew.RowState)
+            Assert.Equal(iCompanies, CInt(fx.Query("SELECT COUNT(*) FROM Azienda").Rows(0)(0)))
+
+            Ui.Run(Sub()
+                       Application.DoEvents()
+                       frmL.grdAziende.Items.Cast(Of ListViewItem).First(Function(it) it.Text = co.Name).Selected = True
+                   End Sub)
+            Assert.True(Ui.Run(Function() frmL.tbrPro.Enabled))
+            Assert.Equal("Usa " & co.Name, Ui.Run(Function() frmL.buOk.Text))
+            Dim oShown As Object = Nothing
+            Ui.WhenModal(Sub(f)
+                             oShown = DirectCast(f, frmProAzienda).DataSource
+                             f.DialogResult = DialogResult.Cancel
+                         End Sub)
+            Ui.Run(Sub() frmL.tbrPro.PerformClick())
+            Assert.NotNull(oShown)
+            Assert.Equal(co.Name, fx.Query("SELECT RagioneSociale FROM Azienda WHERE GUID = @p0", co.GUID).Rows(0)(0))
+        Finally
+            Ui.Run(Sub() frmL.Dispose())
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub BackupAndRestoreThroughClRANU_BringTheDatabaseBack_ErrorsAreReported()
+        Dim frm = fx.MainWindow()
+        Dim sFile = Path.Combine(fx.DataFolder, "adr-" & Guid.NewGuid.ToString("N") & ".bak")
+        Dim coKept = NewCompany("Salvata")
+        Dim i141 = EventCount(141)
+        Ui.Answer(DialogResult.Yes) ' 139: the windows will close
+        Ui.Answer(DialogResult.OK)  ' 141: done
+        Assert.True(Ui.Run(Function() frm.BackupDB(sFile)))
+        Assert.Equal(0, Ui.Unused())
+        Assert.True(File.Exists(sFile))
+        Assert.Equal(i141 + 1, EventCount(141))
+
+        Dim coLost = NewCompany("Persa")
+        Ui.Answer(DialogResult.Yes)
+        ChooseFile(frm.comOpenDB, sFile)
+        Ui.Answer(DialogResult.OK)  ' 151: done
+        Ui.Run(Sub() frm.RestoreDB())
+        Assert.Equal(0, Ui.Unused())
+        Assert.Equal(1, fx.Query("SELECT COUNT(*) FROM Azienda WHERE GUID = @p0", coKept.GUID).Rows(0)(0))
+        Assert.Equal(0, fx.Query("SELECT COUNT(*) FROM Azienda WHERE GUID = @p0", coLost.GUID).Rows(0)(0))
+
+        Dim i140 = EventCount(140)
+        Ui.Answer(DialogResult.Yes)
+        Ui.Answer(DialogResult.OK)  ' 140: failed
+        Assert.False(Ui.Run(Function() frm.BackupDB(Path.Combine(fx.DataFolder, "none", "x.bak"))))
+        Assert.Equal(0, Ui.Unused())
+        Assert.Equal(i140 + 1, EventCount(140))
+
+        Ui.Answer(DialogResult.No)
+        Assert.True(Ui.Run(Function() frm.BackupDB(sFile & ".2")))
+        Assert.False(File.Exists(sFile & ".2"))
+    End Sub
+
+    <Fact>
+    Public Sub FrameworkCallbacks_WorkingCompany_StatusText()
+        Dim frm = fx.MainWindow()
+        Dim co = NewCompany("Callback")
+        Dim rSeed = fx.Query("SELECT TOP 1 GUID, RagioneSociale FROM Azienda").Rows(0)
+        Try
+            Dim ind As IAppWinIndication = frm
+            Ui.Run(Sub() ind.AziendaLavoro(co.GUID, co.Name))
+            Assert.Equal(co.Name, Ui.Run(Function() frm.labAzienda.Text))
+            Assert.Equal(co.Name, Global.Jallavik.ADR.My.MySettings.Default.AziendaCorrenteCI)
+            Ui.Run(Sub() ind.AziendaLavoro(Guid.Empty, Nothing))
+            Assert.False(Ui.Run(Function() frm.labAzienda.Visible))
+            Assert.Equal("<senzanome>", Global.Jallavik.ADR.My.MySettings.Default.AziendaCorrenteCI)
+
+            Ui.Run(Sub() BaseApp.Current.Indicate("bar", "Pronto per il test"))
+            Assert.Equal("Pronto per il test", Ui.Run(Function() frm.labInfo.Text))
+            Ui.Run(Sub() BaseApp.Current.Indicate("rtf", "altro"))
+            Assert.Equal("Pronto per il test", Ui.Run(Function() frm.labInfo.Text))
+
+        Finally
+            Ui.Run(Sub() frm.AziendaLavoro(CType(rSeed("GUID"), Guid), CStr(rSeed("RagioneSociale"))))
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub BridgeHelpers_StylesheetsWithTheSystemFont_PrivacyNotice_ForcedUpdateCheck()
+        If Environment.OSVersion.Version.Major > 5 Then
+            Assert.Equal(BaseApp.GetString("StileRiepilogo").Replace("Verdana", SystemFonts.MessageBoxFont.Name), Bridge.Stylesheet)
+            Assert.Equal(BaseApp.GetString("nduja").Replace("Verdana", SystemFonts.MessageBoxFont.Name), Bridge.StyleSheetNduja)
+        End If
+        Dim sInfo As String = Nothing
+        Ui.WhenModal(Sub(f)
+                         sInfo = f.Controls.OfType(Of TextBox).Single.Text
+                         f.DialogResult = DialogResult.OK
+                     End Sub)
+        Ui.Run(Sub() Bridge.ShowPrivacy())
+        Assert.Equal(0, Ui.Unused())
+        Assert.StartsWith("Informativa sulla privacy", sInfo)
+
+        Ui.Answer(DialogResult.OK) ' nothing newer
+        Ui.Run(Sub() Bridge.CheckUpdates())
+        Assert.Equal(0, Ui.Unused())
+        Assert.Equal(Jallavik.Framework.AutoUpdater.Core.enDownloaderState.UpToDate, fx.App.TasteSpicy.AutoUpdater.State)
     End Sub
 End Class
