@@ -29,6 +29,10 @@ Public Module Ui
     Private ReadOnly qHandlers As New Queue(Of Action(Of Form))
     Private ReadOnly lstSeen As New List(Of Form)
     Private WithEvents timModal As Windows.Forms.Timer
+    Private ReadOnly dicWaiting As New Dictionary(Of Form, Date)
+
+    ''' <summary>Modal windows that no queued handler answered (cancelled after 20 s).</summary>
+    Public Property Unanswered As Integer
 
     Private Sub priStart()
         If frmHost IsNot Nothing Then Exit Sub
@@ -97,7 +101,14 @@ Public Module Ui
                 SyncLock qHandlers
                     If qHandlers.Count > 0 Then handler = qHandlers.Dequeue()
                 End SyncLock
-                If handler Is Nothing Then Exit Sub
+                If handler Is Nothing Then
+                    ' A window nobody answers would hang the run: after 20 s it is cancelled and counted.
+                    If Not dicWaiting.ContainsKey(f) Then dicWaiting(f) = Date.Now
+                    If (Date.Now - dicWaiting(f)).TotalSeconds < 20 Then Exit Sub
+                    dicWaiting.Remove(f)
+                    Unanswered += 1
+                    handler = Sub(w) w.DialogResult = DialogResult.Cancel
+                End If
                 lstSeen.Add(f)
                 handler(f)
                 Exit Sub
