@@ -28,6 +28,9 @@ Namespace Jallavik.Framework.UI.Html
         Public Sub New()
             SetStyle(ControlStyles.OptimizedDoubleBuffer Or ControlStyles.AllPaintingInWmPaint Or ControlStyles.UserPaint Or ControlStyles.ResizeRedraw, True)
             AutoScroll = True
+            ' Never an empty scroll area: Mono makes a scroll bar's Maximum the area size - 1, and -1 makes its next
+            ' Value = 0 throw while the panel is squeezed to nothing during a window's layout.
+            AutoScrollMinSize = New Size(1, 1)
         End Sub
 
         ''' <summary>The CSS the current document linked or held.</summary>
@@ -63,7 +66,7 @@ Namespace Jallavik.Framework.UI.Html
                 Using bmp As New Bitmap(1, 1), g As Graphics = Graphics.FromImage(bmp)
                     mLayout.Layout(g, Font, ForeColor, iWidth)
                 End Using
-                AutoScrollMinSize = New Size(0, CInt(Math.Ceiling(mLayout.Height)))
+                AutoScrollMinSize = New Size(1, Math.Max(1, CInt(Math.Ceiling(mLayout.Height))))
             Next
         End Sub
 
