@@ -273,7 +273,10 @@ Public Class DataSheetTests
         Ui.Run(Sub() frm.tbrSaveDoc.PerformClick())
         Assert.Equal(sCI & " bis", fx.Query("SELECT CI FROM docRicerca WHERE GUID = @p0", g).Rows(0)(0))
 
-        Ui.Run(Sub() frm.txtUltInformazioni.Text = "nota")
+        Ui.Run(Sub()
+                   frm.T1.SelectedTab = frm.P3
+                   frm.txtUltInformazioni.Text = "nota"
+               End Sub)
         Ui.Answer(DialogResult.Yes)
         Ui.Run(Sub() frm.Close())
         Assert.Equal("nota", fx.Query("SELECT UltInformazioni FROM docRicerca WHERE GUID = @p0", g).Rows(0)(0))
