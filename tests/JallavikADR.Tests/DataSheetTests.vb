@@ -84,6 +84,18 @@ Public Class DataSheetTests
         Assert.Equal("1203", Ui.Run(Function() frm.uInfo.ONU))
         Assert.True(Ui.Run(Function() frm.buDocMateria.Enabled))
 
+        Ui.Answer(DialogResult.OK)
+        Ui.Run(Sub() frm.buCopy.PerformClick())
+        Assert.Contains("BENZINA", Ui.Run(Function() Clipboard.GetText()))
+        Dim lst As New List(Of String)
+        Dim sFile = Path.Combine(sDir, "materia.pdf")
+        Ui.Answer(DialogResult.OK)
+        SaveAs(sFile, lst)
+        Ui.Run(Sub() frm.tbrPDF.PerformClick())
+        Assert.Equal({"Materia ONU 1203.pdf"}, lst)
+        AssertPdf(sFile)
+        Assert.Equal(0, Ui.Unused())
+
         Dim iBefore As Integer = CInt(fx.Query("SELECT COUNT(*) FROM docScheda WHERE Stato LIKE 'ON%'").Rows(0)(0))
         Dim ed = OpenChild(Of frmEditScheda)(Sub(m) frm.buDocMateria.PerformClick())
         Assert.True(Ui.Run(Function() frm.IsDisposed))
@@ -179,7 +191,7 @@ Public Class DataSheetTests
     End Sub
 
     <Fact>
-    Public Sub SheetLabels_GridShowsTheSheetsLabels_MarineBoxSetsAndClearsAA()
+    Public Sub SheetLabelsAndTransport_GridShowsTheLabels_MarineBoxSetsAA_PanelShowsKemler_ModeIsStored()
         Dim g = NewSheet("CER", "AA")
         Dim ed = OpenChild(Of frmEditScheda)(Sub(m) m.OpenScheda(g))
         Dim Labels = Function() Ui.Run(Function() ed.grdEtichetta.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(0).Value)).ToArray())
@@ -191,12 +203,17 @@ Public Class DataSheetTests
         Assert.True(Ui.Run(Function() ed.isModi))
         Ui.Run(Sub() ed.tbrSaveDoc.PerformClick())
         Assert.True(IsDBNull(Sheet(g)("Etichetta4")))
-
         Ui.Run(Sub() UserClick(ed.cheMarino))
         Assert.Equal({"3", "AA"}, Labels())
+
+        Ui.Run(Sub() ed.T1.SelectedTab = ed.P3)
+        Assert.Equal({"1203", "33"}, Ui.Run(Function() {ed.colPannello.ONU, ed.colPannello.Kemler}))
+        Assert.Equal("Selected", Ui.Run(Function() ed.grdTrasporto.Rows(0).Cells(0).Value))
+        Ui.Run(Sub() GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) _
+                   .Invoke(ed.grdTrasporto, {New DataGridViewCellEventArgs(0, 3)}))
         Ui.Answer(DialogResult.Yes)
         Ui.Run(Sub() ed.Close())
-        Assert.Equal("AA", Sheet(g)("Etichetta4"))
+        Assert.Equal({"AA", CByte(2)}, {Sheet(g)("Etichetta4"), Sheet(g)("ModTrasporto")})
     End Sub
 
     <Fact>

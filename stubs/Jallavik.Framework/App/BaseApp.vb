@@ -83,6 +83,7 @@ Namespace Jallavik.Framework.App
             Dim fntSystem As Font = SystemFonts.MessageBoxFont
             For Each ctl As Control In ctls
                 Dim fnt As Font = ctl.Font
+                priImageColumnsFromBytes(TryCast(ctl, DataGridView))
                 If (fnt.Name = "Microsoft Sans Serif" OrElse fnt.Name = "Tahoma") AndAlso fnt.Name <> fntSystem.Name Then
                     ctl.Font = New Font(fntSystem.FontFamily, fnt.SizeInPoints, fnt.Style)
                 End If
@@ -104,6 +105,17 @@ Namespace Jallavik.Framework.App
             If Not String.IsNullOrWhiteSpace(sExt) Then sName &= "." & sExt.Trim
             Return sName
         End Function
+
+        ''' <summary>
+        ''' Mono turns a cell value into an image only through the column's ValueType (.NET also from the value's own
+        ''' type), so bytes in an image column with no ValueType threw while painting: such columns hold bytes.
+        ''' </summary>
+        Private Shared Sub priImageColumnsFromBytes(grd As DataGridView)
+            If grd Is Nothing OrElse Type.GetType("Mono.Runtime") Is Nothing Then Exit Sub
+            For Each col As DataGridViewImageColumn In grd.Columns.OfType(Of DataGridViewImageColumn)()
+                If col.ValueType Is Nothing Then col.ValueType = GetType(Byte())
+            Next
+        End Sub
 
         ''' <summary>Hands a web address, file or folder to the desktop (xdg-open where there is no shell).</summary>
         Public Shared Sub OpenURL(sURL As String)

@@ -16,6 +16,20 @@ Namespace Jallavik.Framework.UI.Grid
             End If
             MyBase.OnCellClick(e)
         End Sub
+
+        ''' <summary>
+        ''' Mono's base cell painting also draws the formatted value as text (.NET's draws nothing) and throws for the
+        ''' program's own cell kinds built right on DataGridViewCell (panel cells): for them that part is left out.
+        ''' </summary>
+        Protected Overrides Sub OnCellPainting(e As DataGridViewCellPaintingEventArgs)
+            MyBase.OnCellPainting(e)
+            If e.Handled OrElse e.RowIndex < 0 OrElse e.ColumnIndex < 0 OrElse Type.GetType("Mono.Runtime") Is Nothing Then Exit Sub
+            Dim tCell As Type = Rows(e.RowIndex).Cells(e.ColumnIndex).GetType()
+            If tCell.BaseType Is GetType(DataGridViewCell) AndAlso tCell.Assembly IsNot GetType(DataGridViewCell).Assembly Then
+                e.Paint(e.ClipBounds, e.PaintParts And Not DataGridViewPaintParts.ContentForeground)
+                e.Handled = True
+            End If
+        End Sub
     End Class
 
     ''' <summary>
