@@ -159,6 +159,7 @@ Public Class DataSheetTests
         Dim sCI = CStr(Sheet(g)("CI"))
         Assert.Equal("Tremcards " & sCI, Ui.Run(Function() ed.Text))
         Assert.Equal("giallo", Ui.Run(Function() ed.uDocMain.txtColore.Text))
+        Assert.Equal(sCI, fx.App.LocaleDataSet.Tables("Recenti").Rows.Find(g)("CI"))
         Assert.True(Ui.Run(Function() ed.uDocMain.txtColore.ReadOnly))
 
         Ui.Run(Sub()
@@ -257,6 +258,10 @@ Public Class DataSheetTests
         Ui.Run(Sub() ed.tbrPDF.PerformClick())
         Assert.Equal({sCI & " 1203.pdf"}, lst)
         AssertPdf(sFile)
+        Ui.Answer(DialogResult.OK)
+        Ui.Answer(DialogResult.Cancel)
+        Assert.True(Ui.Run(Function() ed.PrintMe()))
+        Assert.Equal(0, Ui.Unused())
 
         Dim sTitle As String = Nothing
         Ui.Answer(DialogResult.OK)
@@ -280,7 +285,12 @@ Public Class DataSheetTests
         Dim sCI = "Ricerca " & g.ToString("N").Substring(0, 8)
         fx.Query("INSERT INTO docRicerca (GUID, GUIDP_Azienda, CI, Stato, dtDoc, dtCreazione, IDCER, IDONU, StatoFisico) " &
                  "SELECT TOP 1 @p0, GUID, @p1, 'CLA', @p2, @p2, 3, 1, 'L' FROM Azienda", g, sCI, Now)
-        Dim frm = OpenChild(Of frmEditRicerca)(Sub(m) m.OpenRicerca(g))
+        Dim gSheet = NewSheet("CER")
+        fx.Query("UPDATE docScheda SET GUIDRicerca = @p0 WHERE GUID = @p1", g, gSheet)
+        Dim ed = OpenChild(Of frmEditScheda)(Sub(m) m.OpenScheda(gSheet))
+        Dim frm = OpenChild(Of frmEditRicerca)(Sub(m) ed.uDocMain.buClass.PerformClick())
+        Assert.Equal(g, Ui.Run(Function() frm.GUIDDoc))
+        Ui.Run(Sub() ed.Close())
         Assert.Equal("Classificazione " & sCI, Ui.Run(Function() frm.Text))
         Assert.Equal(sCI, Ui.Run(Function() frm.txtCI.Text))
         Assert.Equal("1203", Ui.Run(Function() frm.uInfo.ONU))
