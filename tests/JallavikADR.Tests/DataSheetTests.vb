@@ -84,6 +84,18 @@ Public Class DataSheetTests
         Assert.Equal("1203", Ui.Run(Function() frm.uInfo.ONU))
         Assert.True(Ui.Run(Function() frm.buDocMateria.Enabled))
 
+        Ui.Answer(DialogResult.OK)
+        Ui.Run(Sub() frm.buCopy.PerformClick())
+        Assert.Contains("BENZINA", Ui.Run(Function() Clipboard.GetText()))
+        Dim lst As New List(Of String)
+        Dim sFile = Path.Combine(sDir, "materia.pdf")
+        Ui.Answer(DialogResult.OK)
+        SaveAs(sFile, lst)
+        Ui.Run(Sub() frm.tbrPDF.PerformClick())
+        Assert.Equal({"Materia ONU 1203.pdf"}, lst)
+        AssertPdf(sFile)
+        Assert.Equal(0, Ui.Unused())
+
         Dim iBefore As Integer = CInt(fx.Query("SELECT COUNT(*) FROM docScheda WHERE Stato LIKE 'ON%'").Rows(0)(0))
         Dim ed = OpenChild(Of frmEditScheda)(Sub(m) frm.buDocMateria.PerformClick())
         Assert.True(Ui.Run(Function() frm.IsDisposed))
@@ -147,6 +159,7 @@ Public Class DataSheetTests
         Dim sCI = CStr(Sheet(g)("CI"))
         Assert.Equal("Tremcards " & sCI, Ui.Run(Function() ed.Text))
         Assert.Equal("giallo", Ui.Run(Function() ed.uDocMain.txtColore.Text))
+        Assert.Equal(sCI, fx.App.LocaleDataSet.Tables("Recenti").Rows.Find(g)("CI"))
         Assert.True(Ui.Run(Function() ed.uDocMain.txtColore.ReadOnly))
 
         Ui.Run(Sub()
@@ -179,7 +192,7 @@ Public Class DataSheetTests
     End Sub
 
     <Fact>
-    Public Sub SheetLabels_GridShowsTheSheetsLabels_MarineBoxSetsAndClearsAA()
+    Public Sub SheetLabelsAndTransport_GridShowsTheLabels_MarineBoxSetsAA_PanelShowsKemler_ModeIsStored()
         Dim g = NewSheet("CER", "AA")
         Dim ed = OpenChild(Of frmEditScheda)(Sub(m) m.OpenScheda(g))
         Dim Labels = Function() Ui.Run(Function() ed.grdEtichetta.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(0).Value)).ToArray())
@@ -191,12 +204,17 @@ Public Class DataSheetTests
         Assert.True(Ui.Run(Function() ed.isModi))
         Ui.Run(Sub() ed.tbrSaveDoc.PerformClick())
         Assert.True(IsDBNull(Sheet(g)("Etichetta4")))
-
         Ui.Run(Sub() UserClick(ed.cheMarino))
         Assert.Equal({"3", "AA"}, Labels())
+
+        Ui.Run(Sub() ed.T1.SelectedTab = ed.P3)
+        Assert.Equal({"1203", "33"}, Ui.Run(Function() {ed.colPannello.ONU, ed.colPannello.Kemler}))
+        Assert.Equal("Selected", Ui.Run(Function() ed.grdTrasporto.Rows(0).Cells(0).Value))
+        Ui.Run(Sub() GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) _
+                   .Invoke(ed.grdTrasporto, {New DataGridViewCellEventArgs(0, 3)}))
         Ui.Answer(DialogResult.Yes)
         Ui.Run(Sub() ed.Close())
-        Assert.Equal("AA", Sheet(g)("Etichetta4"))
+        Assert.Equal({"AA", CByte(2)}, {Sheet(g)("Etichetta4"), Sheet(g)("ModTrasporto")})
     End Sub
 
     <Fact>
@@ -240,6 +258,10 @@ Public Class DataSheetTests
         Ui.Run(Sub() ed.tbrPDF.PerformClick())
         Assert.Equal({sCI & " 1203.pdf"}, lst)
         AssertPdf(sFile)
+        Ui.Answer(DialogResult.OK)
+        Ui.Answer(DialogResult.Cancel)
+        Assert.True(Ui.Run(Function() ed.PrintMe()))
+        Assert.Equal(0, Ui.Unused())
 
         Dim sTitle As String = Nothing
         Ui.Answer(DialogResult.OK)
@@ -263,7 +285,12 @@ Public Class DataSheetTests
         Dim sCI = "Ricerca " & g.ToString("N").Substring(0, 8)
         fx.Query("INSERT INTO docRicerca (GUID, GUIDP_Azienda, CI, Stato, dtDoc, dtCreazione, IDCER, IDONU, StatoFisico) " &
                  "SELECT TOP 1 @p0, GUID, @p1, 'CLA', @p2, @p2, 3, 1, 'L' FROM Azienda", g, sCI, Now)
-        Dim frm = OpenChild(Of frmEditRicerca)(Sub(m) m.OpenRicerca(g))
+        Dim gSheet = NewSheet("CER")
+        fx.Query("UPDATE docScheda SET GUIDRicerca = @p0 WHERE GUID = @p1", g, gSheet)
+        Dim ed = OpenChild(Of frmEditScheda)(Sub(m) m.OpenScheda(gSheet))
+        Dim frm = OpenChild(Of frmEditRicerca)(Sub(m) ed.uDocMain.buClass.PerformClick())
+        Assert.Equal(g, Ui.Run(Function() frm.GUIDDoc))
+        Ui.Run(Sub() ed.Close())
         Assert.Equal("Classificazione " & sCI, Ui.Run(Function() frm.Text))
         Assert.Equal(sCI, Ui.Run(Function() frm.txtCI.Text))
         Assert.Equal("1203", Ui.Run(Function() frm.uInfo.ONU))
@@ -273,7 +300,10 @@ Public Class DataSheetTests
         Ui.Run(Sub() frm.tbrSaveDoc.PerformClick())
         Assert.Equal(sCI & " bis", fx.Query("SELECT CI FROM docRicerca WHERE GUID = @p0", g).Rows(0)(0))
 
-        Ui.Run(Sub() frm.txtUltInformazioni.Text = "nota")
+        Ui.Run(Sub()
+                   frm.T1.SelectedTab = frm.P3
+                   frm.txtUltInformazioni.Text = "nota"
+               End Sub)
         Ui.Answer(DialogResult.Yes)
         Ui.Run(Sub() frm.Close())
         Assert.Equal("nota", fx.Query("SELECT UltInformazioni FROM docRicerca WHERE GUID = @p0", g).Rows(0)(0))
