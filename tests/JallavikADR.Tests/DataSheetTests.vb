@@ -9,6 +9,7 @@ Public Class DataSheetTests
 
     Public Sub New(fx As AppFixture)
         Me.fx = fx
+        Ui.Unused() ' answers an earlier test queued and did not use are dropped
         sDir = Path.Combine(fx.DataFolder, "out-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(sDir)
     End Sub

@@ -10,6 +10,7 @@ Public Class ExemptionAndArchiveTests
 
     Public Sub New(fx As AppFixture)
         Me.fx = fx
+        Ui.Unused() ' answers an earlier test queued and did not use are dropped
     End Sub
 
     ''' <summary>Answers the next modal message box with res and keeps its text.</summary>

@@ -23,6 +23,7 @@ Public Class StartTests
 
     Public Sub New(fx As AppFixture)
         Me.fx = fx
+        Ui.Unused() ' answers an earlier test queued and did not use are dropped
     End Sub
 
 #Region " Helpers "
