@@ -61,14 +61,42 @@ Public Class CompanyAndClassificationTests
                       End Function)
     End Function
 
+    ''' <summary>Answers Mono's file dialog with sFile: typed in its file name box, then its Open/Save button.</summary>
+    Private Shared Sub PickFile(f As Form, sFile As String)
+        f.Controls.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = sFile
+        DirectCast(f.AcceptButton, Button).PerformClick()
+    End Sub
+
+    ''' <summary>A new classification window, opened from File ▸ New ▸ Rifiuto.</summary>
+    Private Function NewClass() As frmClass
+        Dim frmMain = fx.MainWindow()
+        Return Ui.Run(Function()
+                          Dim lstOld = frmMain.MdiChildren.OfType(Of frmClass).ToList()
+                          frmMain.mnuFileNewRifiuto.PerformClick()
+                          Application.DoEvents()
+                          Return frmMain.MdiChildren.OfType(Of frmClass).First(Function(f) Not lstOld.Contains(f))
+                      End Function)
+    End Function
+
+    ''' <summary>Picks the item of combo that starts with sText (a step of the guided classification).</summary>
+    Private Shared Sub Choose(combo As ComboBox, sText As String)
+        combo.SelectedIndex = combo.Items.Cast(Of Object).ToList().FindIndex(Function(o) o.ToString().StartsWith(sText))
+    End Sub
+
+    ''' <summary>Selects the first row of grid (a fresh selection, so SelectionChanged is raised).</summary>
+    Private Shared Sub PickRow(grid As DataGridView, iRow As Integer)
+        grid.CurrentCell = Nothing
+        grid.CurrentCell = grid.Rows(iRow).Cells(0)
+    End Sub
+
+    Private Function Count(sSQL As String, ParamArray args() As Object) As Integer
+        Return CInt(fx.Query(sSQL, args).Rows(0)(0))
+    End Function
+
     Private Function NewCompany(sName As String, sStato As String) As Guid
         Dim g As Guid = Guid.NewGuid
         fx.Query("INSERT INTO Azienda (GUID, RagioneSociale, Tel, Stato) VALUES (@p0, @p1, @p2, @p3)", g, sName, "011 22", sStato)
         Return g
-    End Function
-
-    Private Function EventCount(iCode As Integer) As Integer
-        Return CInt(fx.Query("SELECT COUNT(*) FROM fraEventLog WHERE Codice = @p0", iCode).Rows(0)(0))
     End Function
 
     <Fact>
@@ -89,10 +117,10 @@ Public Class CompanyAndClassificationTests
 
         Dim gGUID As Guid = CType(dt.Rows(0)("GUID"), Guid)
         Assert.True(SelectCompany(frm, gGUID), "select")
-        Dim n11031 As Integer = EventCount(11031)
+        Dim n11031 As Integer = Count("SELECT COUNT(*) FROM fraEventLog WHERE Codice = 11031")
         Ui.Answer(DialogResult.Yes)
         Ui.Run(Sub() frm.tbrDel.PerformClick())
-        Assert.Equal(n11031 + 1, EventCount(11031))
+        Assert.Equal(n11031 + 1, Count("SELECT COUNT(*) FROM fraEventLog WHERE Codice = 11031"))
         Assert.Equal("DEL", fx.Query("SELECT Stato FROM Azienda WHERE GUID = @p0", gGUID).Rows(0)(0))
 
         Ui.Run(Sub() frm.tabFiltro.SelectedTab = frm.pagTrash)
@@ -124,5 +152,173 @@ Public Class CompanyAndClassificationTests
         Assert.Equal(sName & " Tel. 0123 456", r("Trasportatore"))
         Assert.Equal("Ada Neri", r("CapoImpresa"))
         Done()
+    End Sub
+    <Fact>
+    Public Sub LogoLibrary_AddedPictureIsFittedTo393x158_ShownOnTheSamplePage_SavedAndGivenToTheCompany()
+        Dim frm = OpenRubrica()
+        Dim sName As String = "Logo Spa " & Guid.NewGuid.ToString("N").Substring(0, 8)
+        Dim gGUID = NewCompany(sName, "INU")
+        Assert.True(SelectCompany(frm, gGUID))
+        Dim sFile As String = Path.Combine(fx.DataFolder, "logo800x600.png")
+        Using bmp As New Bitmap(800, 600), g As Graphics = Graphics.FromImage(bmp)
+            g.Clear(Color.Red)
+            bmp.Save(sFile, Imaging.ImageFormat.Png)
+        End Using
+        Dim clrPreview As Color
+        Modal(CompanyDialog(Sub(uc) uc.buLogo.PerformClick()))
+        Modal(Sub(f)
+                  Dim frmLogo = DirectCast(f, frmProLogo)
+                  frmLogo.buAddLogo.PerformClick()
+                  Dim bs = frmLogo.grdLogo.BindingSourceInstance
+                  bs.Position = bs.Find("DS", "Logo azienda '" & sName & "'")
+                  Application.DoEvents()
+                  clrPreview = CType(frmLogo.picOggetto.Image, Bitmap).GetPixel(196, 79)
+                  frmLogo.buOk.PerformClick()
+              End Sub)
+        Modal(Sub(f) PickFile(f, sFile))
+        Ui.Run(Sub() frm.tbrEdit.PerformClick())
+        Done()
+        Assert.Equal(Color.Red.ToArgb(), clrPreview.ToArgb())
+        Dim r = fx.Query("SELECT b.GUID, b.Tipo, b.CI, b.Oggetto, b.ImageWD, b.ImageHG FROM fraBLOB b, Azienda a WHERE a.GUIDLogo = b.GUID AND a.GUID = @p0", gGUID).Rows(0)
+        Assert.Equal("LOG", r("Tipo"))
+        Assert.Equal(800, CInt(r("ImageWD")))
+        Assert.Equal(600, CInt(r("ImageHG")))
+        Dim cBlob As New Jallavik.Framework.Core.clBLOBMan
+        Using img = cBlob.ConvertToImage(CType(r("Oggetto"), Byte()))
+            Assert.Equal(New Size(393, 158), img.Size)
+            Assert.Equal(Color.White.ToArgb(), CType(img, Bitmap).GetPixel(5, 5).ToArgb())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub GuidedClassification_EachStepFillsTheSummary_CreateSheetSavesSearchAndSheetAndOpensTheEditor()
+        Dim frm = NewClass()
+        Dim nRic As Integer = Count("SELECT COUNT(*) FROM docRicerca")
+        Dim nSch As Integer = Count("SELECT COUNT(*) FROM docScheda WHERE Stato LIKE 'CE%'")
+        Ui.Run(Sub()
+                   Dim u = frm.uClass, inf = frm.uInfo
+                   u.txtCER.Text = "150110"
+                   Assert.Equal("150110", inf.CER)
+                   Assert.StartsWith("imballaggi contenenti residui", inf.CERDS)
+                   Assert.Equal(inf.NonSpecificato, inf.StatoFisico)
+                   Choose(u.comStatoFisicoCER, "Solido")
+                   Assert.Equal("Solido", inf.StatoFisico)
+                   Assert.Equal(inf.NonSpecificato, inf.CP)
+                   Choose(u.comCara, "HP3 ")
+                   Assert.Equal("HP3", inf.CP)
+                   Assert.Equal(inf.NonSpecificato, inf.ONU)
+                   Assert.False(frm.buDocRifiuto.Enabled)
+                   PickRow(u.grdClasse, 0)
+                   Assert.Equal("1325", inf.ONU)
+                   Assert.Equal("4.1", inf.Classe)
+                   Assert.Equal(inf.NonSpecificato, inf.Kemler)
+                   PickRow(u.grdONU, 0)
+                   Assert.Equal("SOLIDO ORGANICO INFIAMMABILE, N.A.S.", inf.ONUDS)
+                   Assert.Equal("40", inf.Kemler)
+                   Assert.Equal("II", inf.GI)
+                   Assert.Equal("F1", inf.CodiceClassificazione)
+                   Assert.Equal("(E)", inf.CodiceRestrizioneGalleria)
+                   Assert.True(frm.buDocRifiuto.Enabled)
+                   frm.buDocRifiuto.PerformClick()
+               End Sub)
+        Dim ric = fx.Query("SELECT GUID, Stato, IDCER, IDONU, StatoFisico, CaraPericolo FROM docRicerca WHERE CI = @p0", "Ricerca " & (nRic + 1)).Rows(0)
+        Assert.Equal("CLA", ric("Stato"))
+        Assert.Equal(7, CInt(ric("IDCER")))
+        Assert.Equal(9, CInt(ric("IDONU")))
+        Assert.Equal("Solido", ric("StatoFisico"))
+        Assert.Equal("HP3", ric("CaraPericolo"))
+        Dim sch = fx.Query("SELECT GUID, CI, CER, ONU, Kemler, Etichetta1, GUIDP_Azienda FROM docScheda WHERE GUIDRicerca = @p0", ric("GUID")).Rows(0)
+        Assert.Equal("Rif. " & (nSch + 1), sch("CI"))
+        Assert.Equal("150110", sch("CER"))
+        Assert.Equal("1325", sch("ONU"))
+        Assert.Equal("4.1", sch("Etichetta1"))
+        Assert.Equal(fx.Query("SELECT TOP 1 GUID FROM Azienda").Rows(0)(0), sch("GUIDP_Azienda"))
+        Assert.True(Ui.Run(Function() frm.IsDisposed), "wizard closed")
+        Assert.True(Ui.Run(Function() fx.MainWindow().MdiChildren.OfType(Of frmEditScheda).Any(Function(f) f.GUIDDoc.Equals(sch("GUID")))), "editor")
+    End Sub
+
+    <Fact>
+    Public Sub GuidedHazards_OnlyThoseTheCERHoldsForTheState_SludgeJoinsSolidAndLiquid()
+        Dim frm = NewClass()
+        Ui.Run(Sub()
+                   Dim u = frm.uClass
+                   u.txtCER.Text = "060101"
+                   Choose(u.comStatoFisicoCER, "Liquido")
+                   Assert.Equal({"HP8 - Corrosivo"}, u.comCara.Items.Cast(Of String).ToArray())
+                   Choose(u.comStatoFisicoCER, "Solido")
+                   Assert.Equal(0, u.comCara.Items.Count)
+                   Assert.False(u.comCara.Enabled)
+                   Assert.False(u.lisCara.Enabled)
+                   u.txtCER.Text = "150110"
+                   Choose(u.comStatoFisicoCER, "Fangoso")
+                   Assert.Equal({"HP3", "HP14"}, u.comCara.Items.Cast(Of String).Select(Function(s) s.Split(" "c)(0)).ToArray())
+                   Choose(u.comCara, "HP3 ")
+                   Assert.Equal({"1325", "1993"}, u.grdClasse.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(1).Value)).ToArray())
+                   u.lisCara.SetItemChecked(u.lisCara.Items.Cast(Of String).ToList().FindIndex(Function(s) s.StartsWith("HP14 ")), True)
+                   Assert.Equal("HP14&", frm.uInfo.CPSec)
+                   Assert.Equal("HP3", frm.uInfo.CP)
+                   frm.Close()
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AdvancedClassification_FilterCERAndPickUN_BannedUNShowsTheBannerAndBlocksTheSheet()
+        Dim frm = NewClass()
+        Dim nSch As Integer = Count("SELECT COUNT(*) FROM docScheda WHERE Stato LIKE 'CE%'")
+        Ui.Run(Sub()
+                   frm.buClassAVA.PerformClick()
+                   Dim ava = frm.conMain.Panel1.Controls.OfType(Of Jallavik.ADR.UI.ucClassAva).Single()
+                   Assert.True(ava.Visible)
+                   Assert.False(frm.uClass.Visible)
+                   ava.grdCER.txtCI.Text = "1601"
+                   ava.grdCER.buFind.PerformClick()
+                   Assert.Equal(1, ava.grdCER.RowCount)
+                   PickRow(ava.grdCER.grdList, 0)
+                   Assert.Equal("160601", frm.uInfo.CER)
+                   Choose(ava.comStatoFisicoCER, "Solido")
+                   Choose(ava.comCara, "HP8 ")
+                   ava.grdONU.txtCI.Text = "1798"
+                   ava.grdONU.buFind.PerformClick()
+                   PickRow(ava.grdONU.grdList, 0)
+                   Assert.Equal("2", frm.uInfo.Divieto)
+                   Assert.Contains("Bridge.Face02", frm.uInfo.Text)
+                   Assert.Contains("Per questa materia non è consentito il trasporto.", frm.uInfo.Text)
+                   Assert.False(frm.buDocRifiuto.Enabled)
+                   ava.grdONU.txtCI.Text = "2794"
+                   ava.grdONU.buFind.PerformClick()
+                   PickRow(ava.grdONU.grdList, 0)
+                   Assert.DoesNotContain("Bridge.Face02", frm.uInfo.Text)
+                   Assert.Equal("2794", frm.uInfo.ONU)
+                   Assert.True(frm.buDocRifiuto.Enabled)
+                   frm.buDocRifiuto.PerformClick()
+               End Sub)
+        Dim sch = fx.Query("SELECT s.IDCER, s.IDONU, s.StatoFisico, s.CaraPericolo, r.Stato FROM docScheda s, docRicerca r WHERE s.GUIDRicerca = r.GUID AND s.CI = @p0", "Rif. " & (nSch + 1)).Rows(0)
+        Assert.Equal(9, CInt(sch("IDCER")))
+        Assert.Equal(6, CInt(sch("IDONU")))
+        Assert.Equal("Solido", sch("StatoFisico"))
+        Assert.Equal("HP8", sch("CaraPericolo"))
+        Assert.Equal("CLA", sch("Stato"))
+    End Sub
+
+    <Fact>
+    Public Sub SummaryLinks_ClickingAHazardShowsItsDescriptionInTheTooltip()
+        Dim frm = NewClass()
+        Dim sTip As String = Ui.Run(Function()
+                                        frm.uClass.txtCER.Text = "150110"
+                                        Choose(frm.uClass.comStatoFisicoCER, "Solido")
+                                        Choose(frm.uClass.comCara, "HP3 ")
+                                        Dim pan As Jallavik.Framework.UI.Html.HtmlPanel = frm.uInfo
+                                        Dim fl = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+                                        Dim miHref = GetType(Jallavik.Framework.UI.Html.HtmlPanel).GetMethod("priHrefAt", fl)
+                                        Dim pt = (From y In Enumerable.Range(0, pan.Height \ 2) From x In Enumerable.Range(0, pan.Width \ 2)
+                                                  Let p = New Point(x * 2, y * 2)
+                                                  Where CStr(miHref.Invoke(pan, {p}))?.Contains("adrPericolo") Select p).First()
+                                        GetType(Control).GetMethod("OnMouseClick", fl).Invoke(pan, {New MouseEventArgs(MouseButtons.Left, 1, pt.X, pt.Y, 0)})
+                                        Dim tip = GetType(Jallavik.ADR.UI.ucClassRiepilogoHtml).GetField("tTip", fl).GetValue(pan)
+                                        Return CStr(tip.GetType().GetField("sHtml", fl).GetValue(tip))
+                                    End Function)
+        Assert.Contains("Informazione", sTip)
+        Assert.Contains("Infiammabile", sTip)
+        Ui.Run(Sub() frm.Close())
     End Sub
 End Class
