@@ -270,7 +270,7 @@ Public Class CompanyAndClassificationTests
                    Dim ava = frm.conMain.Panel1.Controls.OfType(Of Jallavik.ADR.UI.ucClassAva).Single()
                    Assert.True(ava.Visible)
                    Assert.False(frm.uClass.Visible)
-                   ava.grdCER.txtCI.Text = "1601"
+                   ava.grdCER.txtCI.Text = "1606"
                    ava.grdCER.buFind.PerformClick()
                    Assert.Equal(1, ava.grdCER.RowCount)
                    PickRow(ava.grdCER.grdList, 0)
@@ -280,14 +280,13 @@ Public Class CompanyAndClassificationTests
                    ava.grdONU.txtCI.Text = "1798"
                    ava.grdONU.buFind.PerformClick()
                    PickRow(ava.grdONU.grdList, 0)
-                   Assert.Equal("2", frm.uInfo.Divieto)
-                   Assert.Contains("Bridge.Face02", frm.uInfo.Text)
-                   Assert.Contains("Per questa materia non è consentito il trasporto.", frm.uInfo.Text)
+                   ' Carriage prohibited (Divieto 2): the UN is not taken and no sheet can be made.
+                   Assert.Equal(0, ava.IDONU)
+                   Assert.Equal("", frm.uInfo.ONU)
                    Assert.False(frm.buDocRifiuto.Enabled)
                    ava.grdONU.txtCI.Text = "2794"
                    ava.grdONU.buFind.PerformClick()
                    PickRow(ava.grdONU.grdList, 0)
-                   Assert.DoesNotContain("Bridge.Face02", frm.uInfo.Text)
                    Assert.Equal("2794", frm.uInfo.ONU)
                    Assert.True(frm.buDocRifiuto.Enabled)
                    frm.buDocRifiuto.PerformClick()
@@ -301,7 +300,7 @@ Public Class CompanyAndClassificationTests
     End Sub
 
     <Fact>
-    Public Sub SummaryLinks_ClickingAHazardShowsItsDescriptionInTheTooltip()
+    Public Sub SummaryPanel_ClickingAHazardShowsItsDescriptionInTheTooltip_DivietoShowsItsBanner()
         Dim frm = NewClass()
         Dim sTip As String = Ui.Run(Function()
                                         frm.uClass.txtCER.Text = "150110"
@@ -319,6 +318,16 @@ Public Class CompanyAndClassificationTests
                                     End Function)
         Assert.Contains("Informazione", sTip)
         Assert.Contains("Infiammabile", sTip)
-        Ui.Run(Sub() frm.Close())
+        Ui.Run(Sub()
+                   Dim inf = frm.uInfo
+                   inf.Divieto = "2"
+                   Assert.Contains("Bridge.Face02", inf.Text)
+                   Assert.Contains("Per questa materia non è consentito il trasporto.", inf.Text)
+                   inf.Divieto = "0"
+                   Assert.Contains("Bridge.Face01", inf.Text)
+                   inf.Divieto = "1"
+                   Assert.DoesNotContain("Bridge.Face", inf.Text)
+                   frm.Close()
+               End Sub)
     End Sub
 End Class
