@@ -232,7 +232,7 @@ Public Class CompanyAndClassificationTests
         Assert.Equal("150110", sch("CER"))
         Assert.Equal("1325", sch("ONU"))
         Assert.Equal("4.1", sch("Etichetta1"))
-        Assert.Equal(fx.Query("SELECT TOP 1 GUID FROM Azienda").Rows(0)(0), sch("GUIDP_Azienda"))
+        Assert.Equal(Jallavik.ADR.My.MySettings.Default.AziendaCorrenteGUID, sch("GUIDP_Azienda"))
         Assert.True(Ui.Run(Function() frm.IsDisposed), "wizard closed")
         Assert.True(Ui.Run(Function() fx.MainWindow().MdiChildren.OfType(Of frmEditScheda).Any(Function(f) f.GUIDDoc.Equals(sch("GUID")))), "editor")
     End Sub

@@ -63,12 +63,15 @@ Namespace Jallavik.Framework.Data
             AddHandler oBinding.Parse, AddressOf priBinding_Parse
         End Sub
 
-        ' Parse runs when the control hands its value to the row, before the row takes it.
+        ' Parse runs when the control hands its value to the row, before the row takes it. The row is put in edit
+        ' first, as .NET does: Mono writes straight into it, so a sorted view moved it at once and the next field
+        ' went to another row.
         Private Sub priBinding_Parse(sender As Object, e As ConvertEventArgs)
-            If ctlOwner.Tag IsNot Nothing AndAlso ctlOwner.Tag.ToString() = "!" Then Return
             Dim oBinding As Binding = DirectCast(sender, Binding)
             Dim drv As DataRowView = TryCast(oBinding.BindingManagerBase?.Current, DataRowView)
             If drv Is Nothing Then Return
+            drv.BeginEdit()
+            If ctlOwner.Tag IsNot Nothing AndAlso ctlOwner.Tag.ToString() = "!" Then Return
             Dim sField As String = oBinding.BindingMemberInfo.BindingField
             Dim oOld As Object = drv(sField)
             If priText(oOld) <> priText(e.Value) Then
