@@ -154,7 +154,7 @@ Public Class CompanyAndClassificationTests
         Done()
     End Sub
     <Fact>
-    Public Sub LogoLibrary_AddedPictureIsFittedTo393x158_ShownOnTheSamplePage_SavedAndGivenToTheCompany()
+    Public Sub LogoLibrary_DefaultLogoCannotBeDeleted_AddedPictureIsFittedTo393x158_ShownOnTheSamplePage_SavedAndGivenToTheCompany()
         Dim frm = OpenRubrica()
         Dim sName As String = "Logo Spa " & Guid.NewGuid.ToString("N").Substring(0, 8)
         Dim gGUID = NewCompany(sName, "INU")
@@ -164,12 +164,15 @@ Public Class CompanyAndClassificationTests
             g.Clear(Color.Red)
             bmp.Save(sFile, Imaging.ImageFormat.Png)
         End Using
-        Dim clrPreview As Color
+        Dim clrPreview As Color, boDelDefault As Boolean = True
         Modal(CompanyDialog(Sub(uc) uc.buLogo.PerformClick()))
         Modal(Sub(f)
                   Dim frmLogo = DirectCast(f, frmProLogo)
-                  frmLogo.buAddLogo.PerformClick()
                   Dim bs = frmLogo.grdLogo.BindingSourceInstance
+                  bs.Position = bs.Find("GUID", New Guid("00000000-0000-0000-0000-000000000009"))
+                  Application.DoEvents()
+                  boDelDefault = frmLogo.buDelLogo.Enabled
+                  frmLogo.buAddLogo.PerformClick()
                   bs.Position = bs.Find("DS", "Logo azienda '" & sName & "'")
                   Application.DoEvents()
                   clrPreview = CType(frmLogo.picOggetto.Image, Bitmap).GetPixel(196, 79)
@@ -178,6 +181,7 @@ Public Class CompanyAndClassificationTests
         Modal(Sub(f) PickFile(f, sFile))
         Ui.Run(Sub() frm.tbrEdit.PerformClick())
         Done()
+        Assert.False(boDelDefault)
         Assert.Equal(Color.Red.ToArgb(), clrPreview.ToArgb())
         Dim r = fx.Query("SELECT b.GUID, b.Tipo, b.CI, b.Oggetto, b.ImageWD, b.ImageHG FROM fraBLOB b, Azienda a WHERE a.GUIDLogo = b.GUID AND a.GUID = @p0", gGUID).Rows(0)
         Assert.Equal("LOG", r("Tipo"))
@@ -329,5 +333,74 @@ Public Class CompanyAndClassificationTests
                    Assert.DoesNotContain("Bridge.Face", inf.Text)
                    frm.Close()
                End Sub)
+    End Sub
+    <Fact>
+    Public Sub AddressBook_RestoreBringsABinnedCompanyBack_DeleteAnsweredNoKeepsIt()
+        Dim frm = OpenRubrica()
+        Dim gGUID = NewCompany("Zeta " & Guid.NewGuid.ToString("N").Substring(0, 8), "DEL")
+        Ui.Run(Sub()
+                   frm.Aggiorna(True)
+                   frm.tabFiltro.SelectedTab = frm.pagTrash
+                   frm.bsAziende.Position = frm.bsAziende.Find("GUID", gGUID)
+                   frm.tbrRestore.PerformClick()
+               End Sub)
+        Assert.Equal("INU", fx.Query("SELECT Stato FROM Azienda WHERE GUID = @p0", gGUID).Rows(0)(0))
+        Assert.True(SelectCompany(frm, gGUID))
+        Ui.Answer(DialogResult.No)
+        Ui.Run(Sub() frm.tbrDel.PerformClick())
+        Assert.Equal("INU", fx.Query("SELECT Stato FROM Azienda WHERE GUID = @p0", gGUID).Rows(0)(0))
+        Done()
+    End Sub
+
+    <Fact>
+    Public Sub AddressBook_PreviewShowsTheChosenReport_PdfExportWritesTheFile()
+        Dim frm = OpenRubrica()
+        Dim sFile As String = Path.Combine(fx.DataFolder, "rubrica.pdf")
+        Dim sDefault As String = Nothing, iPages As Integer
+        Modal(Sub(f) f.AcceptButton.PerformClick())
+        Modal(Sub(f)
+                  iPages = f.Controls.OfType(Of Jallavik.Framework.UI.Reports.ucPageViewer).Single().Document.Paginate(Jallavik.Framework.UI.Reports.clReportDocument.A4Layout)
+                  f.Close()
+              End Sub)
+        Ui.Run(Sub() frm.tbrPreview.PerformClick())
+        Done()
+        Assert.True(iPages > 0)
+        Modal(Sub(f) f.AcceptButton.PerformClick())
+        Modal(Sub(f)
+                  sDefault = f.Controls.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text
+                  PickFile(f, sFile)
+              End Sub)
+        Ui.Run(Sub() frm.tbrPDF.PerformClick())
+        Done()
+        Assert.StartsWith("Rubrica_", sDefault)
+        Assert.Equal("%PDF", Text.Encoding.ASCII.GetString(File.ReadAllBytes(sFile), 0, 4))
+    End Sub
+
+    <Fact>
+    Public Sub CompanyDetails_OkNeedsAName_ClosingWithChangesAsks_CancelStays_NoDiscards()
+        Dim frm = OpenRubrica()
+        Dim sName As String = "Eta " & Guid.NewGuid.ToString("N").Substring(0, 8)
+        Dim gGUID = NewCompany(sName, "INU")
+        Assert.True(SelectCompany(frm, gGUID))
+        Dim boOkBlank As Boolean, boOkNamed As Boolean, boStayed As Boolean
+        Modal(Sub(f)
+                  Dim uc = DirectCast(f.Controls.Find("uAzienda", True)(0), Jallavik.ADR.UI.ucDatiAzienda)
+                  Dim buOk = DirectCast(f, frmProAzienda).buOk
+                  uc.txtRagioneSociale.Text = "  "
+                  boOkBlank = buOk.Enabled
+                  uc.txtRagioneSociale.Text = sName & " bis"
+                  boOkNamed = buOk.Enabled
+                  f.Close()
+                  boStayed = f.Visible
+                  f.Close()
+              End Sub)
+        Ui.Answer(DialogResult.Cancel)
+        Ui.Answer(DialogResult.No)
+        Ui.Run(Sub() frm.tbrEdit.PerformClick())
+        Done()
+        Assert.False(boOkBlank)
+        Assert.True(boOkNamed)
+        Assert.True(boStayed)
+        Assert.Equal(sName, fx.Query("SELECT RagioneSociale FROM Azienda WHERE GUID = @p0", gGUID).Rows(0)(0))
     End Sub
 End Class
