@@ -45,8 +45,7 @@ Public Class CompanyAndClassificationTests
     ''' <summary>A handler for the company dialog: runs fill on its data control, then presses OK.</summary>
     Private Shared Function CompanyDialog(fill As Action(Of Jallavik.ADR.UI.ucDatiAzienda)) As Action(Of Form)
         Return Sub(f)
-                   Dim u = DirectCast(f.Controls.Find("uAzienda", True)(0), Jallavik.ADR.UI.ucDatiAzienda)
-                   fill(u)
+                   fill(DirectCast(f.Controls.Find("uAzienda", True)(0), Jallavik.ADR.UI.ucDatiAzienda))
                    DirectCast(f, frmProAzienda).buOk.PerformClick()
                End Sub
     End Function
@@ -83,7 +82,7 @@ Public Class CompanyAndClassificationTests
         combo.SelectedIndex = combo.Items.Cast(Of Object).ToList().FindIndex(Function(o) o.ToString().StartsWith(sText))
     End Sub
 
-    ''' <summary>Selects the first row of grid (a fresh selection, so SelectionChanged is raised).</summary>
+    ''' <summary>Selects row iRow of grid afresh, so SelectionChanged is raised.</summary>
     Private Shared Sub PickRow(grid As DataGridView, iRow As Integer)
         grid.CurrentCell = Nothing
         grid.CurrentCell = grid.Rows(iRow).Cells(0)
@@ -104,9 +103,9 @@ Public Class CompanyAndClassificationTests
         Dim frm = OpenRubrica()
         Dim sName As String = "Qbeta " & Guid.NewGuid.ToString("N").Substring(0, 8)
         Modal(CompanyDialog(Sub(uc)
-                                       uc.txtRagioneSociale.Text = sName
-                                       uc.txtCitta.Text = "Torino"
-                                   End Sub))
+                                uc.txtRagioneSociale.Text = sName
+                                uc.txtCitta.Text = "Torino"
+                            End Sub))
         Ui.Run(Sub() frm.tbrNew.PerformClick())
         Done()
         Dim dt = fx.Query("SELECT GUID, Citta, Stato FROM Azienda WHERE RagioneSociale = @p0", sName)
@@ -141,10 +140,10 @@ Public Class CompanyAndClassificationTests
         Dim gGUID = NewCompany(sName, "INU")
         Assert.True(SelectCompany(frm, gGUID), "select")
         Modal(CompanyDialog(Sub(uc)
-                                       uc.txtTel.Text = "0123 456"
-                                       uc.buDefault.PerformClick()
-                                       uc.txtCapo.Text = "Ada Neri"
-                                   End Sub))
+                                uc.txtTel.Text = "0123 456"
+                                uc.buDefault.PerformClick()
+                                uc.txtCapo.Text = "Ada Neri"
+                            End Sub))
         Ui.Run(Sub() frm.tbrEdit.PerformClick())
         Done()
         Dim r = fx.Query("SELECT Tel, Trasportatore, CapoImpresa FROM Azienda WHERE GUID = @p0", gGUID).Rows(0)
