@@ -99,7 +99,7 @@ Public Class CompanyAndClassificationTests
         Return g
     End Function
 
-    <Fact(Skip:="Since the branches were joined Mono refuses the address book as MDI child (passes on its own branch): open")>
+    <Fact>
     Public Sub AddressBook_NewCompanyGetsItsLetterTab_DeleteMovesItToTheBin_DeleteInTheBinRemovesIt()
         Dim frm = OpenRubrica()
         Dim sName As String = "Qbeta " & Guid.NewGuid.ToString("N").Substring(0, 8)
@@ -134,7 +134,7 @@ Public Class CompanyAndClassificationTests
         Done()
     End Sub
 
-    <Fact(Skip:="Since the branches were joined Mono refuses the address book as MDI child (passes on its own branch): open")>
+    <Fact>
     Public Sub CompanyDetails_DefaultCarrierIsNameAndTel_SavedToAzienda()
         Dim frm = OpenRubrica()
         Dim sName As String = "Alfa Srl " & Guid.NewGuid.ToString("N").Substring(0, 8)
@@ -153,7 +153,7 @@ Public Class CompanyAndClassificationTests
         Assert.Equal("Ada Neri", r("CapoImpresa"))
         Done()
     End Sub
-    <Fact(Skip:="Since the branches were joined Mono refuses the address book as MDI child (passes on its own branch): open")>
+    <Fact>
     Public Sub LogoLibrary_DefaultLogoCannotBeDeleted_AddedPictureIsFittedTo393x158_ShownOnTheSamplePage_SavedAndGivenToTheCompany()
         Dim frm = OpenRubrica()
         Dim sName As String = "Logo Spa " & Guid.NewGuid.ToString("N").Substring(0, 8)
@@ -334,7 +334,7 @@ Public Class CompanyAndClassificationTests
                    frm.Close()
                End Sub)
     End Sub
-    <Fact(Skip:="Since the branches were joined Mono refuses the address book as MDI child (passes on its own branch): open")>
+    <Fact>
     Public Sub AddressBook_RestoreBringsABinnedCompanyBack_DeleteAnsweredNoKeepsIt()
         Dim frm = OpenRubrica()
         Dim gGUID = NewCompany("Zeta " & Guid.NewGuid.ToString("N").Substring(0, 8), "DEL")
@@ -352,7 +352,7 @@ Public Class CompanyAndClassificationTests
         Done()
     End Sub
 
-    <Fact(Skip:="Since the branches were joined Mono refuses the address book as MDI child (passes on its own branch): open")>
+    <Fact>
     Public Sub AddressBook_PreviewShowsTheChosenReport_PdfExportWritesTheFile()
         Dim frm = OpenRubrica()
         Dim sFile As String = Path.Combine(fx.DataFolder, "rubrica.pdf")
@@ -376,7 +376,7 @@ Public Class CompanyAndClassificationTests
         Assert.Equal("%PDF", Text.Encoding.ASCII.GetString(File.ReadAllBytes(sFile), 0, 4))
     End Sub
 
-    <Fact(Skip:="Since the branches were joined Mono refuses the address book as MDI child (passes on its own branch): open")>
+    <Fact>
     Public Sub CompanyDetails_OkNeedsAName_ClosingWithChangesAsks_CancelStays_NoDiscards()
         Dim frm = OpenRubrica()
         Dim sName As String = "Eta " & Guid.NewGuid.ToString("N").Substring(0, 8)

@@ -458,7 +458,7 @@ Public Class MainWindowTests
         Assert.True(Ui.Run(Function() frm.buBuy.Available))
     End Sub
 
-    <Fact(Skip:="Since the branches were joined the unreadable feed shows no message under Mono (passes on its own branch): open")>
+    <Fact>
     Public Sub NewsViewer_ListsALocalFeed_AndStaysUsableWhenItCannotBeRead()
         Dim frm As mdiMain = fx.MainWindow()
         Dim sFeed As String = Path.Combine(fx.DataFolder, "feed-" & sId & ".xml")

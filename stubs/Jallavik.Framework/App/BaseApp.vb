@@ -124,13 +124,17 @@ Namespace Jallavik.Framework.App
 
         ''' <summary>
         ''' Mono turns a cell value into an image only through the column's ValueType (.NET also from the value's own
-        ''' type), so bytes in an image column with no ValueType threw while painting: such columns hold bytes.
+        ''' type), so bytes in an image column with no ValueType threw while painting: they are turned into the image here.
         ''' </summary>
         Private Shared Sub priImageColumnsFromBytes(grd As DataGridView)
             If grd Is Nothing OrElse Type.GetType("Mono.Runtime") Is Nothing Then Exit Sub
-            For Each col As DataGridViewImageColumn In grd.Columns.OfType(Of DataGridViewImageColumn)()
-                If col.ValueType Is Nothing Then col.ValueType = GetType(Byte())
-            Next
+            AddHandler grd.CellFormatting, Sub(sender As Object, e As DataGridViewCellFormattingEventArgs)
+                                               If Not TypeOf e.Value Is Byte() OrElse Not TypeOf grd.Columns(e.ColumnIndex) Is DataGridViewImageColumn Then Exit Sub
+                                               Using ms As New IO.MemoryStream(DirectCast(e.Value, Byte()))
+                                                   e.Value = New Bitmap(Image.FromStream(ms))
+                                               End Using
+                                               e.FormattingApplied = True
+                                           End Sub
         End Sub
 
         ''' <summary>Hands a web address, file or folder to the desktop (xdg-open where there is no shell).</summary>
