@@ -100,6 +100,7 @@ Partial Class ucgrdDOC
         resources.ApplyResources(Me.colCI, "colCI")
         Me.colCI.Name = "colCI"
         Me.colCI.ReadOnly = True
+        Me.colCI.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.Programmatic
         '
         'coldtDoc
         '
@@ -108,6 +109,7 @@ Partial Class ucgrdDOC
         resources.ApplyResources(Me.coldtDoc, "coldtDoc")
         Me.coldtDoc.Name = "coldtDoc"
         Me.coldtDoc.ReadOnly = True
+        Me.coldtDoc.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.Programmatic
         '
         'colRagioneSociale
         '

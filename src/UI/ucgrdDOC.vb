@@ -278,9 +278,10 @@ Public Class ucgrdDOC
 						Exit For
 					End If
 					If Not String.IsNullOrEmpty(FilterDate) Then
-						' Documents without dtDoc are matched on their creation date instead.
-						Dim sDate As String = "'" & CDate(FilterDate).ToString("yyyy-MM-ddTHH:mm:ss", Globalization.CultureInfo.InvariantCulture) & "'"
-						sTMP = "  dtDoc = " & sDate & " OR (  dtDoc is null AND  dtCreazione = " & sDate & " ) "
+						' Documents without dtDoc are matched on their creation date instead; any time of that day matches.
+						Dim sDay As String = "'" & CDate(FilterDate).Date.ToString("yyyy-MM-ddTHH:mm:ss", Globalization.CultureInfo.InvariantCulture) & "'"
+						Dim sNextDay As String = "'" & CDate(FilterDate).Date.AddDays(1).ToString("yyyy-MM-ddTHH:mm:ss", Globalization.CultureInfo.InvariantCulture) & "'"
+						sTMP = "  dtDoc >= " & sDay & " AND dtDoc < " & sNextDay & " OR (  dtDoc is null AND  dtCreazione >= " & sDay & " AND dtCreazione < " & sNextDay & " ) "
 						Exit For
 					End If
 					sTMP = " ONUDS LIKE '%" & priSqlText(FilterText) & "%' "
@@ -393,11 +394,11 @@ Public Class ucgrdDOC
 			sFilterCER = String.Empty
 			sFilterDate = String.Empty
 			sFilterCI = String.Empty
-			' The checks run in this order: "rif. " prefix (case-insensitive), then a date, then
+			' The checks run in this order: "rif. " prefix or the current language's one (case-insensitive), then a date, then
 			' digits. IsDate follows the current culture. Text matching none of them, or 7+
 			' digits, or a number like "1.5", leaves every specific filter empty and falls back to
 			' a description search.
-			If sFilterText.ToLower() Like "rif. *" Then
+			If sFilterText.ToLower() Like "rif. *" OrElse sFilterText.ToLower() Like BaseApp.GetString("Rif.").ToLower() & " *" Then
 				sFilterCI = sFilterText
 				Exit Property
 			End If

@@ -539,7 +539,8 @@ Public Class MainWindowTests
         Dim frm As mdiMain = CleanMainWindow()
         Dim gAz As Guid = NewCompany()
         Dim sAz As String = "Ditta " & sId
-        NewSheet("CER", "rif. T1", gAz, "150110", dtDoc:=#3/4/2020#)
+        NewSheet("CER", "rif. T1", gAz, "150110", dtDoc:=#3/4/2020 10:30:00 AM#)
+        NewSheet("CER", "Ref. T2", gAz)
         NewSheet("ONU", "Benzina", gAz, sONU:="1203", sONUDS:="BENZINA")
         NewSheet("CEX", "Cestinato", gAz, "150110")
         NewSheet("ON$", "Bozza", gAz, sONU:="1203")
@@ -553,8 +554,8 @@ Public Class MainWindowTests
                         Ui.Run(Sub() frm.ManageDocuments(enMode, sText, gAz, sAz))
                         Assert.Equal(("Archivio - " & sTitle, iRows), Ui.Run(Function() (frmArc.Text, frmArc.grdDoc.grdList.RowCount)))
                     End Sub
-        check(enFilterMode.Tutti, "", "Tutti i documenti dell'azienda " & sAz, 4)
-        check(enFilterMode.cnDocumento, "", "Tutti i documenti dell'azienda " & sAz, 2)
+        check(enFilterMode.Tutti, "", "Tutti i documenti dell'azienda " & sAz, 5)
+        check(enFilterMode.cnDocumento, "", "Tutti i documenti dell'azienda " & sAz, 3)
         check(enFilterMode.cnCalcolo, "", "Calcoli esenzione dell'azienda " & sAz, 2)
         check(enFilterMode.cnClassificazione, "", "Classificazioni rifiuto dell'azienda " & sAz, 1)
         check(enFilterMode.cnDeleted, "", "Cestino dell'azienda " & sAz, 1)
@@ -566,6 +567,14 @@ Public Class MainWindowTests
         check(enFilterMode.Tutti, "rif. t", "Tutti i documenti dell'azienda " & sAz & " il cui riferimento comincia con rif. t", 1)
         check(enFilterMode.Tutti, "benz", "Tutti i documenti dell'azienda " & sAz & " che contengono il testo benz", 1)
         check(enFilterMode.Tutti, "2020-03-04", "Tutti i documenti dell'azienda " & sAz & " in data 2020-03-04", 1)
+        ' In English the sheets are named "Ref. n": that prefix is a reference too.
+        Try
+            Ui.Run(Sub() BaseApp.Localisation = "en")
+            Ui.Run(Sub() frm.ManageDocuments(enFilterMode.Tutti, "ref. t", gAz, sAz))
+            Assert.Equal(("Archive - All documents of company " & sAz & " whose reference starts with ref. t", 1), Ui.Run(Function() (frmArc.Text, frmArc.grdDoc.grdList.RowCount)))
+        Finally
+            Ui.Run(Sub() BaseApp.Localisation = "it")
+        End Try
     End Sub
 
     <Fact>
