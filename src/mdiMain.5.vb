@@ -183,7 +183,7 @@ Partial Public Class mdiMain
                         ' A "ShowForm" node carries in its Tag the form to bring forward.
                         If (Not e.Node.Tag Is Nothing) AndAlso (TypeOf e.Node.Tag Is Form) Then
                             Dim f As Form = CType(e.Node.Tag, Form)
-                            f.Focus()
+                            f.Activate()
                         End If
                     Case Else
                         ' Any other name starting with "http" is opened as a link. Everything else

@@ -323,6 +323,8 @@ Public Class ucCassNavibar
                 ' ParentForm must already be set when Init runs outside design mode, or this line
                 ' throws. Call Init only after the control has been placed on the MDI parent form.
                 AddHandler Me.ParentForm.MdiChildActivate, AddressOf ParentForm_MdiChildActivate
+                ' Mono raises no MdiChildActivate when a child closes: the list is also pruned when a child leaves the MDI area.
+                AddHandler Me.ParentForm.Controls.OfType(Of MdiClient).Single().ControlRemoved, AddressOf ParentForm_MdiChildActivate
             End If
 
             ' The designer makes barHelp the active band; here it is hidden and barDB becomes

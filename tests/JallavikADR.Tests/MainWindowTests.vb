@@ -209,6 +209,13 @@ Public Class MainWindowTests
         Ui.Run(Sub() frm.mnuArchivioMostra.PerformClick())
         Assert.Equal(bPanel, Ui.Run(Function() frm.panArchivio.Visible))
         Assert.Equal(bPanel, Ui.Run(Function() frm.mnuFileOpenArchivio.Checked))
+
+        ' Collapsing the navigation bar narrows the panel and locks the splitter; expanding gives both back.
+        Dim iWidth As Integer = Ui.Run(Function() frm.panArchivio.Width)
+        Ui.Run(Sub() frm.Navibar.Collapsed = True)
+        Assert.Equal((32, False), Ui.Run(Function() (frm.panArchivio.Width, frm.spiMain.Enabled)))
+        Ui.Run(Sub() frm.Navibar.Collapsed = False)
+        Assert.Equal((iWidth, True), Ui.Run(Function() (frm.panArchivio.Width, frm.spiMain.Enabled)))
     End Sub
 
     <Fact>
