@@ -611,6 +611,10 @@ Partial Public Class mdiMain
                 End If
                 timUpd.Enabled = False
                 manEditMenu.Dispose()
+                ' Mono does not close owned windows (the home window) with their owner.
+                For Each f As Form In Me.OwnedForms
+                    f.Close()
+                Next
             End If
         Catch Ex As Exception
             ' Errors here are logged and swallowed, so closing is not blocked.

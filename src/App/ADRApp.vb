@@ -183,6 +183,7 @@ Public Class ADRApp
                 RunAgain = False
                 frm = New mdiMain
                 frm.WindowState = FormWindowState.Maximized
+                frm.AziendaLavoro(My.Settings.AziendaCorrenteGUID, My.Settings.AziendaCorrenteCI)
                 ' The new form must replace the old one here so thread-safe calls and messages
                 ' target the live window.
                 clThreadSafeCalls.MainForm = frm

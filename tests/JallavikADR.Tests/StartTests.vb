@@ -327,16 +327,20 @@ Public Class StartTests
 
     <Fact>
     Public Sub LanguageEnglish_IsStoredAsks110_AndTheRestartBuildsAnEnglishMainWindow()
+        Dim co = NewCompany("Lingua")
         WithOwnApp(Sub(app)
                        Try
                            Dim skip = MainWindows()
                            Dim i110 = EventCount(110)
                            RunAsProgram(Sub()
                                             StartSteps(app)
+                                            app.Login()
                                             app.WindowsFormApplicationLoop()
                                         End Sub,
                                         Sub()
+                                            Answer(ChooseCompany(co.Name))
                                             Dim frmIt = WaitMainWindow(skip)
+                                            Dim frmHomeIt = WaitForm(Function(f) TypeOf f Is frmHome AndAlso f.Owner Is frmIt)
                                             Assert.Equal("&Esci", OnLoop(frmIt, Function() frmIt.mnuFileExit.Text))
                                             frmIt.BeginInvoke(New MethodInvoker(Sub() frmIt.mnuViewLocaleEN.PerformClick()))
                                             Answer(Sub(f) f.DialogResult = DialogResult.Yes)
@@ -344,6 +348,8 @@ Public Class StartTests
                                             Assert.Equal(i110 + 1, EventCount(110))
                                             Dim frmEn = WaitMainWindow(skip.Concat({frmIt}))
                                             Assert.True(frmIt.IsDisposed)
+                                            Assert.True(frmHomeIt.IsDisposed)
+                                            Assert.Equal(co.Name, OnLoop(frmEn, Function() frmEn.labAzienda.Text))
                                             Assert.Equal("E&xit", OnLoop(frmEn, Function() frmEn.mnuFileExit.Text))
                                             Assert.Equal("Waste Tremcards", OnLoop(frmEn, Function() frmEn.mnuSearchOptions.DropDownItems("mnuSearchIn1").Text))
                                             frmEn.BeginInvoke(New MethodInvoker(Sub() frmEn.mnuFileExit.PerformClick()))
