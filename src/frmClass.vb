@@ -145,7 +145,9 @@ Public Class frmClass
     Private Sub uClassAva_eAggiornaRiepilogo() Handles uClassAva.eAggiornaRiepilogo
         With Me.uInfo
             .SuspendUpdate = True
+            Dim sDivieto As String = .Divieto
             .Clear()
+            .Divieto = sDivieto
             .CER = Me.uClassAva.CER
             .CERDS = Me.uClassAva.CERDS
             .StatoFisico = Me.uClassAva.StatoFisico
@@ -164,7 +166,7 @@ Public Class frmClass
 
             ' This event and eAggiornaDivieto set the same buttons, so whichever fires last
             ' decides.
-            Me.buDocRifiuto.Enabled = Not String.IsNullOrEmpty(Me.uClassAva.ONU)
+            Me.buDocRifiuto.Enabled = Not String.IsNullOrEmpty(Me.uClassAva.ONU) AndAlso Not String.IsNullOrEmpty(Me.uClassAva.CER)
             Me.buNewDocRifiuto.Visible = Me.buDocRifiuto.Enabled
             Me.buClassSave.Enabled = Me.buDocRifiuto.Enabled
 

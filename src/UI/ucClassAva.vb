@@ -57,7 +57,7 @@ Public Class ucClassAva
             ' text fields are overwritten.
             If lisIDONU.Count > 0 Then CurrentDoc.IDONU = lisIDONU(0)
             CurrentDoc.ONU = sONU
-            CurrentDoc.ONUDS = sONUDS
+            CurrentDoc.ONUDS = sONUDS.ToUpperInvariant
             CurrentDoc.Classe = sClasse
             CurrentDoc.GI = sGI
             CurrentDoc.Kemler = sKemler
@@ -77,7 +77,7 @@ Public Class ucClassAva
             CurrentDoc.SetGINull()
             CurrentDoc.SetKemlerNull()
             CurrentDoc.SetCodiceRestrizioneGalleriaNull()
-            CurrentDoc.SetCodiceRestrizioneGalleriaNull()
+            CurrentDoc.SetCodiceClassificazioneNull()
             CurrentDoc.SetDisposizioniSpecialiNull()
             CurrentDoc.SetQTALimitateNull()
             CurrentDoc.SetQTAEsentiNull()
@@ -237,9 +237,10 @@ Public Class ucClassAva
         Set(value As String)
             Dim iIDX As Integer = -1
             For i As Integer = 0 To comCara.Items.Count - 1
-                ' The first item whose text starts with value is chosen. value must not be longer
-                ' than any item text it is compared with, or Substring throws.
-                If comCara.Items(i).ToString.Substring(0, value.Length) = value Then
+                ' The first item whose text starts with value is chosen; an empty value chooses
+                ' none. value must not be longer than any item text it is compared with, or
+                ' Substring throws.
+                If value <> String.Empty AndAlso comCara.Items(i).ToString.Substring(0, value.Length) = value Then
                     iIDX = i
                     Exit For
                 End If

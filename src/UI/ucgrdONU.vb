@@ -555,9 +555,10 @@ Public Class ucgrdONU
             ' The index is checked against the loaded row count because the cache holds only those
             ' rows.
             If iPK >= 0 And iPK < iRowCount Then
-                ' Cache columns 1 to 24 are the values in the order of the event; NULL gives "".
+                ' Cache columns 1 to 24 are the values in the order of the event, the name (2)
+                ' that of the current language; NULL gives "".
                 For i As Int32 = 0 To 23
-                    vaList(i) = Convert.ToString(memoryCache.RetrieveElement(iPK, i + 1))
+                    vaList(i) = Convert.ToString(memoryCache.RetrieveElement(iPK, If(i = 2, Array.IndexOf(vaFields, sDSField), i) + 1))
                 Next
                 RaiseEvent eAggiornaRiepilogo(vaList(0), vaList(1), vaList(2), vaList(3), vaList(4), vaList(5), vaList(6), vaList(7), vaList(8), vaList(9), vaList(10), vaList(11), vaList(12), vaList(13), vaList(14), vaList(15), vaList(16), vaList(17), vaList(18), vaList(19), vaList(20), vaList(21), vaList(22), vaList(23))
             Else

@@ -267,35 +267,45 @@ Public Class CompanyAndClassificationTests
 
     <Fact>
     Public Sub AdvancedClassification_FilterCERAndPickUN_BannedUNShowsTheBannerAndBlocksTheSheet()
-        Dim frm = NewClass()
         Dim nSch As Integer = Count("SELECT COUNT(*) FROM docScheda WHERE Stato LIKE 'CE%'")
-        Ui.Run(Sub()
-                   frm.buClassAVA.PerformClick()
-                   Dim ava = frm.conMain.Panel1.Controls.OfType(Of Jallavik.ADR.UI.ucClassAva).Single()
-                   Assert.True(ava.Visible)
-                   Assert.False(frm.uClass.Visible)
-                   ava.grdCER.txtCI.Text = "1606"
-                   ava.grdCER.buFind.PerformClick()
-                   Assert.Equal(1, ava.grdCER.RowCount)
-                   PickRow(ava.grdCER.grdList, 0)
-                   Assert.Equal("160601", frm.uInfo.CER)
-                   Choose(ava.comStatoFisicoCER, "Solido")
-                   Choose(ava.comCara, "HP8 ")
-                   ava.grdONU.txtCI.Text = "1798"
-                   ava.grdONU.buFind.PerformClick()
-                   PickRow(ava.grdONU.grdList, 0)
-                   ' Carriage prohibited (Divieto 2): the UN is not taken and no sheet can be made.
-                   Assert.Equal(0, ava.IDONU)
-                   Assert.Equal("", frm.uInfo.ONU)
-                   Assert.False(frm.buDocRifiuto.Enabled)
-                   ava.grdONU.txtCI.Text = "2794"
-                   ava.grdONU.buFind.PerformClick()
-                   PickRow(ava.grdONU.grdList, 0)
-                   Assert.Equal("2794", frm.uInfo.ONU)
-                   Assert.True(frm.buDocRifiuto.Enabled)
-                   frm.buDocRifiuto.PerformClick()
-               End Sub)
-        Dim sch = fx.Query("SELECT s.IDCER, s.IDONU, s.StatoFisico, s.CaraPericolo, r.Stato FROM docScheda s, docRicerca r WHERE s.GUIDRicerca = r.GUID AND s.CI = @p0", "Rif. " & (nSch + 1)).Rows(0)
+        Ui.Run(Sub() BaseApp.Localisation = "en")
+        Try
+            Dim frm = NewClass()
+            Ui.Run(Sub()
+                       frm.buClassAVA.PerformClick()
+                       Dim ava = frm.conMain.Panel1.Controls.OfType(Of Jallavik.ADR.UI.ucClassAva).Single()
+                       Assert.True(ava.Visible)
+                       Assert.False(frm.uClass.Visible)
+                       ' Nothing is chosen that the user did not choose.
+                       Assert.Equal({frm.uInfo.NonSpecificato, frm.uInfo.NonSpecificato}, {frm.uInfo.CER, frm.uInfo.CP})
+                       ava.grdCER.txtCI.Text = "1606"
+                       ava.grdCER.buFind.PerformClick()
+                       Assert.Equal(1, ava.grdCER.RowCount)
+                       PickRow(ava.grdCER.grdList, 0)
+                       Assert.Equal("160601", frm.uInfo.CER)
+                       Choose(ava.comStatoFisicoCER, "Solido")
+                       Choose(ava.comCara, "HP8 ")
+                       ava.grdONU.txtCI.Text = "1798"
+                       ava.grdONU.buFind.PerformClick()
+                       PickRow(ava.grdONU.grdList, 0)
+                       ' Carriage prohibited (Divieto 2): the UN is not taken and no sheet can be made.
+                       Assert.Equal(0, ava.IDONU)
+                       Assert.Equal("", frm.uInfo.ONU)
+                       Assert.Contains("Bridge.Face02", frm.uInfo.Text)
+                       Assert.False(frm.buDocRifiuto.Enabled)
+                       ava.grdONU.txtCI.Text = "2794"
+                       ava.grdONU.buFind.PerformClick()
+                       PickRow(ava.grdONU.grdList, 0)
+                       Assert.Equal("2794", frm.uInfo.ONU)
+                       Assert.Equal("BATTERIES, WET, FILLED WITH ACID, ELECTRIC STORAGE", frm.uInfo.ONUDS)
+                       Assert.True(frm.buDocRifiuto.Enabled)
+                       frm.buDocRifiuto.PerformClick()
+                   End Sub)
+        Finally
+            Ui.Run(Sub() BaseApp.Localisation = "it")
+        End Try
+        Dim sch = fx.Query("SELECT s.IDCER, s.IDONU, s.StatoFisico, s.CaraPericolo, s.ONUDS, r.Stato FROM docScheda s, docRicerca r WHERE s.GUIDRicerca = r.GUID AND s.CI = @p0", "Ref. " & (nSch + 1)).Rows(0)
+        Assert.Equal("BATTERIES, WET, FILLED WITH ACID, ELECTRIC STORAGE", sch("ONUDS"))
         Assert.Equal(9, CInt(sch("IDCER")))
         Assert.Equal(6, CInt(sch("IDONU")))
         Assert.Equal("Solido", sch("StatoFisico"))
