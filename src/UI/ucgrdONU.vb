@@ -48,6 +48,10 @@ Public Class ucgrdONU
     Private iRowTOT As Int32 = 0
     Private sWhereADD As String = String.Empty
     ''' <summary>
+    ''' The values of @CI and @DS, the typed number and name, taken when WhereADD builds its clause.
+    ''' </summary>
+    Private dicWhereValues As New Dictionary(Of String, Object)
+    ''' <summary>
     ''' Rows currently shown in the virtual grid, in either mode.
     ''' </summary>
     Private iRowCount As Int32 = 0
@@ -100,20 +104,19 @@ Public Class ucgrdONU
             ' given.
             If Not BaseApp.DesignMode And String.IsNullOrEmpty(sWhereADD) Then
                 Dim sCI As String = txtCI.Text.Trim()
-                ' Single quotes are doubled so a name such as "dell'olio" stays inside the SQL
-                ' string literal.
-                Dim sDS As String = txtDS.Text.Trim().Replace("'", "''")
+                Dim sDS As String = txtDS.Text.Trim()
+                ' Exactly four digits match one UN number; fewer are a prefix, e.g. "19" becomes
+                ' ONU LIKE @CI with @CI = '19%'.
+                dicWhereValues = New Dictionary(Of String, Object) From {{"@CI", If(sCI.Length = 4, sCI, sCI + "%")}, {"@DS", "%" + sDS + "%"}}
                 ' A number that is not numeric is ignored entirely.
                 If (Not String.IsNullOrEmpty(sCI)) AndAlso IsNumeric(sCI) Then
-                    ' Exactly four digits match one UN number; fewer are a prefix, e.g. "19"
-                    ' becomes ONU LIKE '19%'.
-                    sWhereADD = If(sCI.Length = 4, " (ONU = '" + sCI + "') ", " (ONU LIKE '" + sCI + "%') ")
+                    sWhereADD = If(sCI.Length = 4, " (ONU = @CI) ", " (ONU LIKE @CI) ")
                 End If
                 If (Not String.IsNullOrEmpty(sDS)) Then
                     If String.IsNullOrEmpty(sWhereADD) Then
-                        sWhereADD = " (" + sDSField + " LIKE '%" + sDS + "%') "
+                        sWhereADD = " (" + sDSField + " LIKE @DS) "
                     Else
-                        sWhereADD = sWhereADD + " " + "AND" + " (" + sDSField + " LIKE '%" + sDS + "%') "
+                        sWhereADD = sWhereADD + " " + "AND" + " (" + sDSField + " LIKE @DS) "
                     End If
                 End If
             End If
@@ -195,6 +198,7 @@ Public Class ucgrdONU
                 With SQLDataRetriever
                     .SelectFields = sSelectFields
                     .WhereADD = WhereADD
+                    .Parameters = dicWhereValues
                     .OrderBY = OrderBY
                     .OrderColumn = "ID"
 
@@ -276,6 +280,9 @@ Public Class ucgrdONU
                     If objConnection.State = ConnectionState.Open Then
                         Using objCommand As New SqlCommand(sSQL, objConnection)
                             objCommand.Parameters.Add("@RowNum", SqlDbType.Int).Value = iPK
+                            For Each kvpValue As KeyValuePair(Of String, Object) In dicWhereValues
+                                objCommand.Parameters.AddWithValue(kvpValue.Key, kvpValue.Value)
+                            Next
                             ' ROW_NUMBER is 1-based while grid rows are 0-based, hence the minus
                             ' one. With no later match the scalar is Nothing and the result is -1.
                             iIDX = CInt(objCommand.ExecuteScalar()) - 1

@@ -81,6 +81,12 @@ Public Class DataSheetTests
     Public Sub FindUNAndCreateSheet_EditorOpensItAsONU_AndClosingWithYesSavesIt()
         Dim frm = OpenChild(Of frmCercaONU)(Sub(m) m.mnuFileNewMateria.PerformClick())
         Assert.False(Ui.Run(Function() frm.buDocMateria.Enabled))
+        Ui.Run(Sub()
+                   frm.grdONU.txtDS.Text = "per l'ambiente"
+                   frm.grdONU.buFind.PerformClick()
+                   Assert.Equal(2, frm.grdONU.RowCount)
+                   frm.grdONU.txtDS.Text = ""
+               End Sub)
         PickUN(frm.grdONU, "1203")
         Assert.Equal("1203", Ui.Run(Function() frm.uInfo.ONU))
         Assert.True(Ui.Run(Function() frm.buDocMateria.Enabled))

@@ -6,7 +6,7 @@ Namespace Jallavik.Framework.Data.Sql
 
     ''' <summary>
     ''' Reads SelectFields of a table or view, filtered by WhereADD and numbered in the order OrderBY (then
-    ''' OrderColumn), one page at a time. The WHERE and ORDER texts are used as given.
+    ''' OrderColumn), one page at a time. The WHERE and ORDER texts are used as given, with the values of Parameters.
     ''' </summary>
     Public Class clSQLDataRetriever
         Private ReadOnly sConnectionString As String
@@ -22,6 +22,7 @@ Namespace Jallavik.Framework.Data.Sql
         Public Property WhereADD As String
         Public Property OrderBY As String
         Public Property OrderColumn As String
+        Public Property Parameters As New Dictionary(Of String, Object)
 
         Private ReadOnly Property WhereClause As String
             Get
@@ -75,6 +76,9 @@ Namespace Jallavik.Framework.Data.Sql
             Dim tab As New DataTable
             Using cn As New SqlConnection(sConnectionString)
                 Using cmd As New SqlCommand(sSQL, cn)
+                    For Each kvp In Parameters
+                        cmd.Parameters.AddWithValue(kvp.Key, kvp.Value)
+                    Next
                     If iFirst >= 0 Then
                         cmd.Parameters.Add("@First", SqlDbType.Int).Value = iFirst
                         cmd.Parameters.Add("@Last", SqlDbType.Int).Value = iLast
