@@ -450,16 +450,16 @@ Public Class frmCercaONU
         uInfo.SuspendUpdate = conMain.Panel2Collapsed
     End Sub
 
-    Private Sub tbrPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbrPrint.Click
+    Private Sub tbrPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbrPrint.Click, mnuFilePrint.Click
         ' On failure, shows whatever events the failed call left in EventMan.
         If Not PrintMe() Then BaseApp.Current.EventMan.Display()
     End Sub
 
-    Private Sub tbrPreview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbrPreview.Click
+    Private Sub tbrPreview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbrPreview.Click, mnuFilePreview.Click
         If Not PrintPreview() Then BaseApp.Current.EventMan.Display()
     End Sub
 
-    Private Sub tbrPDF_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbrPDF.Click
+    Private Sub tbrPDF_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbrPDF.Click, mnuFilePDF.Click
         If Not ExportMe() Then BaseApp.Current.EventMan.Display()
     End Sub
 

@@ -405,11 +405,11 @@ Public Class frmReportONU
         Copy()
     End Sub
 
-    Private Sub tbrPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbrPrint.Click
+    Private Sub tbrPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbrPrint.Click, mnuFilePrint.Click
         If Not PrintMe() Then Jallavik.Framework.App.BaseApp.Current.EventMan.Display()
     End Sub
 
-    Private Sub tbrPreview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbrPreview.Click
+    Private Sub tbrPreview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbrPreview.Click, mnuFilePreview.Click
         ' The button toggles the preview. It builds it only when the pane is collapsed and shows
         ' the pending events if that fails.
         If conMain.Panel2Collapsed Then
@@ -424,7 +424,7 @@ Public Class frmReportONU
         End If
     End Sub
 
-    Private Sub tbrPDF_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbrPDF.Click
+    Private Sub tbrPDF_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbrPDF.Click, mnuFilePDF.Click
         If Not ExportMe() Then Jallavik.Framework.App.BaseApp.Current.EventMan.Display()
     End Sub
 
