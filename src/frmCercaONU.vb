@@ -536,6 +536,7 @@ Public Class frmCercaONU
     Public Sub New()
 
         InitializeComponent()
+        conMain.BringToFront() ' under Mono the window shows its own bars (no merge): the content goes below them
         ' Must follow InitializeComponent, because the controls have to exist before their fonts
         ' are fixed.
         BaseApp.FixDefaultFont(Me.Controls)

@@ -10,6 +10,7 @@ Public Class frmClass
 
     Public Sub New()
         InitializeComponent()
+        conMain.BringToFront() ' under Mono the window shows its own bars (no merge): the content goes below them
         BaseApp.FixDefaultFont(Me.Controls)
         Me.dsADR = New Datasets.adrfuDataSet
     End Sub

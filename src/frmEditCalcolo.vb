@@ -1544,6 +1544,7 @@ Public Class frmEditCalcolo
 
             'This call is required by the Windows Form Designer.
             InitializeComponent()
+            T1.BringToFront() ' under Mono the window shows its own bars (no merge): the content goes below them
 
             'Fix Fonts
             BaseApp.FixDefaultFont(Me.Controls)

@@ -596,6 +596,7 @@ Public Class frmEditRicerca
 
         ' This call is required by the Windows Form Designer.
         InitializeComponent()
+        conMain.BringToFront() ' under Mono the window shows its own bars (no merge): the content goes below them
 
         ' Add any initialization after the InitializeComponent() call.
 		BaseApp.FixDefaultFont(Controls)

@@ -812,6 +812,7 @@ Public Class frmEditScheda
 
         'Chiamata obbligatoria da Progettazione Windows Form.
         InitializeComponent()
+        T1.BringToFront() ' under Mono the window shows its own bars (no merge): the content goes below them
         Jallavik.Framework.App.BaseApp.FixDefaultFont(Me.Controls)
 
         ' The tick count is kept as the Interval of the recent-list entry added on load.

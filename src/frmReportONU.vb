@@ -461,6 +461,7 @@ Public Class frmReportONU
 
         ' Chiamata richiesta da Progettazione Windows Form.
         InitializeComponent()
+        conMain.BringToFront() ' under Mono the window shows its own bars (no merge): the content goes below them
 
         ' Eseguire solo dopo InitializeComponent().
         Jallavik.Framework.App.BaseApp.FixDefaultFont(Me.Controls)
