@@ -14,10 +14,10 @@ Public Class DataSheetTests
         Directory.CreateDirectory(sDir)
     End Sub
 
-    ''' <summary>Lists the UN number alone in the window's grid (number box and Filter), as the user does.</summary>
+    ''' <summary>Lists the UN number alone in the window's grid (number box, typed where it is shown, and Filter), as the user does.</summary>
     Private Shared Sub PickUN(grd As ucgrdONU, sONU As String)
         Ui.Run(Sub()
-                   grd.CI = sONU
+                   Ui.ControlAt(grd.txtCI).Text = sONU
                    grd.buFind.PerformClick()
                End Sub)
         Ui.Pump()
@@ -208,7 +208,7 @@ Public Class DataSheetTests
         Ui.Run(Sub() UserClick(ed.cheMarino))
         Assert.Equal({"3", "AA"}, Labels())
 
-        Ui.Run(Sub() ed.T1.SelectedTab = ed.P3)
+        Ui.Run(Sub() Ui.ClickTab(ed.T1, 2))
         Assert.Equal({"1203", "33"}, Ui.Run(Function() {ed.colPannello.ONU, ed.colPannello.Kemler}))
         Assert.Equal("Selected", Ui.Run(Function() ed.grdTrasporto.Rows(0).Cells(0).Value))
         Ui.Run(Sub() GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) _
@@ -296,13 +296,13 @@ Public Class DataSheetTests
         Assert.Equal(sCI, Ui.Run(Function() frm.txtCI.Text))
         Assert.Equal("1203", Ui.Run(Function() frm.uInfo.ONU))
 
-        Ui.Run(Sub() frm.txtCI.Text = sCI & " bis")
+        Ui.Run(Sub() Ui.ControlAt(frm.txtCI).Text = sCI & " bis")
         Assert.EndsWith("(modificata)", Ui.Run(Function() frm.Text))
         Ui.Run(Sub() frm.tbrSaveDoc.PerformClick())
         Assert.Equal(sCI & " bis", fx.Query("SELECT CI FROM docRicerca WHERE GUID = @p0", g).Rows(0)(0))
 
         Ui.Run(Sub()
-                   frm.T1.SelectedTab = frm.P3
+                   Ui.ClickTab(frm.T1, 2)
                    frm.txtUltInformazioni.Text = "nota"
                End Sub)
         Ui.Answer(DialogResult.Yes)

@@ -438,7 +438,7 @@ Public Class ExemptionAndArchiveTests
     Public Sub CompanyTabSetsTheCompanyAndCarrierOfACalculation()
         Dim frm = NewCalc()
         Ui.Run(Sub()
-                   frm.T1.SelectedIndex = 1
+                   Ui.ClickTab(frm.T1, 1)
                    Application.DoEvents()
                    frm.uAzienda.getTxtTrasportatore.Text = "Vettore Prova"
                    frm.tbrSaveDoc.PerformClick()

@@ -117,6 +117,27 @@ Public Module Ui
         lstSeen.RemoveAll(Function(f) f.IsDisposed OrElse Not f.Visible)
     End Sub
 
+    ''' <summary>The control a user reaches at pt of ctl (its middle if not given): the one shown there in ctl's window.</summary>
+    Public Function ControlAt(ctl As Control, Optional pt As Point? = Nothing) As Control
+        Dim ptScreen = ctl.PointToScreen(If(pt, New Point(ctl.Width \ 2, ctl.Height \ 2)))
+        Dim hit As Control = ctl.FindForm()
+        Do
+            Dim ch = hit.GetChildAtPoint(hit.PointToClient(ptScreen), GetChildAtPointSkip.Invisible)
+            If ch Is Nothing Then Return hit
+            hit = ch
+        Loop
+    End Function
+
+    ''' <summary>A user's click on the header of tab i: the mouse goes down on the control shown there.</summary>
+    Public Sub ClickTab(tc As TabControl, i As Integer)
+        Dim r = tc.GetTabRect(i)
+        Dim pt As New Point(r.X + r.Width \ 2, r.Y + r.Height \ 2)
+        Dim hit = ControlAt(tc, pt)
+        pt = hit.PointToClient(tc.PointToScreen(pt))
+        GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) _
+            .Invoke(hit, {New MouseEventArgs(MouseButtons.Left, 1, pt.X, pt.Y, 0)})
+    End Sub
+
     ''' <summary>Lets queued window messages run (the lists rebuild after the current event).</summary>
     Public Sub Pump()
         Run(Sub() Application.DoEvents())
