@@ -3,11 +3,10 @@ Imports System.IO
 ''' <summary>J32–J37: address book, company details, logo library, waste classification (guided and advanced), summary tooltips.</summary>
 <Collection("App")>
 Public Class CompanyAndClassificationTests
-    Private ReadOnly fx As AppFixture
+    Inherits WindowTests
 
     Public Sub New(fx As AppFixture)
-        Me.fx = fx
-        Ui.Unused() ' answers an earlier test queued and did not use are dropped
+        MyBase.New(fx)
     End Sub
 
     Private exModal As Exception

@@ -4,12 +4,11 @@ Imports Jallavik.ADR.UI
 ''' <summary>J38–J43: UN search and report, data sheet editor, translation, sheet prints, classification editor.</summary>
 <Collection("App")>
 Public Class DataSheetTests
-    Private ReadOnly fx As AppFixture
+    Inherits WindowTests
     Private ReadOnly sDir As String
 
     Public Sub New(fx As AppFixture)
-        Me.fx = fx
-        Ui.Unused() ' answers an earlier test queued and did not use are dropped
+        MyBase.New(fx)
         sDir = Path.Combine(fx.DataFolder, "out-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(sDir)
     End Sub

@@ -4,13 +4,12 @@ Imports Jallavik.ADR.UI
 ''' <summary>J44–J48: exemption calculation and its add-line tool, archive actions, labels, company of a document.</summary>
 <Collection("App")>
 Public Class ExemptionAndArchiveTests
-    Private ReadOnly fx As AppFixture
+    Inherits WindowTests
     ''' <summary>Texts of the message boxes answered by Reply, in order.</summary>
     Private ReadOnly lstSaid As New List(Of String)
 
     Public Sub New(fx As AppFixture)
-        Me.fx = fx
-        Ui.Unused() ' answers an earlier test queued and did not use are dropped
+        MyBase.New(fx)
     End Sub
 
     ''' <summary>Answers the next modal message box with res and keeps its text.</summary>

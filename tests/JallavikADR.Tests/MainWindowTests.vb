@@ -6,13 +6,12 @@ Imports Jallavik.ADR.UI
 ''' <summary>J09–J31: the main window's own jobs (home, archive, search, view, windows, backup, reports, help, updates, licence, news, edit, hints).</summary>
 <Collection("App")>
 Public Class MainWindowTests
-    Private ReadOnly fx As AppFixture
+    Inherits WindowTests
     Private ReadOnly lstShown As New List(Of String)
     Private ReadOnly sId As String = Guid.NewGuid().ToString("N").Substring(0, 8)
 
     Public Sub New(fx As AppFixture)
-        Me.fx = fx
-        Ui.Unused() ' answers an earlier test queued and did not use are dropped
+        MyBase.New(fx)
     End Sub
 
 #Region "Helpers"
@@ -310,13 +309,13 @@ Public Class MainWindowTests
     <Fact>
     Public Sub PrinterSetup_ShowsThePrintDialog()
         Dim frm As mdiMain = fx.MainWindow()
-        Dim sShown As String = Nothing
+        Dim frmShown As Form = Nothing
         Ui.WhenModal(Sub(f)
-                         sShown = f.GetType.Name
+                         frmShown = f
                          f.DialogResult = DialogResult.Cancel
                      End Sub)
         Ui.Run(Sub() frm.mnuFilePrinterSetup.PerformClick())
-        Assert.NotNull(sShown)
+        Assert.Same(Field(frm.PrintDialog1, "form"), frmShown) ' the window of the main window's print dialog
     End Sub
 
     <Fact>

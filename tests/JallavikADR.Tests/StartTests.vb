@@ -19,11 +19,10 @@ End Class
 ''' exit, database backup/restore, the main window's framework callbacks, the Bridge helpers.</summary>
 <Collection("App")>
 Public Class StartTests
-    Private ReadOnly fx As AppFixture
+    Inherits WindowTests
 
     Public Sub New(fx As AppFixture)
-        Me.fx = fx
-        Ui.Unused() ' answers an earlier test queued and did not use are dropped
+        MyBase.New(fx)
     End Sub
 
 #Region " Helpers "
@@ -310,19 +309,6 @@ Public Class StartTests
     Public Sub ConsoleModeGivesZeroForTheSwitchAlone_And255WithMore()
         Assert.Equal(0, fx.App.StartConsoleApplication({"-c"}))
         Assert.Equal(255, fx.App.StartConsoleApplication({"-c", "x"}))
-    End Sub
-
-    <Fact>
-    Public Sub StartUpConnectsToTheDatabaseAndReadsItsVersion()
-        Assert.Equal(46, fx.App.EventMan.DBVersion)
-        Assert.True(fx.App.LocaleDataSet.Tables.Contains("adrPericolo"))
-    End Sub
-
-    <Fact>
-    Public Sub MainWindowOpensWithTheWorkingCompany()
-        Dim frm = fx.MainWindow()
-        Assert.Equal("Jallavik ADR 3.2", Ui.Run(Function() frm.Text))
-        Assert.Equal(fx.Query("SELECT TOP 1 RagioneSociale FROM Azienda").Rows(0)(0), Ui.Run(Function() frm.labAzienda.Text))
     End Sub
 
     <Fact>

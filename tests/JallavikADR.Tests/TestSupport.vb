@@ -145,6 +145,29 @@ Public Module Ui
 End Module
 
 ''' <summary>
+''' A test class of the program's windows: each test starts with no queued answers, and fails when a modal window it
+''' did not expect was left unanswered or an answer it queued was not used.
+''' </summary>
+Public MustInherit Class WindowTests
+    Implements IDisposable
+
+    Protected ReadOnly fx As AppFixture
+
+    Protected Sub New(fx As AppFixture)
+        Me.fx = fx
+        Ui.Unused()
+        Ui.Unanswered = 0
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Ui.Pump()
+        Dim iUnused As Integer = Ui.Unused()
+        Assert.True(Ui.Unanswered = 0, Ui.Unanswered & " window(s) that the test did not expect were left unanswered")
+        Assert.True(iUnused = 0, iUnused & " queued answer(s) were not used")
+    End Sub
+End Class
+
+''' <summary>
 ''' Starts the SQL Server stand-in on a free port with a new database, and the program's application object
 ''' behind the licence check: its start-up steps run, the licence object is created, its answer is not asked.
 ''' </summary>
