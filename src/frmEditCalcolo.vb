@@ -343,7 +343,9 @@ Public Class frmEditCalcolo
             Dim sFilter As String = String.Empty
             Try
                 'chiudo la testata
-                Me.Validate()
+                ' ValidateChildren and EndEdit hand on what is typed in a box or cell (Mono's Validate does nothing).
+                Me.ValidateChildren()
+                grdRighe.EndEdit()
                 bsDoc.EndEdit()
                 'salvo la riga attualmente sotto il cursore
                 'la riga potrebbe non essere nemmeno stata modificata, ma il DS la segna come tale

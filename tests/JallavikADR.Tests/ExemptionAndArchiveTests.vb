@@ -167,11 +167,23 @@ Public Class ExemptionAndArchiveTests
         Dim id3082 As Integer = CInt(fx.Query("SELECT ID FROM ONU WHERE ONU = '3082'").Rows(0)(0))
         AddLine(frm, id3082, 2, "300")
         Assert.Equal("NON in esenzione parziale per quantità limitate | 1200", Esito(frm))
-        Ui.Run(Sub() frm.tbrSaveDoc.PerformClick())
+        ' What is being typed (reference box, then a quantity cell: 400 for 300) is saved without leaving the box.
+        Dim sCI As String = Ui.Run(Function() frm.txtCI.Text) & " bis"
+        Ui.Run(Sub()
+                   frm.txtCI.Focus()
+                   frm.txtCI.AppendText(" bis")
+                   frm.tbrSaveDoc.PerformClick()
+               End Sub)
         Dim g As Guid = frm.GUIDDoc
+        Assert.Equal(sCI, fx.Query("SELECT CI FROM docEsenzione WHERE GUID = @p0", g).Rows(0)(0))
+        Ui.Run(Sub()
+                   frm.grdRighe.CurrentCell = frm.grdRighe(frm.colQTA.Index, 2)
+                   frm.grdRighe.EditingControl.Text = "400"
+                   frm.tbrSaveDoc.PerformClick()
+               End Sub)
         Dim rH = fx.Query("SELECT Stato, QTA, QTACalc, QTAMax, Esenzione, CT FROM docEsenzione WHERE GUID = @p0", g).Rows(0)
         Assert.Equal("ESE", rH("Stato"))
-        Assert.Equal(1200D, CDec(rH("QTACalc")))
+        Assert.Equal(1300D, CDec(rH("QTACalc")))
         Assert.Equal(0, CInt(rH("Esenzione")))
         Assert.Equal(3, fx.Query("SELECT GUID FROM docEsenzione WHERE GUIDP_Testata = @p0 AND Stato = 'ROW'", g).Rows.Count)
         CloseNoSave(frm)
@@ -179,7 +191,7 @@ Public Class ExemptionAndArchiveTests
         Ui.Run(Sub() mdi.OpenCalcolo(g))
         Dim frm2 = Ui.Run(Function() mdi.MdiChildren.OfType(Of frmEditCalcolo).First(Function(f) f.GUIDDoc = g))
         Assert.Equal(3, Lines(frm2))
-        Assert.Equal("NON in esenzione parziale per quantità limitate | 1200", Esito(frm2))
+        Assert.Equal("NON in esenzione parziale per quantità limitate | 1300", Esito(frm2))
         CloseNoSave(frm2)
     End Sub
 
