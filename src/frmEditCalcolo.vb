@@ -400,6 +400,7 @@ Public Class frmEditCalcolo
             If Not bsRighe.Current Is Nothing Then
                 BaseApp.Current.EventMan.Generate(10330)
                 If BaseApp.Current.EventMan.Display() = enMsgBoxResult.Yes Then
+                    grdRighe.CancelEdit()
                     bsRighe.RemoveCurrent()
                     ' Drops the label cache so the next check rebuilds it without the removed row.
                     If dicEtiRighe IsNot Nothing Then dicEtiRighe.Clear()

@@ -221,6 +221,14 @@ Public Class ExemptionAndArchiveTests
         AddLine(frm, 1, 2, "0")
         Assert.Equal(2, Lines(frm))
         Assert.Equal("NON in esenzione parziale per quantità limitate | 400", Esito(frm))
+        ' Deleting the last line while its quantity is being edited leaves the other cells usable.
+        Reply(DialogResult.Yes)
+        Ui.Run(Sub()
+                   frm.grdRighe.CurrentCell = frm.grdRighe(frm.colQTA.Index, 1)
+                   frm.tbrDelRow.PerformClick()
+                   frm.grdRighe.CurrentCell = frm.grdRighe(frm.colCI.Index, 0)
+               End Sub)
+        Assert.Equal(1, Lines(frm))
         CloseNoSave(frm)
         ' Mixed categories: 200 × 3 + 300 × 1 = 900 points, within 1000.
         Dim frm2 = NewCalc()
