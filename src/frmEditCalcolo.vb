@@ -1130,8 +1130,12 @@ Public Class frmEditCalcolo
         End Sub
 
         Private Sub tbrPreview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbrPreview.Click, mnuFilePreview.Click
-            T1.SelectedIndex = 2
-            If Not PrintPreview() Then BaseApp.Current.EventMan.Display()
+            ' Selecting the preview page builds it (T1_Selecting); on that page already, it is refreshed.
+            If T1.SelectedIndex <> 2 Then
+                T1.SelectedIndex = 2
+            ElseIf Not PrintPreview() Then
+                BaseApp.Current.EventMan.Display()
+            End If
         End Sub
 
         Private Sub tbrPDF_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tbrPDF.Click, mnuFilePDF.Click
@@ -1249,6 +1253,8 @@ Public Class frmEditCalcolo
                         tbrDelRow.Enabled = False
 
                         If Not PrintPreview() Then BaseApp.Current.EventMan.Display()
+                        ' PrintPreview went back to the lines page: under Mono this selection must then not go on.
+                        e.Cancel = (T1.SelectedIndex <> 2)
                 End Select
             End If
 

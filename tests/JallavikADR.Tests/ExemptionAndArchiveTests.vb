@@ -198,10 +198,15 @@ Public Class ExemptionAndArchiveTests
     <Fact>
     Public Sub ExemptionTotalsFollowTheCategoryRules()
         Dim frm = NewCalc()
-        ' An empty calculation is not printed.
+        ' An empty calculation is not previewed (10370 once; the lines page stays shown) nor printed.
+        Reply(DialogResult.OK)
+        Reply(DialogResult.OK)
+        Ui.Run(Sub() frm.tbrPreview.PerformClick())
+        Ui.Unused()
+        Assert.True(Ui.Run(Function() frm.T1.SelectedIndex = 0 AndAlso frm.T1.TabPages(0).Visible))
         Reply(DialogResult.OK)
         Ui.Run(Sub() frm.tbrPDF.PerformClick())
-        Assert.Equal({"Il calcolo è vuoto: non c'è nulla da stampare o esportare."}, lstSaid)
+        Assert.Equal(Enumerable.Repeat("Il calcolo è vuoto: non c'è nulla da stampare o esportare.", 2), lstSaid)
         ' A single category 4 is exempt whatever the quantity.
         Dim id3268 As Integer = CInt(fx.Query("SELECT ID FROM ONU WHERE ONU = '3268'").Rows(0)(0))
         AddLine(frm, id3268, 1, "5000")
