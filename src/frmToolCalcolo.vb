@@ -245,6 +245,8 @@ Public Class frmToolCalcolo
         Try
             ' The Tag binding exists only after Init, so earlier position changes are ignored.
             If (boInit) Then
+                ' Under Mono the Tag binding follows the new position only after this event.
+                Me.txtQTA.TextBox.DataBindings("Tag").ReadValue()
                 Me.labQTA.Text = Me.txtQTA.TextBox.Tag.ToString & ":"
             End If
         Catch ex As Exception

@@ -319,6 +319,7 @@ Public Class ExemptionAndArchiveTests
                    Dim grd = t.Controls.OfType(Of ucgrdDOC).First()
                    Assert.Equal(1, SelectDocs(grd, sKey & " scheda"))
                    t.comStatoFisico.ComboBox.SelectedValue = 2
+                   Assert.Equal("litri:", t.labQTA.Text)
                    t.txtQTA.Text = "20"
                    t.tbrAdd.PerformClick()
                    ' A saved calculation sends its counted lines, with their own quantity.
