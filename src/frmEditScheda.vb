@@ -300,6 +300,9 @@ Public Class frmEditScheda
                         clD.CI = Mid(sCI, 1, clD.Table.Columns("CI").MaxLength - 1)
 
                         Me.sCI = sCI
+                        ' Mono's bound boxes do not follow values written in code: the editor shows the copy, and its title names it.
+                        uDocMain.Aggiorna()
+                        isModi = True
 
                         If Salva() Then
                             If sStato = "ONU" Then

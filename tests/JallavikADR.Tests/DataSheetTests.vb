@@ -242,6 +242,8 @@ Public Class DataSheetTests
         Assert.NotEqual(g, gNew)
         Dim r1 = Sheet(gNew)
         Assert.Equal({sCI & " EN", "EN", "yellow", "BENZINA", "CER"}, {r1("CI"), r1("Locale"), r1("Colore"), r1("ONUDS"), r1("Stato")})
+        ' The editor shows the copy it now edits.
+        Assert.Equal({"Tremcards " & sCI & " EN", sCI & " EN", "yellow"}, Ui.Run(Function() {ed.Text, ed.uDocMain.txtCI.Text, ed.uDocMain.txtColore.Text}))
         Dim r0 = Sheet(g)
         Assert.Equal({sCI, "IT", "giallo"}, {r0("CI"), r0("Locale"), r0("Colore")})
         Ui.Run(Sub() ed.Close())
