@@ -343,7 +343,9 @@ Public Class frmEditCalcolo
             Dim sFilter As String = String.Empty
             Try
                 'chiudo la testata
-                Me.Validate()
+                ' ValidateChildren and EndEdit hand on what is typed in a box or cell (Mono's Validate does nothing).
+                Me.ValidateChildren()
+                grdRighe.EndEdit()
                 bsDoc.EndEdit()
                 'salvo la riga attualmente sotto il cursore
                 'la riga potrebbe non essere nemmeno stata modificata, ma il DS la segna come tale
@@ -398,6 +400,7 @@ Public Class frmEditCalcolo
             If Not bsRighe.Current Is Nothing Then
                 BaseApp.Current.EventMan.Generate(10330)
                 If BaseApp.Current.EventMan.Display() = enMsgBoxResult.Yes Then
+                    grdRighe.CancelEdit()
                     bsRighe.RemoveCurrent()
                     ' Drops the label cache so the next check rebuilds it without the removed row.
                     If dicEtiRighe IsNot Nothing Then dicEtiRighe.Clear()
@@ -1127,8 +1130,12 @@ Public Class frmEditCalcolo
         End Sub
 
         Private Sub tbrPreview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbrPreview.Click, mnuFilePreview.Click
-            T1.SelectedIndex = 2
-            If Not PrintPreview() Then BaseApp.Current.EventMan.Display()
+            ' Selecting the preview page builds it (T1_Selecting); on that page already, it is refreshed.
+            If T1.SelectedIndex <> 2 Then
+                T1.SelectedIndex = 2
+            ElseIf Not PrintPreview() Then
+                BaseApp.Current.EventMan.Display()
+            End If
         End Sub
 
         Private Sub tbrPDF_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tbrPDF.Click, mnuFilePDF.Click
@@ -1246,6 +1253,8 @@ Public Class frmEditCalcolo
                         tbrDelRow.Enabled = False
 
                         If Not PrintPreview() Then BaseApp.Current.EventMan.Display()
+                        ' PrintPreview went back to the lines page: under Mono this selection must then not go on.
+                        e.Cancel = (T1.SelectedIndex <> 2)
                 End Select
             End If
 

@@ -166,11 +166,23 @@ Public Class ExemptionAndArchiveTests
         Dim id3082 As Integer = CInt(fx.Query("SELECT ID FROM ONU WHERE ONU = '3082'").Rows(0)(0))
         AddLine(frm, id3082, 2, "300")
         Assert.Equal("NON in esenzione parziale per quantità limitate | 1200", Esito(frm))
-        Ui.Run(Sub() frm.tbrSaveDoc.PerformClick())
+        ' What is being typed (reference box, then a quantity cell: 400 for 300) is saved without leaving the box.
+        Dim sCI As String = Ui.Run(Function() frm.txtCI.Text) & " bis"
+        Ui.Run(Sub()
+                   frm.txtCI.Focus()
+                   frm.txtCI.AppendText(" bis")
+                   frm.tbrSaveDoc.PerformClick()
+               End Sub)
         Dim g As Guid = frm.GUIDDoc
+        Assert.Equal(sCI, fx.Query("SELECT CI FROM docEsenzione WHERE GUID = @p0", g).Rows(0)(0))
+        Ui.Run(Sub()
+                   frm.grdRighe.CurrentCell = frm.grdRighe(frm.colQTA.Index, 2)
+                   frm.grdRighe.EditingControl.Text = "400"
+                   frm.tbrSaveDoc.PerformClick()
+               End Sub)
         Dim rH = fx.Query("SELECT Stato, QTA, QTACalc, QTAMax, Esenzione, CT FROM docEsenzione WHERE GUID = @p0", g).Rows(0)
         Assert.Equal("ESE", rH("Stato"))
-        Assert.Equal(1200D, CDec(rH("QTACalc")))
+        Assert.Equal(1300D, CDec(rH("QTACalc")))
         Assert.Equal(0, CInt(rH("Esenzione")))
         Assert.Equal(3, fx.Query("SELECT GUID FROM docEsenzione WHERE GUIDP_Testata = @p0 AND Stato = 'ROW'", g).Rows.Count)
         CloseNoSave(frm)
@@ -178,17 +190,22 @@ Public Class ExemptionAndArchiveTests
         Ui.Run(Sub() mdi.OpenCalcolo(g))
         Dim frm2 = Ui.Run(Function() mdi.MdiChildren.OfType(Of frmEditCalcolo).First(Function(f) f.GUIDDoc = g))
         Assert.Equal(3, Lines(frm2))
-        Assert.Equal("NON in esenzione parziale per quantità limitate | 1200", Esito(frm2))
+        Assert.Equal("NON in esenzione parziale per quantità limitate | 1300", Esito(frm2))
         CloseNoSave(frm2)
     End Sub
 
     <Fact>
     Public Sub ExemptionTotalsFollowTheCategoryRules()
         Dim frm = NewCalc()
-        ' An empty calculation is not printed.
+        ' An empty calculation is not previewed (10370 once; the lines page stays shown) nor printed.
+        Reply(DialogResult.OK)
+        Reply(DialogResult.OK)
+        Ui.Run(Sub() frm.tbrPreview.PerformClick())
+        Ui.Unused()
+        Assert.True(Ui.Run(Function() frm.T1.SelectedIndex = 0 AndAlso frm.T1.TabPages(0).Visible))
         Reply(DialogResult.OK)
         Ui.Run(Sub() frm.tbrPDF.PerformClick())
-        Assert.Equal({"Il calcolo è vuoto: non c'è nulla da stampare o esportare."}, lstSaid)
+        Assert.Equal(Enumerable.Repeat("Il calcolo è vuoto: non c'è nulla da stampare o esportare.", 2), lstSaid)
         ' A single category 4 is exempt whatever the quantity.
         Dim id3268 As Integer = CInt(fx.Query("SELECT ID FROM ONU WHERE ONU = '3268'").Rows(0)(0))
         AddLine(frm, id3268, 1, "5000")
@@ -208,6 +225,14 @@ Public Class ExemptionAndArchiveTests
         AddLine(frm, 1, 2, "0")
         Assert.Equal(2, Lines(frm))
         Assert.Equal("NON in esenzione parziale per quantità limitate | 400", Esito(frm))
+        ' Deleting the last line while its quantity is being edited leaves the other cells usable.
+        Reply(DialogResult.Yes)
+        Ui.Run(Sub()
+                   frm.grdRighe.CurrentCell = frm.grdRighe(frm.colQTA.Index, 1)
+                   frm.tbrDelRow.PerformClick()
+                   frm.grdRighe.CurrentCell = frm.grdRighe(frm.colCI.Index, 0)
+               End Sub)
+        Assert.Equal(1, Lines(frm))
         CloseNoSave(frm)
         ' Mixed categories: 200 × 3 + 300 × 1 = 900 points, within 1000.
         Dim frm2 = NewCalc()
@@ -293,6 +318,7 @@ Public Class ExemptionAndArchiveTests
                    Dim grd = t.Controls.OfType(Of ucgrdDOC).First()
                    Assert.Equal(1, SelectDocs(grd, sKey & " scheda"))
                    t.comStatoFisico.ComboBox.SelectedValue = 2
+                   Assert.Equal("litri:", t.labQTA.Text)
                    t.txtQTA.Text = "20"
                    t.tbrAdd.PerformClick()
                    ' A saved calculation sends its counted lines, with their own quantity.
