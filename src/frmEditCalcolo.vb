@@ -120,6 +120,7 @@ Public Class frmEditCalcolo
                     bsAziende.DataMember = dsADR.Azienda.TableName
                     bsAziende.DataSource = dsADR
 
+                    comAzienda.ComboBox.BindingContext = BindingContext
                     comAzienda.ComboBox.DataSource = bsAziende
                     comAzienda.ComboBox.DisplayMember = "RagioneSociale"
                     comAzienda.ComboBox.ValueMember = "GUID"
@@ -1136,7 +1137,9 @@ Public Class frmEditCalcolo
         End Sub
 
         Private Sub tbrNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbrNew.Click
-            bsAziende.AddNew()
+            Dim drvNew As DataRowView = CType(bsAziende.AddNew(), DataRowView)
+            drvNew("GUID") = Guid.NewGuid
+            bsAziende.Position = bsAziende.IndexOf(drvNew)
             uAzienda.ReadOnlyTXT = False
         End Sub
 

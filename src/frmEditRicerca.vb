@@ -94,6 +94,7 @@ Public Class frmEditRicerca
                 Me.bsAziende.DataMember = dsADR.Azienda.TableName
                 Me.bsAziende.DataSource = dsADR
 
+                Me.comAzienda.ComboBox.BindingContext = Me.BindingContext
                 Me.comAzienda.ComboBox.DataSource = Me.bsAziende
                 Me.comAzienda.ComboBox.DisplayMember = "RagioneSociale"
                 Me.comAzienda.ComboBox.ValueMember = "GUID"
@@ -325,7 +326,9 @@ Public Class frmEditRicerca
 #Region " Toolbar Azienda Windows Events "
     Private Sub tbrNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbrNew.Click
         ' The new row stays pending until tbrSave ends the edit and writes Azienda.
-        Me.bsAziende.AddNew()
+        Dim drvNew As DataRowView = CType(Me.bsAziende.AddNew(), DataRowView)
+        drvNew("GUID") = Guid.NewGuid
+        Me.bsAziende.Position = Me.bsAziende.IndexOf(drvNew)
         Me.uAzienda.ReadOnlyTXT = False
     End Sub
     Private Sub tbrSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbrSave.Click

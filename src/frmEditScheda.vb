@@ -77,6 +77,7 @@ Public Class frmEditScheda
                 bsAziende = New BindingSource()
                 bsAziende.DataMember = dsADR.Azienda.TableName
                 bsAziende.DataSource = dsADR
+                comAzienda.ComboBox.BindingContext = BindingContext
                 comAzienda.ComboBox.DataSource = bsAziende
                 comAzienda.ComboBox.DisplayMember = "RagioneSociale"
                 comAzienda.ComboBox.ValueMember = "GUID"
@@ -615,7 +616,9 @@ Public Class frmEditScheda
     End Sub
     Private Sub tbrNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbrNew.Click
         ' The new company stays in memory until tbrSave writes it.
-        bsAziende.AddNew()
+        Dim drvNew As DataRowView = CType(bsAziende.AddNew(), DataRowView)
+        drvNew("GUID") = Guid.NewGuid
+        bsAziende.Position = bsAziende.IndexOf(drvNew)
         uAzienda.ReadOnlyTXT = False
     End Sub
     Private Sub tbrSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbrSave.Click

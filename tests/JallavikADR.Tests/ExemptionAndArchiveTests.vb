@@ -436,16 +436,33 @@ Public Class ExemptionAndArchiveTests
 
     <Fact>
     Public Sub CompanyTabSetsTheCompanyAndCarrierOfACalculation()
+        Dim gBeta As Guid = Guid.NewGuid
+        fx.Query("INSERT INTO Azienda (GUID, RagioneSociale, Stato) VALUES (@p0, @p1, 'INU')", gBeta, "Beta Spa " & gBeta.ToString("N"))
+        Dim nAziende As Integer = CInt(fx.Query("SELECT COUNT(*) FROM Azienda").Rows(0)(0))
         Dim frm = NewCalc()
+        Dim gAz As Guid = Global.Jallavik.ADR.My.MySettings.Default.AziendaCorrenteGUID
+        Dim sAz As String = CStr(fx.Query("SELECT RagioneSociale FROM Azienda WHERE GUID = @p0", gAz).Rows(0)(0))
+        Dim sOmega As String = "Omega Logistica Srl " & gBeta.ToString("N")
         Ui.Run(Sub()
                    frm.T1.SelectedIndex = 1
                    Application.DoEvents()
+                   Assert.Equal(nAziende, frm.comAzienda.ComboBox.Items.Count)
+                   Assert.Equal(gAz, frm.comAzienda.ComboBox.SelectedValue)
+                   ' New company, saved to the address book: a row of its own, the current one left as it was.
+                   frm.tbrNew.PerformClick()
+                   frm.uAzienda.txtRagioneSociale.Text = sOmega
+                   frm.uAzienda.txtCitta.Text = "Bologna"
+                   frm.tbrSave.PerformClick()
+                   frm.comAzienda.ComboBox.SelectedValue = gBeta
                    frm.uAzienda.getTxtTrasportatore.Text = "Vettore Prova"
                    frm.tbrSaveDoc.PerformClick()
                End Sub)
         Dim r = fx.Query("SELECT GUIDP_Azienda, Trasportatore FROM docEsenzione WHERE GUID = @p0", frm.GUIDDoc).Rows(0)
-        Assert.Equal(Global.Jallavik.ADR.My.MySettings.Default.AziendaCorrenteGUID, r("GUIDP_Azienda"))
+        Assert.Equal(gBeta, r("GUIDP_Azienda"))
         Assert.Equal("Vettore Prova", r("Trasportatore"))
+        Assert.Equal(nAziende + 1, CInt(fx.Query("SELECT COUNT(*) FROM Azienda").Rows(0)(0)))
+        Assert.Equal("Bologna", fx.Query("SELECT Citta FROM Azienda WHERE RagioneSociale = @p0", sOmega).Rows(0)(0))
+        Assert.Equal(sAz, fx.Query("SELECT RagioneSociale FROM Azienda WHERE GUID = @p0", gAz).Rows(0)(0))
         CloseNoSave(frm)
     End Sub
 End Class
