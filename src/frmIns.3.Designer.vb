@@ -463,7 +463,8 @@ Partial Class frmIns
 
     ''' <summary>
     ''' Puts the items in a binding navigator in the usual order (first, previous, separator, position, count,
-    ''' separator, next, last, separator, add, delete, then the form's own items) and wires it to its binding source.
+    ''' separator, next, last, separator, add, delete, then the form's own items) and wires it to its binding source; add
+    ''' then moves to the new row (last), which Mono's BindingSource.AddNew does not.
     ''' </summary>
     Private Shared Sub priNavigator(ByVal nav As System.Windows.Forms.BindingNavigator, ByVal bs As System.Windows.Forms.BindingSource, _
                                     ByVal ParamArray items() As System.Windows.Forms.ToolStripItem)
@@ -484,6 +485,7 @@ Partial Class frmIns
         nav.MoveNextItem = items(6)
         nav.MoveLastItem = items(7)
         nav.AddNewItem = items(9)
+        AddHandler items(9).Click, Sub() bs.Position = bs.Count - 1
         nav.DeleteItem = items(10)
         nav.BindingSource = bs
     End Sub

@@ -1,7 +1,7 @@
 Imports System.IO
 Imports Jallavik.ADR.UI
 
-''' <summary>J44–J48: exemption calculation and its add-line tool, archive actions, labels, company of a document.</summary>
+''' <summary>J44–J48, J52: exemption calculation and its add-line tool, archive actions, labels, company of a document, the data-maintenance tool.</summary>
 <Collection("App")>
 Public Class ExemptionAndArchiveTests
     Private ReadOnly fx As AppFixture
@@ -432,6 +432,23 @@ Public Class ExemptionAndArchiveTests
         SaveAs(sFile)
         Ui.Run(Sub() frm.tbrPDF.PerformClick())
         Assert.True(File.Exists(sFile))
+    End Sub
+
+    <Fact>
+    Public Sub MaintenanceToolSavesANewLabelAsANewRow()
+        Dim sNome1 As String = CStr(fx.Query("SELECT Nome FROM Etichetta WHERE ID = 1").Rows(0)(0))
+        Ui.Run(Sub()
+                   Dim frm As New frmIns
+                   frm.Show()
+                   frm.BindingNavigatorAddNewItem.PerformClick()
+                   frm.IDTextBox.Text = "902"
+                   frm.CITextBox.Text = "b9"
+                   frm.NomeTextBox.Text = "Prova b9"
+                   frm.EtichettaBindingNavigatorSaveItem.PerformClick()
+                   frm.Close()
+               End Sub)
+        Assert.Equal("b9", fx.Query("SELECT CI FROM Etichetta WHERE ID = 902").Rows(0)(0))
+        Assert.Equal(sNome1, fx.Query("SELECT Nome FROM Etichetta WHERE ID = 1").Rows(0)(0))
     End Sub
 
     <Fact>
