@@ -192,6 +192,12 @@ Public Class CompanyAndClassificationTests
             Assert.Equal(New Size(393, 158), img.Size)
             Assert.Equal(Color.White.ToArgb(), CType(img, Bitmap).GetPixel(5, 5).ToArgb())
         End Using
+        ' Reopened and confirmed unchanged, the logo stays the company's.
+        Modal(CompanyDialog(Sub(uc) uc.buLogo.PerformClick()))
+        Modal(Sub(f) DirectCast(f, frmProLogo).buOk.PerformClick())
+        Ui.Run(Sub() frm.tbrEdit.PerformClick())
+        Done()
+        Assert.Equal(r("GUID"), fx.Query("SELECT GUIDLogo FROM Azienda WHERE GUID = @p0", gGUID).Rows(0)(0))
     End Sub
 
     <Fact>

@@ -102,9 +102,14 @@ Namespace Jallavik.Framework.UI
             End If
         End Sub
 
-        ''' <summary>Lists the rows of the binding source again, keeping the row with the same primary key current.</summary>
+        ''' <summary>
+        ''' Lists the rows of the binding source again, keeping the row with the same primary key current, and selects it
+        ''' (a position set while the relist was pending shows then). Binding, which fills the empty list, selects no row, as
+        ''' in the list it stands for.
+        ''' </summary>
         Private Sub priRefill()
             boRefillPending = False
+            Dim boShown As Boolean = Items.Count > 0
             boSyncing = True
             Try
                 SetObjects(Enumerable.Range(0, bsData.Count).Select(Function(i) bsData(i)).OfType(Of DataRowView).ToList) ' by index: the views the binding source hands out
@@ -116,7 +121,7 @@ Namespace Jallavik.Framework.UI
             Finally
                 boSyncing = False
             End Try
-            priShowCurrent()
+            If boShown Then priShowCurrent()
         End Sub
 
         Private Sub priPositionChanged(sender As Object, e As EventArgs)
