@@ -220,7 +220,7 @@ Public Class frmProLogo
         If Not Salva() Then BaseApp.Current.EventMan.Display()
     End Sub
 
-    Private Sub picOggetto_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles picOggetto.DoubleClick
+    Private Sub picOggetto_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
             Dim sFileName As String
             Dim nID As Integer = 0
