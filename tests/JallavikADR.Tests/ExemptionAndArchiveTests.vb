@@ -1,7 +1,7 @@
 Imports System.IO
 Imports Jallavik.ADR.UI
 
-''' <summary>J44–J48: exemption calculation and its add-line tool, archive actions, labels, company of a document.</summary>
+''' <summary>J44–J48, J52: exemption calculation and its add-line tool, archive actions, labels, company of a document, the data-maintenance tool.</summary>
 <Collection("App")>
 Public Class ExemptionAndArchiveTests
     Inherits WindowTests
@@ -460,17 +460,51 @@ Public Class ExemptionAndArchiveTests
     End Sub
 
     <Fact>
+    Public Sub MaintenanceToolSavesANewLabelAsANewRow()
+        Dim sNome1 As String = CStr(fx.Query("SELECT Nome FROM Etichetta WHERE ID = 1").Rows(0)(0))
+        Ui.Run(Sub()
+                   Dim frm As New frmIns
+                   frm.Show()
+                   frm.BindingNavigatorAddNewItem.PerformClick()
+                   frm.IDTextBox.Text = "902"
+                   frm.CITextBox.Text = "b9"
+                   frm.NomeTextBox.Text = "Prova b9"
+                   frm.EtichettaBindingNavigatorSaveItem.PerformClick()
+                   frm.Close()
+               End Sub)
+        Assert.Equal("b9", fx.Query("SELECT CI FROM Etichetta WHERE ID = 902").Rows(0)(0))
+        Assert.Equal(sNome1, fx.Query("SELECT Nome FROM Etichetta WHERE ID = 1").Rows(0)(0))
+    End Sub
+
+    <Fact>
     Public Sub CompanyTabSetsTheCompanyAndCarrierOfACalculation()
+        Dim gBeta As Guid = Guid.NewGuid
+        fx.Query("INSERT INTO Azienda (GUID, RagioneSociale, Stato) VALUES (@p0, @p1, 'INU')", gBeta, "Beta Spa " & gBeta.ToString("N"))
+        Dim nAziende As Integer = CInt(fx.Query("SELECT COUNT(*) FROM Azienda").Rows(0)(0))
         Dim frm = NewCalc()
+        Dim gAz As Guid = Global.Jallavik.ADR.My.MySettings.Default.AziendaCorrenteGUID
+        Dim sAz As String = CStr(fx.Query("SELECT RagioneSociale FROM Azienda WHERE GUID = @p0", gAz).Rows(0)(0))
+        Dim sOmega As String = "Omega Logistica Srl " & gBeta.ToString("N")
         Ui.Run(Sub()
                    Ui.ClickTab(frm.T1, 1)
                    Application.DoEvents()
+                   Assert.Equal(nAziende, frm.comAzienda.ComboBox.Items.Count)
+                   Assert.Equal(gAz, frm.comAzienda.ComboBox.SelectedValue)
+                   ' New company, saved to the address book: a row of its own, the current one left as it was.
+                   frm.tbrNew.PerformClick()
+                   frm.uAzienda.txtRagioneSociale.Text = sOmega
+                   frm.uAzienda.txtCitta.Text = "Bologna"
+                   frm.tbrSave.PerformClick()
+                   frm.comAzienda.ComboBox.SelectedValue = gBeta
                    frm.uAzienda.getTxtTrasportatore.Text = "Vettore Prova"
                    frm.tbrSaveDoc.PerformClick()
                End Sub)
         Dim r = fx.Query("SELECT GUIDP_Azienda, Trasportatore FROM docEsenzione WHERE GUID = @p0", frm.GUIDDoc).Rows(0)
-        Assert.Equal(Global.Jallavik.ADR.My.MySettings.Default.AziendaCorrenteGUID, r("GUIDP_Azienda"))
+        Assert.Equal(gBeta, r("GUIDP_Azienda"))
         Assert.Equal("Vettore Prova", r("Trasportatore"))
+        Assert.Equal(nAziende + 1, CInt(fx.Query("SELECT COUNT(*) FROM Azienda").Rows(0)(0)))
+        Assert.Equal("Bologna", fx.Query("SELECT Citta FROM Azienda WHERE RagioneSociale = @p0", sOmega).Rows(0)(0))
+        Assert.Equal(sAz, fx.Query("SELECT RagioneSociale FROM Azienda WHERE GUID = @p0", gAz).Rows(0)(0))
         CloseNoSave(frm)
     End Sub
 End Class
