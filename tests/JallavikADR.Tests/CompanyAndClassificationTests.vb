@@ -92,12 +92,6 @@ Public Class CompanyAndClassificationTests
         Return CInt(fx.Query(sSQL, args).Rows(0)(0))
     End Function
 
-    Private Function NewCompany(sName As String, sStato As String) As Guid
-        Dim g As Guid = Guid.NewGuid
-        fx.Query("INSERT INTO Azienda (GUID, RagioneSociale, Tel, Stato) VALUES (@p0, @p1, @p2, @p3)", g, sName, "011 22", sStato)
-        Return g
-    End Function
-
     <Fact>
     Public Sub AddressBook_NewCompanyGetsItsLetterTab_DeleteMovesItToTheBin_DeleteInTheBinRemovesIt()
         Dim frm = OpenRubrica()
@@ -136,8 +130,7 @@ Public Class CompanyAndClassificationTests
     <Fact>
     Public Sub CompanyDetails_DefaultCarrierIsNameAndTel_SavedToAzienda()
         Dim frm = OpenRubrica()
-        Dim sName As String = "Alfa Srl " & Guid.NewGuid.ToString("N").Substring(0, 8)
-        Dim gGUID = NewCompany(sName, "INU")
+        Dim co = NewCompany("Alfa Srl"), sName As String = co.Name, gGUID As Guid = co.GUID
         Assert.True(SelectCompany(frm, gGUID), "select")
         Modal(CompanyDialog(Sub(uc)
                                 uc.txtTel.Text = "0123 456"
@@ -155,8 +148,7 @@ Public Class CompanyAndClassificationTests
     <Fact>
     Public Sub LogoLibrary_DefaultLogoCannotBeDeleted_AddedPictureIsFittedTo393x158_ShownOnTheSamplePage_SavedAndGivenToTheCompany()
         Dim frm = OpenRubrica()
-        Dim sName As String = "Logo Spa " & Guid.NewGuid.ToString("N").Substring(0, 8)
-        Dim gGUID = NewCompany(sName, "INU")
+        Dim co = NewCompany("Logo Spa"), sName As String = co.Name, gGUID As Guid = co.GUID
         Assert.True(SelectCompany(frm, gGUID))
         Dim sFile As String = Path.Combine(fx.DataFolder, "logo800x600.png")
         Using bmp As New Bitmap(800, 600), g As Graphics = Graphics.FromImage(bmp)
@@ -352,7 +344,7 @@ Public Class CompanyAndClassificationTests
     <Fact>
     Public Sub AddressBook_RestoreBringsABinnedCompanyBack_DeleteAnsweredNoKeepsIt()
         Dim frm = OpenRubrica()
-        Dim gGUID = NewCompany("Zeta " & Guid.NewGuid.ToString("N").Substring(0, 8), "DEL")
+        Dim gGUID = NewCompany("Zeta", "DEL").GUID
         Ui.Run(Sub()
                    frm.Aggiorna(True)
                    frm.tabFiltro.SelectedTab = frm.pagTrash
@@ -394,8 +386,7 @@ Public Class CompanyAndClassificationTests
     <Fact>
     Public Sub CompanyDetails_OkNeedsAName_ClosingWithChangesAsks_CancelStays_NoDiscards()
         Dim frm = OpenRubrica()
-        Dim sName As String = "Eta " & Guid.NewGuid.ToString("N").Substring(0, 8)
-        Dim gGUID = NewCompany(sName, "INU")
+        Dim co = NewCompany("Eta"), sName As String = co.Name, gGUID As Guid = co.GUID
         Assert.True(SelectCompany(frm, gGUID))
         Dim boOkBlank As Boolean, boOkNamed As Boolean, boStayed As Boolean
         Modal(Sub(f)

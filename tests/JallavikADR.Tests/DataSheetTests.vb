@@ -28,12 +28,11 @@ Public Class DataSheetTests
     End Function
 
     ''' <summary>A stored data sheet of UN 1203 for the seed company, with a unique reference.</summary>
-    Private Function NewSheet(sStato As String, Optional sEtichetta4 As Object = Nothing) As Guid
-        Dim g = Guid.NewGuid()
-        fx.Query("INSERT INTO docScheda (GUID, GUIDP_Azienda, CI, Locale, Stato, dtDoc, dtCreazione, IDONU, ONU, ONUDS, Classe, GI, " &
-                 "Etichetta1, Etichetta4, Kemler, Colore, Trasportatore) SELECT TOP 1 @p0, GUID, @p1, 'IT', @p2, @p3, @p3, 1, '1203', 'BENZINA', " &
-                 "'3', 'II', '3', @p4, '33', 'giallo', '' FROM Azienda", g, "Rif. " & g.ToString("N").Substring(0, 8), sStato, Now,
-                 If(sEtichetta4, DBNull.Value))
+    Private Function NewUNSheet(sStato As String, Optional sEtichetta4 As Object = Nothing) As Guid
+        Dim g = NewSheet(sStato, "Rif. " & Guid.NewGuid().ToString("N").Substring(0, 8), CType(fx.Query("SELECT TOP 1 GUID FROM Azienda").Rows(0)(0), Guid),
+                         sONU:="1203", sONUDS:="BENZINA", dtDoc:=Now)
+        fx.Query("UPDATE docScheda SET Locale = 'IT', IDONU = 1, Classe = '3', GI = 'II', Etichetta1 = '3', Etichetta4 = @p1, Kemler = '33', " &
+                 "Colore = 'giallo', Trasportatore = '' WHERE GUID = @p0", g, If(sEtichetta4, DBNull.Value))
         Return g
     End Function
 
@@ -46,25 +45,6 @@ Public Class DataSheetTests
                           Return CType(main.ActiveMdiChild, T)
                       End Function)
     End Function
-
-    Private Shared Iterator Function AllControls(c As Control) As IEnumerable(Of Control)
-        For Each ch As Control In c.Controls
-            Yield ch
-            For Each d In AllControls(ch)
-                Yield d
-            Next
-        Next
-    End Function
-
-    ''' <summary>Answers the next file dialog with sFile; the name it proposed goes into lstProposed.</summary>
-    Private Shared Sub SaveAs(sFile As String, lstProposed As List(Of String))
-        Ui.WhenModal(Sub(f)
-                         Dim cbo = AllControls(f).OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
-                         lstProposed.Add(cbo.Text)
-                         cbo.Text = sFile
-                         f.BeginInvoke(New MethodInvoker(AddressOf f.AcceptButton.PerformClick))
-                     End Sub)
-    End Sub
 
     ''' <summary>A user's click on a check box: it toggles the box and raises Click.</summary>
     Private Shared Sub UserClick(ctl As CheckBox)
@@ -160,7 +140,7 @@ Public Class DataSheetTests
 
     <Fact>
     Public Sub EditSheet_ChangeMarksItModified_SaveWritesItAndClearsTheMark()
-        Dim g = NewSheet("CER")
+        Dim g = NewUNSheet("CER")
         Dim ed = OpenChild(Of frmEditScheda)(Sub(m) m.OpenScheda(g))
         Dim sCI = CStr(Sheet(g)("CI"))
         Assert.Equal("Tremcards " & sCI, Ui.Run(Function() ed.Text))
@@ -182,7 +162,7 @@ Public Class DataSheetTests
 
     <Fact>
     Public Sub DraftSheetOpensConverted_ClosePromptCancelKeepsIt_NoLeavesTheStoredDraft()
-        Dim g = NewSheet("CE$")
+        Dim g = NewUNSheet("CE$")
         Dim ed = OpenChild(Of frmEditScheda)(Sub(m) m.OpenScheda(g))
         Assert.Equal("CER", Ui.Run(Function() ed.Stato))
         Assert.True(Ui.Run(Function() ed.isModi))
@@ -199,7 +179,7 @@ Public Class DataSheetTests
 
     <Fact>
     Public Sub SheetLabelsAndTransport_GridShowsTheLabels_MarineBoxSetsAA_PanelShowsKemler_ModeIsStored()
-        Dim g = NewSheet("CER", "AA")
+        Dim g = NewUNSheet("CER", "AA")
         Dim ed = OpenChild(Of frmEditScheda)(Sub(m) m.OpenScheda(g))
         Dim Labels = Function() Ui.Run(Function() ed.grdEtichetta.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(0).Value)).ToArray())
         Assert.Equal({"3", "AA"}, Labels())
@@ -225,7 +205,7 @@ Public Class DataSheetTests
 
     <Fact>
     Public Sub TranslateSheet_SavesACopyInTheTargetLanguageWithTheEditedTexts_OriginalStays()
-        Dim g = NewSheet("CER")
+        Dim g = NewUNSheet("CER")
         Dim sCI = CStr(Sheet(g)("CI"))
         Dim ed = OpenChild(Of frmEditScheda)(Sub(m) m.OpenScheda(g))
         Dim lstTexts As New List(Of String)
@@ -256,7 +236,7 @@ Public Class DataSheetTests
 
     <Fact>
     Public Sub SheetPdfIsWrittenUnderCIAndUN_LabelPreviewShowsTheLabelReport()
-        Dim g = NewSheet("CER")
+        Dim g = NewUNSheet("CER")
         Dim sCI = CStr(Sheet(g)("CI"))
         Dim ed = OpenChild(Of frmEditScheda)(Sub(m) m.OpenScheda(g))
         Dim lst As New List(Of String)
@@ -293,7 +273,7 @@ Public Class DataSheetTests
         Dim sCI = "Ricerca " & g.ToString("N").Substring(0, 8)
         fx.Query("INSERT INTO docRicerca (GUID, GUIDP_Azienda, CI, Stato, dtDoc, dtCreazione, IDCER, IDONU, StatoFisico) " &
                  "SELECT TOP 1 @p0, GUID, @p1, 'CLA', @p2, @p2, 3, 1, 'L' FROM Azienda", g, sCI, Now)
-        Dim gSheet = NewSheet("CER")
+        Dim gSheet = NewUNSheet("CER")
         fx.Query("UPDATE docScheda SET GUIDRicerca = @p0 WHERE GUID = @p1", g, gSheet)
         Dim ed = OpenChild(Of frmEditScheda)(Sub(m) m.OpenScheda(gSheet))
         Dim frm = OpenChild(Of frmEditRicerca)(Sub(m) ed.uDocMain.buClass.PerformClick())

@@ -5,20 +5,9 @@ Imports Jallavik.ADR.UI
 <Collection("App")>
 Public Class ExemptionAndArchiveTests
     Inherits WindowTests
-    ''' <summary>Texts of the message boxes answered by Reply, in order.</summary>
-    Private ReadOnly lstSaid As New List(Of String)
 
     Public Sub New(fx As AppFixture)
         MyBase.New(fx)
-    End Sub
-
-    ''' <summary>Answers the next modal message box with res and keeps its text.</summary>
-    Private Sub Reply(res As DialogResult)
-        Ui.WhenModal(Sub(f)
-                         Dim fi = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-                         lstSaid.Add(If(fi Is Nothing, f.Text, CStr(fi.GetValue(f))))
-                         f.DialogResult = res
-                     End Sub)
     End Sub
 
     ''' <summary>A new UN entry of Table A with the given label, ban, category and packing instruction; returns its ID.</summary>
@@ -101,21 +90,6 @@ Public Class ExemptionAndArchiveTests
     Private Shared Function Report(frm As Form) As Jallavik.Framework.UI.Reports.absReportMan
         Return CType(frm.GetType().GetField("rptManager", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(frm), Jallavik.Framework.UI.Reports.absReportMan)
     End Function
-
-    ''' <summary>Answers the next save dialog with sFile.</summary>
-    Private Shared Sub SaveAs(sFile As String)
-        Ui.WhenModal(Sub(f)
-                         Dim lst As New List(Of Control)
-                         Dim q As New Queue(Of Control)({f})
-                         While q.Count > 0
-                             For Each c As Control In q.Dequeue().Controls
-                                 lst.Add(c) : q.Enqueue(c)
-                             Next
-                         End While
-                         lst.OfType(Of ComboBox).First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = sFile
-                         CType(f.AcceptButton, Button).PerformClick()
-                     End Sub)
-    End Sub
 
     ''' <summary>A document of the current company: a data sheet (Stato CER/ONU), a calculation header (ESE) or a classification (CLA).</summary>
     Private Function NewDoc(sCI As String, sStato As String, Optional idONU As Integer = 1) As Guid

@@ -7,7 +7,6 @@ Imports Jallavik.ADR.UI
 <Collection("App")>
 Public Class MainWindowTests
     Inherits WindowTests
-    Private ReadOnly lstShown As New List(Of String)
     Private ReadOnly sId As String = Guid.NewGuid().ToString("N").Substring(0, 8)
 
     Public Sub New(fx As AppFixture)
@@ -15,41 +14,9 @@ Public Class MainWindowTests
     End Sub
 
 #Region "Helpers"
-    ''' <summary>A field of o, public or not (the windows' private parts that show the result).</summary>
-    Private Shared Function Field(o As Object, sName As String) As Object
-        Dim t As Type = o.GetType
-        Do Until t Is Nothing
-            Dim fi As FieldInfo = t.GetField(sName, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic)
-            If fi IsNot Nothing Then Return fi.GetValue(o)
-            t = t.BaseType
-        Loop
-        Return Nothing
-    End Function
-
     ''' <summary>Raises a control's event through its On… method, as the mouse or keyboard would.</summary>
     Private Shared Sub Raise(ctl As Object, sEvent As String, e As EventArgs)
         ctl.GetType.GetMethod("On" & sEvent, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic, Nothing, {e.GetType}, Nothing).Invoke(ctl, {e})
-    End Sub
-
-    ''' <summary>Answers the next message box with res and keeps its text.</summary>
-    Private Sub Reply(res As DialogResult)
-        Ui.WhenModal(Sub(f)
-                         lstShown.Add(CStr(Field(f, "msgbox_text")))
-                         f.DialogResult = res
-                     End Sub)
-    End Sub
-
-    ''' <summary>
-    ''' Types sPath into the next file dialog (Mono's own window, opened in sPath's folder) and confirms it. Mono shows
-    ''' the dialog's window again each time: a pause lets the modal watcher forget it was seen.
-    ''' </summary>
-    Private Shared Sub ChooseFile(dlg As FileDialog, sPath As String)
-        Thread.Sleep(300)
-        dlg.InitialDirectory = Path.GetDirectoryName(sPath)
-        Ui.WhenModal(Sub(f)
-                         DirectCast(Field(dlg, "fileNameComboBox"), ComboBox).Text = sPath
-                         f.BeginInvoke(New MethodInvoker(AddressOf DirectCast(Field(dlg, "openSaveButton"), Button).PerformClick))
-                     End Sub)
     End Sub
 
     Private Shared Sub WaitFor(cond As Func(Of Boolean))
@@ -59,21 +26,6 @@ Public Class MainWindowTests
             Thread.Sleep(50)
         Loop
     End Sub
-
-    Private Function NewCompany() As Guid
-        Dim g As Guid = Guid.NewGuid()
-        fx.Query("INSERT INTO Azienda (GUID, RagioneSociale) VALUES (@p0, @p1)", g, "Ditta " & sId)
-        Return g
-    End Function
-
-    ''' <summary>A transport data sheet (docScheda) of state sStato.</summary>
-    Private Function NewSheet(sStato As String, sCI As String, gAzienda As Guid, Optional sCER As String = Nothing,
-                              Optional sONU As String = Nothing, Optional sONUDS As String = Nothing, Optional dtDoc As Date = #1/1/2020#) As Guid
-        Dim g As Guid = Guid.NewGuid()
-        fx.Query("INSERT INTO docScheda (GUID, GUIDP_Azienda, CI, Stato, dtDoc, dtCreazione, CER, ONU, ONUDS) VALUES (@p0, @p1, @p2, @p3, @p4, @p4, @p5, @p6, @p7)",
-                 g, gAzienda, sCI, sStato, dtDoc, If(sCER, CObj(DBNull.Value)), If(sONU, CObj(DBNull.Value)), If(sONUDS, CObj(DBNull.Value)))
-        Return g
-    End Function
 
     Private ReadOnly Property Settings As Jallavik.ADR.My.MySettings
         Get
@@ -183,7 +135,7 @@ Public Class MainWindowTests
         ' about:config only answers with its message.
         Reply(DialogResult.OK)
         Ui.Run(Sub() frm.Search("about:config"))
-        Assert.Equal(BaseApp.GetString("Qui non c'è nessuna configurazione nascosta: tutte le opzioni sono nei menu."), lstShown.Single())
+        Assert.Equal(BaseApp.GetString("Qui non c'è nessuna configurazione nascosta: tutte le opzioni sono nei menu."), lstSaid.Single())
     End Sub
 
     <Fact>
@@ -328,7 +280,7 @@ Public Class MainWindowTests
         ChooseFile(frm.comSaveDB, sFile)
         Reply(DialogResult.OK)
         Ui.Run(Sub() frm.mnuFileBackup.PerformClick())
-        Assert.Equal(String.Format(BaseApp.GetString("Esportazione completata nel file {0}."), sFile), lstShown.Single())
+        Assert.Equal(String.Format(BaseApp.GetString("Esportazione completata nel file {0}."), sFile), lstSaid.Single())
         Dim ds As New DataSet
         ds.ReadXml(sFile)
         For Each sTable As String In {"fraVersione", "fraBLOB", "Azienda", "docRicerca", "docEsenzione", "docScheda"}
@@ -339,13 +291,13 @@ Public Class MainWindowTests
         fx.Query("UPDATE docScheda SET CI = @p1 WHERE GUID = @p0", gSheet, "Cambiato " & sId)
         fx.Query("DELETE FROM docScheda WHERE GUID = @p0", gGone)
         ' No: ask for each record already there; overwrite only the changed sheet. The lost one comes back unasked.
-        lstShown.Clear()
+        lstSaid.Clear()
         ChooseFile(frm.comOpenDB, sFile)
         Reply(DialogResult.No)
         Dim answer As Action(Of Form) = Nothing
         answer = Sub(f)
                      Dim sText As String = CStr(Field(f, "msgbox_text"))
-                     lstShown.Add(sText)
+                     lstSaid.Add(sText)
                      f.DialogResult = If(sText.Contains("Cambiato " & sId), DialogResult.Yes, DialogResult.No)
                      Ui.WhenModal(answer)
                  End Sub
@@ -354,8 +306,8 @@ Public Class MainWindowTests
         Ui.Unused()
         Assert.Equal("Backup " & sId, fx.Query("SELECT CI FROM docScheda WHERE GUID = @p0", gSheet).Rows(0)(0))
         Assert.Equal("Perso " & sId, fx.Query("SELECT CI FROM docScheda WHERE GUID = @p0", gGone).Rows(0)(0))
-        Assert.Equal(BaseApp.GetString("Importazione completata."), lstShown.Last())
-        Assert.DoesNotContain(lstShown, Function(s) s.Contains("Perso " & sId))
+        Assert.Equal(BaseApp.GetString("Importazione completata."), lstSaid.Last())
+        Assert.DoesNotContain(lstSaid, Function(s) s.Contains("Perso " & sId))
     End Sub
 
     <Fact>
@@ -428,14 +380,14 @@ Public Class MainWindowTests
 
             Reply(DialogResult.OK)
             Ui.Run(Sub() frm.mnuCheckUpdate.PerformClick())
-            Assert.Equal(BaseApp.GetString("Non ci sono aggiornamenti più recenti della versione in uso."), lstShown.Single())
+            Assert.Equal(BaseApp.GetString("Non ci sono aggiornamenti più recenti della versione in uso."), lstSaid.Single())
 
             Dim sPatch As String = Path.Combine(upd.DefaultLocalFolder, "patch-" & sId & ".zip")
             File.WriteAllText(sPatch, "x")
             Ui.Run(Sub() frm.mnuDelUpdate.PerformClick())
             Assert.False(File.Exists(sPatch))
 
-            lstShown.Clear()
+            lstSaid.Clear()
             Reply(DialogResult.Yes)
             Reply(DialogResult.OK)
             Ui.Run(Sub() frm.mnuDisableUpdate.PerformClick())
@@ -448,7 +400,7 @@ Public Class MainWindowTests
             Assert.True(fx.App.AutoUpdateServiceEnabled)
             Assert.False(Ui.Run(Function() frm.mnuDisableUpdate.Checked))
             Assert.Equal({BaseApp.GetString("Disattivare gli aggiornamenti automatici?"), BaseApp.GetString("Aggiornamenti automatici disattivati."),
-                          BaseApp.GetString("Aggiornamenti automatici attivati.")}, lstShown)
+                          BaseApp.GetString("Aggiornamenti automatici attivati.")}, lstSaid)
         Finally
             fx.App.AutoUpdateServiceEnabled = bBefore
         End Try
@@ -460,7 +412,7 @@ Public Class MainWindowTests
         Assert.True(Ui.Run(Function() frm.buBuy.Available))
         Reply(DialogResult.OK)
         Ui.Run(Sub() frm.buBuy.PerformClick())
-        Assert.Contains("non è attivato", lstShown.Single())
+        Assert.Contains("non è attivato", lstSaid.Single())
         Assert.True(Ui.Run(Function() frm.buBuy.Available))
     End Sub
 
@@ -479,7 +431,7 @@ Public Class MainWindowTests
 
         Reply(DialogResult.OK)
         Ui.Run(Sub() frm.OpenRSS(New Uri(sFeed & ".missing").AbsoluteUri))
-        Assert.Single(lstShown)
+        Assert.Single(lstSaid)
         Assert.False(Ui.Run(Function() frmRSS.IsDisposed))
         Assert.Equal(2, Ui.Run(Function() frmRSS.grdNews.Rows.Count))
         Ui.Run(Sub() frmRSS.Close())
@@ -499,7 +451,7 @@ Public Class MainWindowTests
                    Raise(frm.mnuEdit, "DropDownShow", EventArgs.Empty)
                    frm.mnuEditCopy.PerformClick()
                End Sub)
-        Assert.Equal(BaseApp.GetString("Righe copiate negli appunti."), lstShown.Single())
+        Assert.Equal(BaseApp.GetString("Righe copiate negli appunti."), lstSaid.Single())
         Assert.Contains("1203", Ui.Run(Function() Clipboard.GetText()))
 
         ' An empty list copies nothing; more than 10 rows are refused.
@@ -512,7 +464,7 @@ Public Class MainWindowTests
             Ui.Run(Sub() frm.mnuEditCopy.PerformClick())
         Next
         Assert.Equal({BaseApp.GetString("Righe copiate negli appunti."), BaseApp.GetString("Nessuna riga da copiare."),
-                      BaseApp.GetString("Ci sono più di 10 righe: restringi la ricerca prima di copiare.")}, lstShown)
+                      BaseApp.GetString("Ci sono più di 10 righe: restringi la ricerca prima di copiare.")}, lstSaid)
         Ui.Run(Sub() frmONU.Close())
     End Sub
 
@@ -543,8 +495,7 @@ Public Class MainWindowTests
     <Fact>
     Public Sub ArchiveFilter_FollowsTheModeAndTheKindOfSearchText()
         Dim frm As mdiMain = CleanMainWindow()
-        Dim gAz As Guid = NewCompany()
-        Dim sAz As String = "Ditta " & sId
+        Dim co = NewCompany("Ditta"), gAz As Guid = co.GUID, sAz As String = co.Name
         NewSheet("CER", "rif. T1", gAz, "150110", dtDoc:=#3/4/2020 10:30:00 AM#)
         NewSheet("CER", "Ref. T2", gAz)
         NewSheet("ONU", "Benzina", gAz, sONU:="1203", sONUDS:="BENZINA")
@@ -607,26 +558,26 @@ Public Class MainWindowTests
         Ui.Run(Sub() frm.mnuFileRestore.PerformClick())
         Assert.Equal("Annulla " & sId, fx.Query("SELECT CI FROM docScheda WHERE GUID = @p0", gSheet).Rows(0)(0))
         Assert.Equal(0, fx.Query("SELECT COUNT(*) FROM docScheda WHERE CI = @p0", "Nuovo " & sId).Rows(0)(0))
-        Assert.Equal(BaseApp.GetString("Importazione annullata."), lstShown.Last())
+        Assert.Equal(BaseApp.GetString("Importazione annullata."), lstSaid.Last())
 
         ' Yes overwrites without asking.
-        lstShown.Clear()
+        lstSaid.Clear()
         ChooseFile(frm.comOpenDB, sFile)
         Reply(DialogResult.Yes)
         Reply(DialogResult.OK)
         Ui.Run(Sub() frm.mnuFileRestore.PerformClick())
         Assert.Equal("Dal file " & sId, fx.Query("SELECT CI FROM docScheda WHERE GUID = @p0", gSheet).Rows(0)(0))
         Assert.Equal(1, fx.Query("SELECT COUNT(*) FROM docScheda WHERE CI = @p0", "Nuovo " & sId).Rows(0)(0))
-        Assert.Equal(2, lstShown.Count)
+        Assert.Equal(2, lstSaid.Count)
 
         ' A file that is not a data file: error message, nothing written.
-        lstShown.Clear()
+        lstSaid.Clear()
         File.WriteAllText(sFile, "not xml")
         ChooseFile(frm.comOpenDB, sFile)
         Reply(DialogResult.Yes)
         Reply(DialogResult.OK)
         Ui.Run(Sub() frm.mnuFileRestore.PerformClick())
-        Assert.Contains(sFile, lstShown.Last())
+        Assert.Contains(sFile, lstSaid.Last())
     End Sub
 #End Region
 

@@ -140,22 +140,6 @@ Public Class StartTests
                End Sub
     End Function
 
-    ''' <summary>Types sPath into the next file dialog dlg (Mono's own window) and confirms it.</summary>
-    Private Shared Sub ChooseFile(dlg As FileDialog, sPath As String)
-        Dim Field = Function(sName As String) GetType(FileDialog).GetField(sName, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(dlg)
-        dlg.InitialDirectory = Path.GetDirectoryName(sPath)
-        Ui.WhenModal(Sub(f)
-                         DirectCast(Field("fileNameComboBox"), ComboBox).Text = sPath
-                         f.BeginInvoke(New MethodInvoker(AddressOf DirectCast(Field("openSaveButton"), Button).PerformClick))
-                     End Sub)
-    End Sub
-
-    Private Function NewCompany(sPrefix As String) As (GUID As Guid, Name As String)
-        Dim g = Guid.NewGuid
-        Dim sName = sPrefix & " " & g.ToString("N").Substring(0, 8)
-        fx.Query("INSERT INTO Azienda (GUID, RagioneSociale, Stato) VALUES (@p0, @p1, 'INU')", g, sName)
-        Return (g, sName)
-    End Function
 #End Region
 
     <Fact>

@@ -138,6 +138,49 @@ Public Module Ui
             .Invoke(hit, {New MouseEventArgs(MouseButtons.Left, 1, pt.X, pt.Y, 0)})
     End Sub
 
+    ''' <summary>A field of o, public or not (the windows' private parts that show the result).</summary>
+    Public Function Field(o As Object, sName As String) As Object
+        Dim t As Type = o.GetType
+        Do Until t Is Nothing
+            Dim fi As Reflection.FieldInfo = t.GetField(sName, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic)
+            If fi IsNot Nothing Then Return fi.GetValue(o)
+            t = t.BaseType
+        Loop
+        Return Nothing
+    End Function
+
+    Public Iterator Function AllControls(c As Control) As IEnumerable(Of Control)
+        For Each ch As Control In c.Controls
+            Yield ch
+            For Each d In AllControls(ch)
+                Yield d
+            Next
+        Next
+    End Function
+
+    ''' <summary>
+    ''' Types sPath into the next file dialog (Mono's own window, opened in sPath's folder) and confirms it. Mono shows
+    ''' the dialog's window again each time: a pause lets the modal watcher forget it was seen.
+    ''' </summary>
+    Public Sub ChooseFile(dlg As FileDialog, sPath As String)
+        Thread.Sleep(300)
+        dlg.InitialDirectory = Path.GetDirectoryName(sPath)
+        WhenModal(Sub(f)
+                      DirectCast(Field(dlg, "fileNameComboBox"), ComboBox).Text = sPath
+                      f.BeginInvoke(New MethodInvoker(AddressOf DirectCast(Field(dlg, "openSaveButton"), Button).PerformClick))
+                  End Sub)
+    End Sub
+
+    ''' <summary>Answers the next file dialog with sFile; the name it proposed goes into lstProposed.</summary>
+    Public Sub SaveAs(sFile As String, Optional lstProposed As List(Of String) = Nothing)
+        WhenModal(Sub(f)
+                      Dim cbo = AllControls(f).OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
+                      lstProposed?.Add(cbo.Text)
+                      cbo.Text = sFile
+                      f.BeginInvoke(New MethodInvoker(AddressOf f.AcceptButton.PerformClick))
+                  End Sub)
+    End Sub
+
     ''' <summary>Lets queued window messages run (the lists rebuild after the current event).</summary>
     Public Sub Pump()
         Run(Sub() Application.DoEvents())
@@ -158,6 +201,34 @@ Public MustInherit Class WindowTests
         Ui.Unused()
         Ui.Unanswered = 0
     End Sub
+
+    ''' <summary>Texts of the message boxes answered by Reply, in order.</summary>
+    Protected ReadOnly lstSaid As New List(Of String)
+
+    ''' <summary>Answers the next modal message box with res and keeps its text.</summary>
+    Protected Sub Reply(res As DialogResult)
+        Ui.WhenModal(Sub(f)
+                         lstSaid.Add(If(CStr(Field(f, "msgbox_text")), f.Text))
+                         f.DialogResult = res
+                     End Sub)
+    End Sub
+
+    ''' <summary>A company of state sStato whose name is sPrefix and a unique ending.</summary>
+    Protected Function NewCompany(sPrefix As String, Optional sStato As String = "INU") As (GUID As Guid, Name As String)
+        Dim g = Guid.NewGuid
+        Dim sName = sPrefix & " " & g.ToString("N").Substring(0, 8)
+        fx.Query("INSERT INTO Azienda (GUID, RagioneSociale, Tel, Stato) VALUES (@p0, @p1, @p2, @p3)", g, sName, "011 22", sStato)
+        Return (g, sName)
+    End Function
+
+    ''' <summary>A transport data sheet (docScheda) of state sStato.</summary>
+    Protected Function NewSheet(sStato As String, sCI As String, gAzienda As Guid, Optional sCER As String = Nothing,
+                                Optional sONU As String = Nothing, Optional sONUDS As String = Nothing, Optional dtDoc As Date = #1/1/2020#) As Guid
+        Dim g As Guid = Guid.NewGuid()
+        fx.Query("INSERT INTO docScheda (GUID, GUIDP_Azienda, CI, Stato, dtDoc, dtCreazione, CER, ONU, ONUDS) VALUES (@p0, @p1, @p2, @p3, @p4, @p4, @p5, @p6, @p7)",
+                 g, gAzienda, sCI, sStato, dtDoc, If(sCER, CObj(DBNull.Value)), If(sONU, CObj(DBNull.Value)), If(sONUDS, CObj(DBNull.Value)))
+        Return g
+    End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Ui.Pump()
