@@ -42,12 +42,13 @@ Public Class MainWindowTests
 
     ''' <summary>
     ''' Types sPath into the next file dialog (Mono's own window, opened in sPath's folder) and confirms it. Mono shows
-    ''' the dialog's window again each time: a pause lets the modal watcher forget it was seen.
+    ''' the dialog's window again each time: a pause lets the modal watcher forget it was seen. lstListed gets the files it lists.
     ''' </summary>
-    Private Shared Sub ChooseFile(dlg As FileDialog, sPath As String)
+    Private Shared Sub ChooseFile(dlg As FileDialog, sPath As String, Optional lstListed As List(Of String) = Nothing)
         Thread.Sleep(300)
         dlg.InitialDirectory = Path.GetDirectoryName(sPath)
         Ui.WhenModal(Sub(f)
+                         lstListed?.AddRange(DirectCast(Field(dlg, "mwfFileView"), ListView).Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
                          DirectCast(Field(dlg, "fileNameComboBox"), ComboBox).Text = sPath
                          f.BeginInvoke(New MethodInvoker(AddressOf DirectCast(Field(dlg, "openSaveButton"), Button).PerformClick))
                      End Sub)
@@ -317,7 +318,7 @@ Public Class MainWindowTests
         Dim frm As mdiMain = CleanMainWindow()
         Dim gSheet As Guid = NewSheet("CER", "Backup " & sId, Settings.AziendaCorrenteGUID, "150110")
         Dim gGone As Guid = NewSheet("ONU", "Perso " & sId, Settings.AziendaCorrenteGUID, sONU:="1203")
-        Dim sFile As String = Path.Combine(fx.DataFolder, "backup-" & sId & ".xml")
+        Dim sFile As String = Path.Combine(fx.DataFolder, BaseApp.GetDefaultFileName("XML", "BAK"))
 
         ChooseFile(frm.comSaveDB, sFile)
         Reply(DialogResult.OK)
@@ -334,7 +335,8 @@ Public Class MainWindowTests
         fx.Query("DELETE FROM docScheda WHERE GUID = @p0", gGone)
         ' No: ask for each record already there; overwrite only the changed sheet. The lost one comes back unasked.
         lstShown.Clear()
-        ChooseFile(frm.comOpenDB, sFile)
+        Dim lstListed As New List(Of String)
+        ChooseFile(frm.comOpenDB, sFile, lstListed)
         Reply(DialogResult.No)
         Dim answer As Action(Of Form) = Nothing
         answer = Sub(f)
@@ -346,6 +348,7 @@ Public Class MainWindowTests
         Ui.WhenModal(answer)
         Ui.Run(Sub() frm.mnuFileRestore.PerformClick())
         Ui.Unused()
+        Assert.Contains(Path.GetFileName(sFile), lstListed)
         Assert.Equal("Backup " & sId, fx.Query("SELECT CI FROM docScheda WHERE GUID = @p0", gSheet).Rows(0)(0))
         Assert.Equal("Perso " & sId, fx.Query("SELECT CI FROM docScheda WHERE GUID = @p0", gGone).Rows(0)(0))
         Assert.Equal(BaseApp.GetString("Importazione completata."), lstShown.Last())

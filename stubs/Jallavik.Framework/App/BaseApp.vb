@@ -303,12 +303,15 @@ Namespace Jallavik.Framework.App
         End Sub
 #End Region
 
-        ''' <summary>File dialog filter for a kind of file: "XML", "PIC" (pictures), or an extension.</summary>
+        ''' <summary>File dialog filter for a kind of file: "XML" (also the .bak backups), "PIC" (pictures), or an extension.</summary>
         Public Function GetDialogFilter(sKind As String) As String
             Dim sAll As String = GetString("Tutti i file") & " (*.*)|*.*"
             Select Case sKind.ToUpperInvariant
                 Case "PIC"
                     Return GetString("Immagini") & " (*.bmp;*.gif;*.jpg;*.jpeg;*.png)|*.bmp;*.gif;*.jpg;*.jpeg;*.png|" & sAll
+                Case "XML"
+                    ' Mono's file dialog matches case-sensitively, and the backups are named .BAK.
+                    Return GetString("File") & " XML (*.xml;*.bak)|*.xml;*.bak;*.BAK|" & sAll
                 Case Else
                     Dim sExt As String = sKind.ToLowerInvariant
                     Return GetString("File") & " " & sKind.ToUpperInvariant & " (*." & sExt & ")|*." & sExt & "|" & sAll
