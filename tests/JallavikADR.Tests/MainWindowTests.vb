@@ -418,6 +418,10 @@ Public Class MainWindowTests
         Dim frm As mdiMain = fx.MainWindow()
         Dim upd = fx.App.TasteSpicy.AutoUpdater
         Dim bBefore As Boolean = fx.App.AutoUpdateServiceEnabled
+        ' An update older than the program (3.2.0.0) is not newer, though the application object is the tests' own.
+        Dim sFeed As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Updates", "updates.xml")
+        Directory.CreateDirectory(Path.GetDirectoryName(sFeed))
+        File.WriteAllText(sFeed, "<Updates><Update Version=""2.0.0.0"" File=""old.zip"" /></Updates>")
         Try
             fx.App.AutoUpdateServiceEnabled = True
             Ui.Run(Sub() Raise(frm.mnuHelp, "DropDownShow", EventArgs.Empty))
@@ -447,6 +451,7 @@ Public Class MainWindowTests
             Assert.Equal({BaseApp.GetString("Disattivare gli aggiornamenti automatici?"), BaseApp.GetString("Aggiornamenti automatici disattivati."),
                           BaseApp.GetString("Aggiornamenti automatici attivati.")}, lstShown)
         Finally
+            File.Delete(sFeed)
             fx.App.AutoUpdateServiceEnabled = bBefore
         End Try
     End Sub

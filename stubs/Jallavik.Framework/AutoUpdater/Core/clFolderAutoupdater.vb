@@ -69,7 +69,7 @@ Namespace Jallavik.Framework.AutoUpdater.Core
         Private Shared Function priNewestFile() As String
             Dim sFeed As String = Path.Combine(UpdateFolder, "updates.xml")
             If Not File.Exists(sFeed) Then Return Nothing
-            Dim verNewest As Version = BaseApp.Current.GetType().Assembly.GetName().Version
+            Dim verNewest As Version = Framework.Core.clFrameworkSettings.ProgramAssembly.GetName().Version
             Dim sFile As String = Nothing
             Dim doc As New XmlDocument With {.XmlResolver = Nothing}
             doc.Load(sFeed)
