@@ -16,9 +16,10 @@ Namespace Jallavik.Framework.UI.Reports
         Private Const GAP As Single = 4
         Private Const MAX_IMAGE_HEIGHT As Single = 300
 
-        Private Shared ReadOnly fntTitle As New Font(FontFamily.GenericSansSerif, 16, FontStyle.Bold)
-        Private Shared ReadOnly fntHeading As New Font(FontFamily.GenericSansSerif, 11, FontStyle.Bold)
-        Private Shared ReadOnly fntText As New Font(FontFamily.GenericSansSerif, 9)
+        ' Font sizes in the layout's 1/100 inch (16, 11 and 9 points), so the printer page can be drawn in points.
+        Private Shared ReadOnly fntTitle As New Font(FontFamily.GenericSansSerif, 16 / 0.72F, FontStyle.Bold, GraphicsUnit.World)
+        Private Shared ReadOnly fntHeading As New Font(FontFamily.GenericSansSerif, 11 / 0.72F, FontStyle.Bold, GraphicsUnit.World)
+        Private Shared ReadOnly fntText As New Font(FontFamily.GenericSansSerif, 9 / 0.72F, FontStyle.Regular, GraphicsUnit.World)
 
         Private Class clItem
             Public Text As String
@@ -119,6 +120,9 @@ Namespace Jallavik.Framework.UI.Reports
 
         Protected Overrides Sub OnPrintPage(e As PrintPageEventArgs)
             MyBase.OnPrintPage(e)
+            ' Mono's printer page draws text in points whatever the page unit (its layout box then clips it away): points, scaled to 1/100 inch.
+            e.Graphics.PageUnit = GraphicsUnit.Point
+            e.Graphics.ScaleTransform(0.72F, 0.72F)
             DrawPage(e.Graphics, iPrintPage)
             iPrintPage += 1
             e.HasMorePages = iPrintPage < PageCount
