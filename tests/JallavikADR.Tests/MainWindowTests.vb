@@ -414,6 +414,19 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Public Sub Help_TheHelpFileHoldsEveryNormativaTopic_ThePdfManualIsBesideTheProgram()
+        Dim frm As mdiMain = fx.MainWindow()
+        ' The compiled help names each of its pages ("/topic.htm") in its directory.
+        Dim sChm As String = File.ReadAllText(BaseApp.HelpFile, Text.Encoding.GetEncoding(28591))
+        Dim lstTopics As List(Of String) = Ui.Run(Function() frm.mnuHelpNor.DropDownItems.OfType(Of ToolStripItem).Select(Function(i) TryCast(i.Tag, String)).Where(Function(s) s IsNot Nothing AndAlso s.EndsWith(".htm")).ToList())
+        Assert.Equal(12, lstTopics.Count)
+        For Each sTopic As String In lstTopics.Concat({"adr6_Normativa.htm"})
+            Assert.Contains("/" & sTopic, sChm)
+        Next
+        Assert.True(File.Exists(Path.Combine(Path.GetDirectoryName(GetType(mdiMain).Assembly.Location), "Resources", "Help", BaseApp.GetString("Help.pdf"))))
+    End Sub
+
+    <Fact>
     Public Sub Updates_CheckFindsNothingNewer_DeleteEmptiesTheFolder_DisableAndEnable()
         Dim frm As mdiMain = fx.MainWindow()
         Dim upd = fx.App.TasteSpicy.AutoUpdater
