@@ -275,7 +275,7 @@ Public Class MainWindowTests
         Dim frm As mdiMain = CleanMainWindow()
         Dim gSheet As Guid = NewSheet("CER", "Backup " & sId, Settings.AziendaCorrenteGUID, "150110")
         Dim gGone As Guid = NewSheet("ONU", "Perso " & sId, Settings.AziendaCorrenteGUID, sONU:="1203")
-        Dim sFile As String = Path.Combine(fx.DataFolder, "backup-" & sId & ".xml")
+        Dim sFile As String = Path.Combine(fx.DataFolder, BaseApp.GetDefaultFileName("XML", "BAK"))
 
         ChooseFile(frm.comSaveDB, sFile)
         Reply(DialogResult.OK)
@@ -292,7 +292,8 @@ Public Class MainWindowTests
         fx.Query("DELETE FROM docScheda WHERE GUID = @p0", gGone)
         ' No: ask for each record already there; overwrite only the changed sheet. The lost one comes back unasked.
         lstSaid.Clear()
-        ChooseFile(frm.comOpenDB, sFile)
+        Dim lstListed As New List(Of String)
+        ChooseFile(frm.comOpenDB, sFile, lstListed)
         Reply(DialogResult.No)
         Dim answer As Action(Of Form) = Nothing
         answer = Sub(f)
@@ -304,6 +305,7 @@ Public Class MainWindowTests
         Ui.WhenModal(answer)
         Ui.Run(Sub() frm.mnuFileRestore.PerformClick())
         Ui.Unused()
+        Assert.Contains(Path.GetFileName(sFile), lstListed)
         Assert.Equal("Backup " & sId, fx.Query("SELECT CI FROM docScheda WHERE GUID = @p0", gSheet).Rows(0)(0))
         Assert.Equal("Perso " & sId, fx.Query("SELECT CI FROM docScheda WHERE GUID = @p0", gGone).Rows(0)(0))
         Assert.Equal(BaseApp.GetString("Importazione completata."), lstSaid.Last())
@@ -369,10 +371,27 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Public Sub Help_TheHelpFileHoldsEveryNormativaTopic_ThePdfManualIsBesideTheProgram()
+        Dim frm As mdiMain = fx.MainWindow()
+        ' The compiled help names each of its pages ("/topic.htm") in its directory.
+        Dim sChm As String = File.ReadAllText(BaseApp.HelpFile, Text.Encoding.GetEncoding(28591))
+        Dim lstTopics As List(Of String) = Ui.Run(Function() frm.mnuHelpNor.DropDownItems.OfType(Of ToolStripItem).Select(Function(i) TryCast(i.Tag, String)).Where(Function(s) s IsNot Nothing AndAlso s.EndsWith(".htm")).ToList())
+        Assert.Equal(12, lstTopics.Count)
+        For Each sTopic As String In lstTopics.Concat({"adr6_Normativa.htm"})
+            Assert.Contains("/" & sTopic, sChm)
+        Next
+        Assert.True(File.Exists(Path.Combine(Path.GetDirectoryName(GetType(mdiMain).Assembly.Location), "Resources", "Help", BaseApp.GetString("Help.pdf"))))
+    End Sub
+
+    <Fact>
     Public Sub Updates_CheckFindsNothingNewer_DeleteEmptiesTheFolder_DisableAndEnable()
         Dim frm As mdiMain = fx.MainWindow()
         Dim upd = fx.App.TasteSpicy.AutoUpdater
         Dim bBefore As Boolean = fx.App.AutoUpdateServiceEnabled
+        ' An update older than the program (3.2.0.0) is not newer, though the application object is the tests' own.
+        Dim sFeed As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Updates", "updates.xml")
+        Directory.CreateDirectory(Path.GetDirectoryName(sFeed))
+        File.WriteAllText(sFeed, "<Updates><Update Version=""2.0.0.0"" File=""old.zip"" /></Updates>")
         Try
             fx.App.AutoUpdateServiceEnabled = True
             Ui.Run(Sub() Raise(frm.mnuHelp, "DropDownShow", EventArgs.Empty))
@@ -402,6 +421,7 @@ Public Class MainWindowTests
             Assert.Equal({BaseApp.GetString("Disattivare gli aggiornamenti automatici?"), BaseApp.GetString("Aggiornamenti automatici disattivati."),
                           BaseApp.GetString("Aggiornamenti automatici attivati.")}, lstSaid)
         Finally
+            File.Delete(sFeed)
             fx.App.AutoUpdateServiceEnabled = bBefore
         End Try
     End Sub

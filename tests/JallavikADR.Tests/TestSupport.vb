@@ -160,12 +160,13 @@ Public Module Ui
 
     ''' <summary>
     ''' Types sPath into the next file dialog (Mono's own window, opened in sPath's folder) and confirms it. Mono shows
-    ''' the dialog's window again each time: a pause lets the modal watcher forget it was seen.
+    ''' the dialog's window again each time: a pause lets the modal watcher forget it was seen. lstListed gets the files it lists.
     ''' </summary>
-    Public Sub ChooseFile(dlg As FileDialog, sPath As String)
+    Public Sub ChooseFile(dlg As FileDialog, sPath As String, Optional lstListed As List(Of String) = Nothing)
         Thread.Sleep(300)
         dlg.InitialDirectory = Path.GetDirectoryName(sPath)
         WhenModal(Sub(f)
+                      lstListed?.AddRange(DirectCast(Field(dlg, "mwfFileView"), ListView).Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
                       DirectCast(Field(dlg, "fileNameComboBox"), ComboBox).Text = sPath
                       f.BeginInvoke(New MethodInvoker(AddressOf DirectCast(Field(dlg, "openSaveButton"), Button).PerformClick))
                   End Sub)
