@@ -19,6 +19,17 @@ Public Class MainWindowTests
         ctl.GetType.GetMethod("On" & sEvent, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic, Nothing, {e.GetType}, Nothing).Invoke(ctl, {e})
     End Sub
 
+    ''' <summary>The modal window that a click on item opens (cancelled).</summary>
+    Private Shared Function ModalOf(item As ToolStripItem) As Form
+        Dim frmShown As Form = Nothing
+        Ui.WhenModal(Sub(f)
+                         frmShown = f
+                         f.DialogResult = DialogResult.Cancel
+                     End Sub)
+        Ui.Run(Sub() item.PerformClick())
+        Return frmShown
+    End Function
+
     Private Shared Sub WaitFor(cond As Func(Of Boolean))
         Dim dtEnd As Date = Now.AddSeconds(10)
         Do Until Ui.Run(cond)
@@ -261,13 +272,7 @@ Public Class MainWindowTests
     <Fact>
     Public Sub PrinterSetup_ShowsThePrintDialog()
         Dim frm As mdiMain = fx.MainWindow()
-        Dim frmShown As Form = Nothing
-        Ui.WhenModal(Sub(f)
-                         frmShown = f
-                         f.DialogResult = DialogResult.Cancel
-                     End Sub)
-        Ui.Run(Sub() frm.mnuFilePrinterSetup.PerformClick())
-        Assert.Same(Field(frm.PrintDialog1, "form"), frmShown) ' the window of the main window's print dialog
+        Assert.Same(Field(frm.PrintDialog1, "form"), ModalOf(frm.mnuFilePrinterSetup)) ' the window of the main window's print dialog
     End Sub
 
     <Fact>
@@ -346,13 +351,7 @@ Public Class MainWindowTests
     <Fact>
     Public Sub ProxyMenu_ShowsTheProxySettings()
         Dim frm As mdiMain = fx.MainWindow()
-        Dim frmShown As Form = Nothing
-        Ui.WhenModal(Sub(f)
-                         frmShown = f
-                         f.DialogResult = DialogResult.Cancel
-                     End Sub)
-        Ui.Run(Sub() frm.mnuViewProxy.PerformClick())
-        Assert.IsType(Of Jallavik.Framework.UI.frmProxySettings)(frmShown)
+        Assert.IsType(Of Jallavik.Framework.UI.frmProxySettings)(ModalOf(frm.mnuViewProxy))
     End Sub
 
     <Fact>
