@@ -133,6 +133,7 @@ Public Class frmEditCalcolo
                     ' The grid stores the state's description text, not its ID; priAddRow writes
                     ' the same DS value.
                     colStatoFisico.ValueMember = "DS"
+                    colEsenzione.CellTemplate = New EsenzioneCell
                     ' 1 and 0 match the byte Esenzione column.
                     colEsenzione.TrueValue = 1
                     colEsenzione.FalseValue = 0
@@ -1573,5 +1574,19 @@ Public Class frmEditCalcolo
         End Sub
 
 #End Region
+
+    ''' <summary>
+    ''' The Esenzione cell hands on its byte as a Boolean (TrueValue or not): Mono draws, toggles
+    ''' and opens a check box cell only from a Boolean value.
+    ''' </summary>
+    Private Class EsenzioneCell
+        Inherits DataGridViewCheckBoxCell
+
+        Protected Overrides Function GetValue(ByVal rowIndex As Integer) As Object
+            Dim o As Object = MyBase.GetValue(rowIndex)
+            If o Is Nothing OrElse IsDBNull(o) OrElse TrueValue Is Nothing Then Return o
+            Return CInt(o) = CInt(TrueValue)
+        End Function
+    End Class
 
 End Class

@@ -64,6 +64,29 @@ Public Class ExemptionAndArchiveTests
         Return Ui.Run(Function() frm.labEsenzione.Text) & " | " & If(IsNumeric(sTot), CDec(sTot).ToString("0.###"), sTot)
     End Function
 
+    ''' <summary>Whether the Exempt box of line r is drawn ticked (dark pixels inside the 13-pixel box the cell draws).</summary>
+    Private Function Ticked(frm As frmEditCalcolo, r As Integer) As Boolean
+        Return Ui.Run(Function()
+                          Dim rc = frm.grdRighe.GetCellDisplayRectangle(frm.colEsenzione.Index, r, False)
+                          Using bmp As New Bitmap(frm.grdRighe.Width, frm.grdRighe.Height)
+                              frm.grdRighe.DrawToBitmap(bmp, New Rectangle(Point.Empty, bmp.Size))
+                              Dim x0 = rc.X + (rc.Width - 13) \ 2, y0 = rc.Y + (rc.Height - 13) \ 2
+                              Return Enumerable.Range(3, 7).Any(Function(x) Enumerable.Range(3, 7).Any(Function(y) bmp.GetPixel(x0 + x, y0 + y).GetBrightness() < 0.4))
+                          End Using
+                      End Function)
+    End Function
+
+    ''' <summary>A user's click on the Exempt box of line r, in its middle.</summary>
+    Private Sub ClickBox(frm As frmEditCalcolo, r As Integer)
+        Ui.Run(Sub()
+                   Dim rc = frm.grdRighe.GetCellDisplayRectangle(frm.colEsenzione.Index, r, False)
+                   Dim e As New MouseEventArgs(MouseButtons.Left, 1, rc.X + rc.Width \ 2, rc.Y + rc.Height \ 2, 0)
+                   For Each sEvent In {"OnMouseDown", "OnMouseUp", "OnMouseClick"}
+                       GetType(DataGridView).GetMethod(sEvent, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm.grdRighe, {e})
+                   Next
+               End Sub)
+    End Sub
+
     Private Sub CloseNoSave(frm As Form)
         Ui.Run(Sub()
                    Dim fc = TryCast(frm, frmEditCalcolo)
@@ -165,7 +188,25 @@ Public Class ExemptionAndArchiveTests
         Dim frm2 = Ui.Run(Function() mdi.MdiChildren.OfType(Of frmEditCalcolo).First(Function(f) f.GUIDDoc = g))
         Assert.Equal(3, Lines(frm2))
         Assert.Equal("NON in esenzione parziale per quantità limitate | 1300", Esito(frm2))
+        ' The date shows; the Exempt boxes show the lines counted: a click takes line 3 out, and it stays out.
+        Assert.Equal(CDate(fx.Query("SELECT dtDoc FROM docEsenzione WHERE GUID = @p0", g).Rows(0)(0)).ToString("dd/MM/yyyy"), Ui.Run(Function() frm2.txtdtDoc.Text))
+        Assert.True(Ticked(frm2, 0) AndAlso Ticked(frm2, 2))
+        ClickBox(frm2, 2)
+        Assert.Equal("In esenzione parziale per quantità limitate | 300", Esito(frm2))
+        Assert.True(Ticked(frm2, 0))
+        Assert.False(Ticked(frm2, 2))
+        Ui.Run(Sub()
+                   frm2.txtdtDoc.Value = New Date(2026, 3, 1)
+                   frm2.tbrSaveDoc.PerformClick()
+               End Sub)
         CloseNoSave(frm2)
+        Ui.Run(Sub() mdi.OpenCalcolo(g))
+        Dim frm3 = Ui.Run(Function() mdi.MdiChildren.OfType(Of frmEditCalcolo).First(Function(f) f.GUIDDoc = g))
+        Assert.Equal("01/03/2026", Ui.Run(Function() frm3.txtdtDoc.Text))
+        Assert.True(Ticked(frm3, 0))
+        Assert.False(Ticked(frm3, 2))
+        Assert.Equal("In esenzione parziale per quantità limitate | 300", Esito(frm3))
+        CloseNoSave(frm3)
     End Sub
 
     <Fact>
