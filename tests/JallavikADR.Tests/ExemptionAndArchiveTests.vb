@@ -34,6 +34,15 @@ Public Class ExemptionAndArchiveTests
                       End Function)
     End Function
 
+    ''' <summary>Opens a saved calculation as the main window does (OpenCalcolo).</summary>
+    Private Function OpenCalc(g As Guid) As frmEditCalcolo
+        Dim mdi = fx.MainWindow()
+        Return Ui.Run(Function()
+                          mdi.OpenCalcolo(g)
+                          Return mdi.MdiChildren.OfType(Of frmEditCalcolo).First(Function(f) f.GUIDDoc = g)
+                      End Function)
+    End Function
+
     ''' <summary>The add-line tool of each calculation NewCalc opened.</summary>
     Private ReadOnly dicTools As New Dictionary(Of frmEditCalcolo, frmToolCalcolo)
 
@@ -183,9 +192,7 @@ Public Class ExemptionAndArchiveTests
         Assert.Equal(0, CInt(rH("Esenzione")))
         Assert.Equal(3, fx.Query("SELECT GUID FROM docEsenzione WHERE GUIDP_Testata = @p0 AND Stato = 'ROW'", g).Rows.Count)
         CloseNoSave(frm)
-        Dim mdi = fx.MainWindow()
-        Ui.Run(Sub() mdi.OpenCalcolo(g))
-        Dim frm2 = Ui.Run(Function() mdi.MdiChildren.OfType(Of frmEditCalcolo).First(Function(f) f.GUIDDoc = g))
+        Dim frm2 = OpenCalc(g)
         Assert.Equal(3, Lines(frm2))
         Assert.Equal("NON in esenzione parziale per quantità limitate | 1300", Esito(frm2))
         ' The date shows; the Exempt boxes show the lines counted: a click takes line 3 out, and it stays out.
@@ -200,8 +207,7 @@ Public Class ExemptionAndArchiveTests
                    frm2.tbrSaveDoc.PerformClick()
                End Sub)
         CloseNoSave(frm2)
-        Ui.Run(Sub() mdi.OpenCalcolo(g))
-        Dim frm3 = Ui.Run(Function() mdi.MdiChildren.OfType(Of frmEditCalcolo).First(Function(f) f.GUIDDoc = g))
+        Dim frm3 = OpenCalc(g)
         Assert.Equal("01/03/2026", Ui.Run(Function() frm3.txtdtDoc.Text))
         Assert.True(Ticked(frm3, 0))
         Assert.False(Ticked(frm3, 2))
