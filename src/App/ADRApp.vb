@@ -164,7 +164,7 @@ Public Class ADRApp
         ' is asked to check for updates here.
         If Me.TasteSpicy IsNot Nothing AndAlso TypeOf Me.TasteSpicy Is IMessageFilter Then
             Application.AddMessageFilter(TasteSpicy)
-        Else
+        ElseIf Me.TasteSpicy IsNot Nothing Then
             TasteSpicy.CheckUpdates()
         End If
 
