@@ -93,8 +93,9 @@ Public NotInheritable Class Bridge
     Public Shared Sub ShowPrivacy()
         Try
             ' The dialog is modal, so this call returns only after the user closes the notice.
-            Dim FMsgbox As New frmMsgBoxExtraInfo() With {.Info = BaseApp.GetString(Nothing, "privacy"), .ReadOnlyInfo = True}
-            FMsgbox.ShowDialog()
+            Using FMsgbox As New frmMsgBoxExtraInfo() With {.Info = BaseApp.GetString(Nothing, "privacy"), .ReadOnlyInfo = True}
+                FMsgbox.ShowDialog()
+            End Using
 
         Catch err As Exception
             ' Failures are only logged and never rethrown, so the caller cannot tell whether the
