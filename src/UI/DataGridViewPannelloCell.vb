@@ -70,6 +70,8 @@ Namespace UI
 
             ' Disegna
             graphics.DrawImage(imgBuffer, cellBounds)
+            imgGraph.Dispose()
+            imgBuffer.Dispose()
 
             ' Disegan cornice 
             MyBase.PaintBorder(graphics, clipBounds, cellBounds, cellStyle, advancedBorderStyle)
