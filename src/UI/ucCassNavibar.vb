@@ -478,6 +478,8 @@ Public Class ucCassNavibar
     End Sub
 
     Private Sub tableRecenti_RowDeleted(ByVal sender As Object, ByVal e As System.Data.DataRowChangeEventArgs)
+        tvRecenti.Nodes.Clear()
+        iLastTick = 0
         priUpdateRecenti(Nothing)
     End Sub
 
@@ -531,6 +533,8 @@ Public Class ucCassNavibar
 
                 G.FillRectangle(Brushes.White, irDest)
                 G.DrawIconUnstretched(ico, irDest)
+                G.Dispose()
+                ico.Dispose()
 
                 ' The count before adding is the index the new image will get, and it is used to
                 ' attach the key.
@@ -636,6 +640,7 @@ Public Class ucCassNavibar
                     ' Each row is inserted at index 0, so the tree ends up in the reverse of the
                     ' Interval DESC order returned by Select. The node Name is the GUID, the
                     ' tooltip repeats CI and the Tag holds the trimmed, upper-cased Tipo.
+                    tvRecenti.Nodes.RemoveByKey(row("GUID").ToString)
                     tvRecenti.Nodes.Insert(0, priCreateNode(row("GUID").ToString, row("CI").ToString, iIconIndex, row("CI").ToString, sTipo))
                 Next
 
