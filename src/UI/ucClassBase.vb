@@ -315,7 +315,11 @@ Public Class ucClassBase
                     If rowCurrentCER IsNot Nothing AndAlso Not rowCurrentCER.IsStatoFisicoNull Then
                         Dim Sep As String = rowCurrentCER.StatoFisico
                         For Each tab1 As DataRow In BaseApp.Current.LocaleDataSet.Tables("adrStatoFisicoCER").Rows
-                            comStatoFisicoCER.Items.Add(tab1("DS").ToString)
+                            Dim sDS As String = tab1("DS").ToString
+                            ' Only the states whose letter appears in the CER row are offered.
+                            If sDS.Length > 0 AndAlso Sep.Contains(sDS.Substring(0, 1).ToUpper) Then
+                                comStatoFisicoCER.Items.Add(sDS)
+                            End If
                         Next
                     End If
                     comStatoFisicoCER.Enabled = comStatoFisicoCER.Items.Count > 0

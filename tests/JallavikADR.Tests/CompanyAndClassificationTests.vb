@@ -243,21 +243,24 @@ Public Class CompanyAndClassificationTests
         Dim frm = NewClass()
         Ui.Run(Sub()
                    Dim u = frm.uClass
+                   ' Only the states the CER's row names are offered.
                    u.txtCER.Text = "060101"
+                   Assert.Equal({"Liquido"}, u.comStatoFisicoCER.Items.Cast(Of String).ToArray())
                    Choose(u.comStatoFisicoCER, "Liquido")
                    Assert.Equal({"HP8 - Corrosivo"}, u.comCara.Items.Cast(Of String).ToArray())
+                   u.txtCER.Text = "150101"
                    Choose(u.comStatoFisicoCER, "Solido")
                    Assert.Equal(0, u.comCara.Items.Count)
                    Assert.False(u.comCara.Enabled)
                    Assert.False(u.lisCara.Enabled)
-                   u.txtCER.Text = "150110"
+                   u.txtCER.Text = "190813"
                    Choose(u.comStatoFisicoCER, "Fangoso")
-                   Assert.Equal({"HP3", "HP14"}, u.comCara.Items.Cast(Of String).Select(Function(s) s.Split(" "c)(0)).ToArray())
-                   Choose(u.comCara, "HP3 ")
-                   Assert.Equal({"1325", "1993"}, u.grdClasse.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(1).Value)).ToArray())
-                   u.lisCara.SetItemChecked(u.lisCara.Items.Cast(Of String).ToList().FindIndex(Function(s) s.StartsWith("HP14 ")), True)
-                   Assert.Equal("HP14&", frm.uInfo.CPSec)
-                   Assert.Equal("HP3", frm.uInfo.CP)
+                   Assert.Equal({"HP14"}, u.comCara.Items.Cast(Of String).Select(Function(s) s.Split(" "c)(0)).ToArray())
+                   Choose(u.comCara, "HP14 ")
+                   Assert.Equal({"3077", "3082"}, u.grdClasse.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(1).Value)).ToArray())
+                   u.lisCara.SetItemChecked(u.lisCara.Items.Cast(Of String).ToList().FindIndex(Function(s) s.StartsWith("HP3 ")), True)
+                   Assert.Equal("HP3&", frm.uInfo.CPSec)
+                   Assert.Equal("HP14", frm.uInfo.CP)
                    frm.Close()
                End Sub)
     End Sub
