@@ -323,7 +323,7 @@ Namespace UI
                 ' The placeholder is kept as is so the render still recognises it and shows it in
                 ' italics. Any other value is stored in upper case, and that upper-case text is
                 ' what SetValue compares against.
-                If Value <> NonSpecificato Then Value = Value.ToUpperInvariant
+                If Not String.IsNullOrEmpty(Value) AndAlso Value <> NonSpecificato Then Value = Value.ToUpperInvariant
                 If SetValue(App.BaseApp.GetString("Denominazione [2]"), Value) Then
                     Aggiorna()
                 End If
@@ -949,7 +949,7 @@ Namespace UI
             ' This key starts with a space. Space-prefixed keys get no label row: in the materia
             ' box their stored HTML is written as is, and in the rifiuto box they are skipped.
             ' Clear(String) empties them instead of writing the placeholder.
-            dicFieldsONU.Add(App.BaseApp.GetString(" Divieto"), String.Empty)
+            dicFieldsONU.Add(" " + App.BaseApp.GetString("Divieto"), String.Empty)
             dicFieldsONU.Add(App.BaseApp.GetString("ONU [1]"), String.Empty)
             dicFieldsONU.Add(App.BaseApp.GetString("Classe [3a]"), String.Empty)
             dicFieldsONU.Add(App.BaseApp.GetString("Denominazione [2]"), String.Empty)
