@@ -240,7 +240,7 @@ Public Class ucgrdCER
             grdList.Refresh()
             If (iRowTOT > 0) AndAlso buFind.Enabled Then
                 'Cerco la riga corrente 
-                iPK = grdList.CurrentCell.RowIndex + 1
+                iPK = If(grdList.CurrentCell Is Nothing, 0, grdList.CurrentCell.RowIndex + 1)
                 sOB = OrderBY.Trim()
                 If Not String.IsNullOrEmpty(sOB) Then
                     ' ID is appended as a last key so rows that tie on the sort columns still
@@ -251,7 +251,7 @@ Public Class ucgrdCER
                 sSQL = "SELECT TOP 1 RowNum " +
                        "FROM (SELECT ROW_NUMBER() OVER (ORDER BY " + sOrderBY + ") AS RowNUM, " + sSelectFields + " , Stato FROM CER " +
                        ") AS CER " +
-                       "WHERE RowNum > " + CStr(iPK) + " AND " + WhereADD + " ORDER BY " + sOrderBY
+                       "WHERE RowNum > " + CStr(iPK) + If(String.IsNullOrEmpty(WhereADD), " ", " AND " + WhereADD) + " ORDER BY " + sOrderBY
                 Using objConnection As New SqlConnection(BaseApp.Current.ConnectionMan.MyConnection.ConnectionString)
                     objConnection.Open()
                     If objConnection.State = ConnectionState.Open Then
@@ -294,12 +294,12 @@ Public Class ucgrdCER
         ' Multi-select is switched on only for the copy so every row can be selected, then
         ' switched back and the previous row restored.
         grdList.MultiSelect = True
-        Dim ind As Integer = grdList.CurrentCell.RowIndex
+        Dim ind As Integer = If(grdList.CurrentCell Is Nothing, -1, grdList.CurrentCell.RowIndex)
         grdList.SelectAll()
         ' Passing False means the clipboard data does not outlive the application.
         System.Windows.Forms.Clipboard.SetDataObject(grdList.GetClipboardContent(), False)
         grdList.MultiSelect = False
-        grdList.CurrentCell = grdList(0, ind)
+        grdList.CurrentCell = If(ind < 0, Nothing, grdList(0, ind))
         Return True
     End Function
 
