@@ -501,7 +501,7 @@ Public Class frmArchivio
                             ' words registered with SetWord are the ones GetWord replaces after
                             ' OK.
                             Dim oTranslator As Framework.Localisation.ITranslator = New Framework.Localisation.clTranslatorBing
-                            Dim frm As New Framework.Localisation.frmTranslator(oTranslator)
+                            Using frm As New Framework.Localisation.frmTranslator(oTranslator)
                             ' For these types a row returned by priLoadRow comes from docScheda,
                             ' which the cast relies on.
                             With CType(drCur, Datasets.adrfuDataSet.docSchedaRow)
@@ -571,6 +571,7 @@ Public Class frmArchivio
                                     End Using
                                 End If
                             End With
+                            End Using
 
                             'Restituisce l'esito positivo
                             bRes = True
@@ -858,7 +859,7 @@ Public Class frmArchivio
                 bRes = False
             End If
         Catch ex As Exception
-            bRes = True
+            bRes = False
             BaseApp.Current.GlobalLogger.Append(ex)
         End Try
         Return bRes
