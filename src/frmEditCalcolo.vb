@@ -359,7 +359,7 @@ Public Class frmEditCalcolo
                     adapTable.Update(rows)
                     'righe
                     sFilter = " GUIDP_Testata = '" & GUIDDoc.ToString & "'"
-                    rows = dsADR.docEsenzione.Select(sFilter)
+                    rows = dsADR.docEsenzione.Select(sFilter, String.Empty, DataViewRowState.CurrentRows Or DataViewRowState.Deleted)
                     adapTable.Update(rows)
                 End Using
 
@@ -597,15 +597,10 @@ Public Class frmEditCalcolo
                 'che sono le mie
                 arrEti.Clear()
                 With rowONU
-                    If Not .IsEtichetta1Null Then
-                        arrEti.Add(.Etichetta1.Trim)
-                    ElseIf Not .IsEtichetta2Null Then
-                        arrEti.Add(.Etichetta2.Trim)
-                    ElseIf Not .IsEtichetta3Null Then
-                        arrEti.Add(.Etichetta3.Trim)
-                    ElseIf Not .IsEtichetta4Null Then
-                        arrEti.Add(.Etichetta4.Trim)
-                    End If
+                    If Not .IsEtichetta1Null Then arrEti.Add(.Etichetta1.Trim)
+                    If Not .IsEtichetta2Null Then arrEti.Add(.Etichetta2.Trim)
+                    If Not .IsEtichetta3Null Then arrEti.Add(.Etichetta3.Trim)
+                    If Not .IsEtichetta4Null Then arrEti.Add(.Etichetta4.Trim)
                 End With
 
                 iErrore = 0
@@ -1084,7 +1079,10 @@ Public Class frmEditCalcolo
                         e.Cancel = False
 
                     Case Else
-                        If Not Salva() Then BaseApp.Current.EventMan.Display()
+                        If Not Salva() Then
+                            BaseApp.Current.EventMan.Display()
+                            e.Cancel = True
+                        End If
                 End Select
 
             End If
@@ -1101,12 +1099,13 @@ Public Class frmEditCalcolo
         End Sub
 
         Private Sub uAzienda_eChangeLogo(ByRef iRisp As System.Windows.Forms.DialogResult, ByRef gGUIDNewLogo As System.Guid) Handles uAzienda.eChangeLogo
-            Dim fPick As New frmProLogo(dsADR)
-            fPick.SelectedGUID = gGUIDNewLogo
-            fPick.RagioneSociale = uAzienda.RagioneSociale
-            iRisp = fPick.ShowDialog(Me)
+            Using fPick As New frmProLogo(dsADR)
+                fPick.SelectedGUID = gGUIDNewLogo
+                fPick.RagioneSociale = uAzienda.RagioneSociale
+                iRisp = fPick.ShowDialog(Me)
 
-            gGUIDNewLogo = fPick.SelectedGUID
+                gGUIDNewLogo = fPick.SelectedGUID
+            End Using
 
         End Sub
 
