@@ -307,7 +307,7 @@ Public Class frmEditRicerca
             enRisp = BaseApp.Current.EventMan.Display
 
             ' Cancel keeps the form open and No closes without saving. Any other answer saves, and
-            ' if that save fails the message is shown but the form still closes.
+            ' if that save fails the message is shown and the form stays open.
             Select Case (enRisp)
                 Case Is = enMsgBoxResult.Cancel
                     e.Cancel = True
@@ -315,7 +315,10 @@ Public Class frmEditRicerca
                     e.Cancel = False
                 Case Else
                     Dim ok As Boolean = Me.Salva
-                    If Not ok Then BaseApp.Current.EventMan.Display()
+                    If Not ok Then
+                        BaseApp.Current.EventMan.Display()
+                        e.Cancel = True
+                    End If
 
             End Select
 
@@ -380,14 +383,15 @@ Public Class frmEditRicerca
 #End Region
 
     Private Sub uAzienda_eChangeLogo(ByRef iRisp As System.Windows.Forms.DialogResult, ByRef gGUIDNewLogo As System.Guid) Handles uAzienda.eChangeLogo
-        Dim frmSLogo As New frmProLogo(dsADR)
-        frmSLogo.SelectedGUID = gGUIDNewLogo
-        frmSLogo.RagioneSociale = Me.uAzienda.RagioneSociale
+        Using frmSLogo As New frmProLogo(dsADR)
+            frmSLogo.SelectedGUID = gGUIDNewLogo
+            frmSLogo.RagioneSociale = Me.uAzienda.RagioneSociale
 
-        iRisp = frmSLogo.ShowDialog(Me)
+            iRisp = frmSLogo.ShowDialog(Me)
 
-        ' Always copied back, even when the dialog was cancelled. The caller decides by iRisp.
-        gGUIDNewLogo = frmSLogo.SelectedGUID
+            ' Always copied back, even when the dialog was cancelled. The caller decides by iRisp.
+            gGUIDNewLogo = frmSLogo.SelectedGUID
+        End Using
 
     End Sub
 
