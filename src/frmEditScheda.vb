@@ -228,7 +228,7 @@ Public Class frmEditScheda
             End If
             If iRisp = Jallavik.Framework.Core.Log.enMsgBoxResult.Yes Then
                 Dim clTrans As Localisation.ITranslator = New Localisation.clTranslatorBing()
-                Dim clTRU As New Localisation.frmTranslator(clTrans)
+                Using clTRU As New Localisation.frmTranslator(clTrans)
 
                 Dim clD As Datasets.adrfuDataSet.docSchedaRow
                 clD = uDocMain.CurrentDOC
@@ -313,6 +313,8 @@ Public Class frmEditScheda
                                 BaseApp.Current.EventMan.Generate(10023, CI)
                                 BaseApp.Current.EventMan.Display()
                             End If
+                        Else
+                            BaseApp.Current.EventMan.Display()
                         End If
 
                     Else
@@ -322,6 +324,7 @@ Public Class frmEditScheda
                     End If
                 End If
                 clD = Nothing
+                End Using
             End If
 
             boRet = True
@@ -441,7 +444,7 @@ Public Class frmEditScheda
                 ' Cards in state "CE$" or "ON$" are converted to "CER" or "ONU". They keep the
                 ' initial modified flag, so the user is asked to save them. Every other card opens
                 ' as unmodified.
-                Select Case clScheda.Stato
+                Select Case If(clScheda.IsStatoNull, String.Empty, clScheda.Stato)
                     Case "CE$" 'schede CE solo se provenienti da ONU
                         clScheda.Stato = "CER"
                     Case "ON$"
@@ -459,7 +462,7 @@ Public Class frmEditScheda
                             Dim clRecent As DataRow = .NewRow()
 
                             clRecent.Item("GUID") = clScheda.GUID
-                            clRecent.Item("Tipo") = clScheda.Stato
+                            clRecent.Item("Tipo") = If(clScheda.IsStatoNull, CObj(DBNull.Value), CObj(clScheda.Stato))
                             If Not clScheda.IsCINull Then
                                 clRecent.Item("CI") = clScheda.CI
                             Else
@@ -526,11 +529,12 @@ Public Class frmEditScheda
     ''' The chosen dialog result and logo GUID go back to the control through the ByRef arguments.
     ''' </summary>
     Private Sub uAzienda_eChangeLogo(ByRef iRisp As System.Windows.Forms.DialogResult, ByRef gGUIDNewLogo As Guid) Handles uAzienda.eChangeLogo
-        Dim clf As New frmProLogo(dsADR)
-        clf.SelectedGUID = gGUIDNewLogo
-        clf.RagioneSociale = uAzienda.RagioneSociale
-        iRisp = clf.ShowDialog(Me)
-        gGUIDNewLogo = clf.SelectedGUID
+        Using clf As New frmProLogo(dsADR)
+            clf.SelectedGUID = gGUIDNewLogo
+            clf.RagioneSociale = uAzienda.RagioneSociale
+            iRisp = clf.ShowDialog(Me)
+            gGUIDNewLogo = clf.SelectedGUID
+        End Using
     End Sub
     Private Sub T1_Selecting(ByVal sender As Object, ByVal e As System.Windows.Forms.TabControlCancelEventArgs) Handles T1.Selecting
         If (e.Action = TabControlAction.Selecting) Then
