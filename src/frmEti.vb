@@ -191,7 +191,9 @@ Public Partial Class frmEti
     End Sub
 
     Private Sub grdEtichetta_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles grdEtichetta.CellDoubleClick
-        Me.PrintPreview()
+        If Not Me.PrintPreview() Then
+            BaseApp.Current.EventMan.Display()
+        End If
     End Sub
 
     Public Sub New()
