@@ -69,7 +69,7 @@ Partial Public Class frmIns
                         ' Buscar si ya tiene una traduccion el diccionario para el word buscado
                         For Each fRow As DataRow In Adr.Tables(txtTableName.Text).Rows
                             'comparo los validadores (Campos únicos)
-                            If fRow("IDReport") = 740 And fRow("Locale") = LocaleIn Then
+                            If fRow("IDReport") = row("IDReport") And fRow("Locale") = LocaleIn Then
                                 rowWord = fRow
                                 bAlreadyExist = True
                                 Exit For
