@@ -104,7 +104,9 @@ Partial Public Class frmIns
                 Dim fileName As String
                 fileName = diaOpen.FileName
                 Dim pict As New System.Drawing.Bitmap(fileName)
+                Dim oldImage As System.Drawing.Image = Me.ImmaginePRWPictureBox.Image
                 Me.ImmaginePRWPictureBox.Image = pict
+                If oldImage IsNot Nothing Then oldImage.Dispose()
 
             End If
         Catch excEccezione As Exception
@@ -185,6 +187,7 @@ Partial Public Class frmIns
     Private Sub buSaveLocalReport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles buSaveLocalReport.Click
         Me.Validate()
         Me.AdrLocaleReportBindingSource.EndEdit()
+        Me.AdrLocaleReport2009BindingSource.EndEdit()
         ' WriteSchema stores the schema in the file, so the next ReadXml at load restores the
         ' column types instead of inferring every column as text. WriteXml writes every table in
         ' dsLocalReport, including the one shown through AdrLocaleReport2009BindingSource.
