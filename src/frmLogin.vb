@@ -73,7 +73,7 @@ Public Class frmLogin
         Dim boReturn As Boolean = False
         ' frmProAzienda edits the current row of the shared binding source. On Cancel, CancelEdit
         ' drops the pending edit.
-        Dim frmX As New frmProAzienda(grdAziende.BindingSourceInstance, dsADR)
+        Using frmX As New frmProAzienda(grdAziende.BindingSourceInstance, dsADR)
         If frmX.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
             ' If the save fails, the edited values stay in the dataset; Display shows the event
             ' raised in Salva. Returning False makes Nuovo reject the new row.
@@ -85,6 +85,7 @@ Public Class frmLogin
         Else
             grdAziende.BindingSourceInstance.CancelEdit()
         End If
+        End Using
         Return boReturn
     End Function
 
@@ -94,6 +95,10 @@ Public Class frmLogin
     ''' <remarks></remarks>
     Sub Nuovo()
         'Salvo la tabella
+        If Not Salva() Then
+            BaseApp.Current.EventMan.Display()
+            Return
+        End If
         dsADR.Azienda.AcceptChanges()
         'Nuovo record
         Dim newRow As Datasets.adrfuDataSet.AziendaRow = dsADR.Azienda.NewAziendaRow
@@ -276,6 +281,7 @@ Public Class frmLogin
         ' only then.
         If buOk.Enabled Then
             buOk_Click(sender, e)
+            Me.DialogResult = Windows.Forms.DialogResult.OK
         End If
     End Sub
 
