@@ -24,13 +24,14 @@ Public Class frmProAzienda
     ''' </summary>
     Private Sub uAzienda_eChangeLogo(ByRef iRisp As DialogResult, ByRef gGUIDNewLogo As Guid) Handles uAzienda.eChangeLogo
         Dim Risp As DialogResult
-        Dim previewLogo As New frmProLogo(DataSource)
+        Using previewLogo As New frmProLogo(DataSource)
         previewLogo.SelectedGUID = gGUIDNewLogo
         previewLogo.RagioneSociale = uAzienda.RagioneSociale
         Risp = previewLogo.ShowDialog(Me)
 
         iRisp = Risp
         gGUIDNewLogo = previewLogo.SelectedGUID
+        End Using
     End Sub
 
 #End Region
