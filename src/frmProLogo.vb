@@ -127,12 +127,12 @@ Public Class frmProLogo
                 If Not String.IsNullOrEmpty(sFName) Then
                     rowBLOB.Tipo = "LOG"
 
-                    Dim imgX As Image = Image.FromFile(sFName)
+                    Using imgX As Image = Image.FromFile(sFName)
                     If Not imgX Is Nothing Then
                         Dim imgResized As Image = Nothing
                         ' Images are redrawn onto a 393 x 158 canvas with a white background
                         ' before being stored.
-                        If imgX.Width <> 393 And imgX.Height <> 158 Then
+                        If imgX.Width <> 393 Or imgX.Height <> 158 Then
                             imgResized = cBlob.ResizeFixedSize(imgX, 393, 158, Color.White)
                         Else
                             imgResized = imgX
@@ -143,10 +143,12 @@ Public Class frmProLogo
                         ' This reads the checksum cBlob kept from the ConvertToByte call just
                         ' above, so it must stay after that call.
                         rowBLOB.CI = cBlob.LastCRC32
-                        rowBLOB.imageHG = imgX.Height
-                        rowBLOB.imageWD = imgX.Width
+                        rowBLOB.imageHG = imgResized.Height
+                        rowBLOB.imageWD = imgResized.Width
+                        If Not imgResized Is imgX Then imgResized.Dispose()
                         priEditOggetto = True
                     End If
+                    End Using
                 End If
             End If
 
@@ -176,13 +178,14 @@ Public Class frmProLogo
                         gSelectedGUID = logBLOB.GUID
 
                         If Not logBLOB.IsOggettoNull Then
-                            Dim imgLog As Image = cBlob.ConvertToImage(logBLOB.Oggetto)
+                            Using imgLog As Image = cBlob.ConvertToImage(logBLOB.Oggetto)
 
                             Using gPhoto As Graphics = Graphics.FromImage(imgX)
                                 ' The logo is drawn at the page's top-left corner at its own pixel
                                 ' size, with no scaling.
                                 gPhoto.DrawImage(imgLog, 0, 0, imgLog.Width, imgLog.Height)
                             End Using 'gPhoto
+                            End Using 'imgLog
                         End If
                     End If
                 End If
@@ -193,7 +196,9 @@ Public Class frmProLogo
                 txtDS.Enabled = False
                 gSelectedGUID = Guid.Empty
             End If
+            Dim imgOld As Image = picOggetto.Image
             picOggetto.Image = imgX
+            If imgOld IsNot Nothing AndAlso imgOld IsNot imgX Then imgOld.Dispose()
         Catch ex As Exception
             BaseApp.Current.GlobalLogger.Append(ex)
         End Try
@@ -217,7 +222,10 @@ Public Class frmProLogo
     End Sub
 
     Private Sub buOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles buOk.Click
-        If Not Salva() Then BaseApp.Current.EventMan.Display()
+        If Not Salva() Then
+            Me.DialogResult = System.Windows.Forms.DialogResult.None
+            BaseApp.Current.EventMan.Display()
+        End If
     End Sub
 
     Private Sub picOggetto_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)

@@ -176,8 +176,8 @@ Public Class CompanyAndClassificationTests
         Assert.Equal(Color.Red.ToArgb(), clrPreview.ToArgb())
         Dim r = fx.Query("SELECT b.GUID, b.Tipo, b.CI, b.Oggetto, b.ImageWD, b.ImageHG FROM fraBLOB b, Azienda a WHERE a.GUIDLogo = b.GUID AND a.GUID = @p0", gGUID).Rows(0)
         Assert.Equal("LOG", r("Tipo"))
-        Assert.Equal(800, CInt(r("ImageWD")))
-        Assert.Equal(600, CInt(r("ImageHG")))
+        Assert.Equal(393, CInt(r("ImageWD")))
+        Assert.Equal(158, CInt(r("ImageHG")))
         Dim cBlob As New Jallavik.Framework.Core.clBLOBMan
         Using img = cBlob.ConvertToImage(CType(r("Oggetto"), Byte()))
             Assert.Equal(New Size(393, 158), img.Size)
