@@ -274,7 +274,7 @@ Public Class frmReportONU
                 ' For English, Description is copied into ONUDS so the report shows it.
                 ' AcceptChanges leaves the row unchanged, so a later Update does not write it
                 ' back.
-                If Jallavik.Framework.App.BaseApp.Localisation.ToLowerInvariant = "en" And Not fuRow Is Nothing Then
+                If String.Equals(Jallavik.Framework.App.BaseApp.Localisation, "en", StringComparison.OrdinalIgnoreCase) AndAlso Not fuRow Is Nothing Then
                     fuRow.ONUDS = fuRow.Description
                     fuRow.AcceptChanges()
                 End If
