@@ -69,7 +69,7 @@ Public Class frmRubrica
 
     Public Function Proprieta() As Boolean
         Dim boRit As Boolean = False
-        Dim frmAzi As New frmProAzienda(bsAziende, dsADR)
+        Using frmAzi As New frmProAzienda(bsAziende, dsADR)
         ' The dialog edits the current row of bsAziende. OK saves it at once, and Cancel rolls the
         ' edit back.
         If frmAzi.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
@@ -81,30 +81,33 @@ Public Class frmRubrica
         Else
             Me.bsAziende.CancelEdit()
         End If
+        End Using
         Return boRit
     End Function
 
     Public Sub Nuovo()
-        ' Commits pending changes first so that the RejectChanges below drops only the new row and
-        ' leaves earlier rows as they are.
-        dsADR.Azienda.AcceptChanges()
+        ' Only the new row is rejected below, so earlier pending rows are left as they are.
         Dim aziRow As AziendaRow = dsADR.Azienda.NewAziendaRow
         Dim gGUID As Guid = Guid.NewGuid
         aziRow.GUID = gGUID
         ' "INU" keeps the new row inside the All filter.
         aziRow.Stato = "INU"
         dsADR.Azienda.AddAziendaRow(aziRow)
-        Me.bsAziende.Position = Me.bsAziende.Find("GUID", gGUID)
+        Dim iPos As Integer = Me.bsAziende.Find("GUID", gGUID)
         ' Find returns -1 when the current filter hides the new row, for example on the bin tab or
-        ' on a letter tab while RagioneSociale is still null. The dialog then does not open.
-        If Me.bsAziende.Position >= 0 Then
+        ' on a letter tab while RagioneSociale is still null. The dialog then does not open and
+        ' the new row is dropped.
+        If iPos >= 0 Then
+            Me.bsAziende.Position = iPos
             If Not Proprieta() Then
-                dsADR.Azienda.RejectChanges()
+                aziRow.RejectChanges()
             Else
                 ' Passing True slots a tab for a new initial into its alphabetical place instead
                 ' of appending it.
                 Me.priInitIniziali(True)
             End If
+        Else
+            aziRow.RejectChanges()
         End If
     End Sub
 
@@ -328,7 +331,7 @@ Public Class frmRubrica
             Dim strLetteraIniziale As String
             For Each aazRow As Datasets.adrfuDataSet.AziendaRow In aazRows
                 If Not (aazRow.IsRagioneSocialeNull) Then
-                    If Not (aazRow.RagioneSociale.Length < 1) Then
+                    If Not (aazRow.RagioneSociale.TrimStart.Length < 1) Then
                         ' Abbiamo trovato un valore da inserire.
                         strLetteraIniziale = aazRow.RagioneSociale.TrimStart.Substring(0, 1).ToUpperInvariant
                         ' Only initials between the space and "z" by string comparison get a tab.
@@ -362,7 +365,7 @@ Public Class frmRubrica
                                         If strLetteraIniziale > strEnd Then
                                             tabFiltro.Items.Add(tabRed)
                                         Else
-                                            tabFiltro.Items.Insert(iPag_Last, tabRed)
+                                            tabFiltro.Items.Insert(iPag_Last + 1, tabRed)
                                         End If
                                     Else
                                         Dim boFound As Boolean = False
@@ -425,7 +428,7 @@ Public Class frmRubrica
         Try
             Dim iPos As Integer = bsAziende.Position
             If (iPos >= 0) Then
-                Me.gGUIDSelezionato = Me.dsADR.Azienda(iPos).GUID
+                Me.gGUIDSelezionato = DirectCast(DirectCast(bsAziende.Current, DataRowView).Row, AziendaRow).GUID
             Else
                 ' An empty GUID means no current row, and it blocks the double-click edit.
                 Me.gGUIDSelezionato = Guid.Empty
