@@ -287,6 +287,7 @@ Partial Public Class mdiMain
         If frmLoginDlg.ButtonClicked Then
             Me.AziendaLavoro(frmLoginDlg.AziendaGUID, frmLoginDlg.AziendaCI)
         End If
+        frmLoginDlg.Dispose()
     End Sub
 
 #End Region
