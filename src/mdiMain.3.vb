@@ -597,7 +597,7 @@ Partial Public Class mdiMain
                         RemoveHandler DirectCast(BaseApp.Current.TasteSpicy, clNdujaGUI).CheckOnlineNdujaKeyStatusCompleted, AddressOf TasteNduja_CheckOnlineNdujaKeyStatusCompleted
                     End If
                 End If
-                If BaseApp.Current.TasteSpicy.AutoUpdater IsNot Nothing Then
+                If BaseApp.Current.TasteSpicy IsNot Nothing AndAlso BaseApp.Current.TasteSpicy.AutoUpdater IsNot Nothing Then
                     RemoveHandler BaseApp.Current.TasteSpicy.AutoUpdater.UpdatesAvailableChanged, AddressOf AutoUpdater_UpdatesAvailableChanged
                     RemoveHandler BaseApp.Current.TasteSpicy.AutoUpdater.StateChanged, AddressOf AutoUpdater_StateChanged
                     If BaseApp.Current.TasteSpicy.AutoUpdater.UpdatesAvailable Then
