@@ -11,6 +11,7 @@ Partial Public Class mdiMain
 
     Private iChildFormNumber As Integer = 0
     Private boSyncHome As Boolean = True
+    Private boUpdStopped As Boolean = False
 
     Public Sub New()
         InitializeComponent()
@@ -221,6 +222,7 @@ Partial Public Class mdiMain
                             Me.panProText.Image = updater.StateImage(16)
                             ' Polling stops once installing begins.
                             Me.timUpd.Enabled = False
+                            boUpdStopped = True
 
                         Case enDownloaderState.Restarting
                             Me.panProText.Image = updater.StateImage(16)
@@ -274,14 +276,16 @@ Partial Public Class mdiMain
     End Sub
 
     Private Sub timUpd_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles timUpd.Tick
-        ' The timer is paused while one refresh runs and is switched back on afterwards.
+        ' The timer is paused while one refresh runs and is switched back on afterwards,
+        ' unless the refresh stopped polling.
         timUpd.Enabled = False
+        boUpdStopped = False
         If (Not BaseApp.Current.TasteSpicy Is Nothing) Then
             If (Not BaseApp.Current.TasteSpicy.AutoUpdater Is Nothing) Then
                 RefreshAutoUpdateState(BaseApp.Current.TasteSpicy.AutoUpdater)
             End If
         End If
-        timUpd.Enabled = True
+        If Not boUpdStopped Then timUpd.Enabled = True
     End Sub
 
     Private Sub AutoUpdater_StateChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -421,10 +425,10 @@ Partial Public Class mdiMain
         Dim state As Object
         Dim sReason As String
 
-        ' Or evaluates both sides, so TasteSpicy must be set even when the service is blocked.
+        ' OrElse stops at a blocked service, so TasteSpicy is read only when the service is not blocked.
         ' Without an updater or with a blocked service, every update item is disabled and the
         ' reason replaces the check item's text.
-        If BaseApp.Current.AutoUpdateServiceBlocked Or BaseApp.Current.TasteSpicy.AutoUpdater Is Nothing Then
+        If BaseApp.Current.AutoUpdateServiceBlocked OrElse BaseApp.Current.TasteSpicy.AutoUpdater Is Nothing Then
             sReason = BaseApp.Current.AutoUpdateServiceBlockedReason
             mnuCheckUpdate.Enabled = False
             mnuCheckUpdate.Text = If(String.IsNullOrEmpty(sReason), BaseApp.GetString("Se hai attivato da poco, riavvia il software per abilitare gli aggiornamenti"), sReason)
