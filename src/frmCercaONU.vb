@@ -310,7 +310,7 @@ Public Class frmCercaONU
                 ' On an English locale, ONUDS is overwritten in memory with Description for the
                 ' report. AcceptChanges keeps that edit from being seen as a pending change, so a
                 ' later Update on the ONU table does not write it back.
-                If BaseApp.Localisation.ToLowerInvariant = "en" And rONU IsNot Nothing Then
+                If String.Equals(BaseApp.Localisation, "en", StringComparison.OrdinalIgnoreCase) AndAlso rONU IsNot Nothing Then
                     rONU.ONUDS = rONU.Description
                     rONU.AcceptChanges()
                 End If
