@@ -107,6 +107,12 @@ Public Class CompanyAndClassificationTests
         Assert.Equal("Torino", dt.Rows(0)("Citta"))
         Assert.Equal("INU", dt.Rows(0)("Stato"))
         Assert.True(Ui.Run(Function() frm.tabFiltro.Items.ContainsKey("PagLettQ")), "tab Q")
+        ' On a letter tab the blank new company is hidden: New opens no dialog on another company and leaves no row.
+        Ui.Run(Sub()
+                   frm.tabFiltro.SelectedTab = frm.tabFiltro.Items("PagLettQ")
+                   frm.tbrNew.PerformClick()
+               End Sub)
+        Assert.Empty(Ui.Run(Function() frm.dsADR.Tables("Azienda").Select("", "", DataViewRowState.Added)))
 
         Dim gGUID As Guid = CType(dt.Rows(0)("GUID"), Guid)
         Assert.True(SelectCompany(frm, gGUID), "select")
