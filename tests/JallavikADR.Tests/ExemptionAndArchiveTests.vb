@@ -212,6 +212,14 @@ Public Class ExemptionAndArchiveTests
         Assert.True(Ticked(frm3, 0))
         Assert.False(Ticked(frm3, 2))
         Assert.Equal("In esenzione parziale per quantità limitate | 300", Esito(frm3))
+        ' A deleted line stays deleted once saved.
+        Reply(DialogResult.Yes)
+        Ui.Run(Sub()
+                   frm3.grdRighe.CurrentCell = frm3.grdRighe(frm3.colCI.Index, 2)
+                   frm3.tbrDelRow.PerformClick()
+                   frm3.tbrSaveDoc.PerformClick()
+               End Sub)
+        Assert.Equal(2, fx.Query("SELECT GUID FROM docEsenzione WHERE GUIDP_Testata = @p0 AND Stato = 'ROW'", g).Rows.Count)
         CloseNoSave(frm3)
     End Sub
 
@@ -321,7 +329,14 @@ Public Class ExemptionAndArchiveTests
         AddLine(frm, NewONU("MC", 1, 2), 1, "10")
         Assert.Equal(3, Lines(frm))
         Assert.Contains("- INCOMPATIBILE: MC con 3 per ONU 1203(Riga 1).", lstSaid(3))
-        Assert.Equal(4, lstSaid.Count)
+        ' Every label of the new UN is checked, not only the first.
+        Dim idTwo = NewONU("AA", 1, 2)
+        fx.Query("UPDATE ONU SET Etichetta2 = 'MC' WHERE ID = @p0", idTwo)
+        Reply(DialogResult.OK)
+        AddLine(frm, idTwo, 1, "10")
+        Assert.Equal(3, Lines(frm))
+        Assert.Contains("- INCOMPATIBILE: MC con 3 per ONU 1203(Riga 1).", lstSaid(4))
+        Assert.Equal(5, lstSaid.Count)
         CloseNoSave(frm)
     End Sub
 
