@@ -107,6 +107,12 @@ Public Class CompanyAndClassificationTests
         Assert.Equal("Torino", dt.Rows(0)("Citta"))
         Assert.Equal("INU", dt.Rows(0)("Stato"))
         Assert.True(Ui.Run(Function() frm.tabFiltro.Items.ContainsKey("PagLettQ")), "tab Q")
+        ' On a letter tab the blank new company is hidden: New opens no dialog on another company and leaves no row.
+        Ui.Run(Sub()
+                   frm.tabFiltro.SelectedTab = frm.tabFiltro.Items("PagLettQ")
+                   frm.tbrNew.PerformClick()
+               End Sub)
+        Assert.Empty(Ui.Run(Function() frm.dsADR.Tables("Azienda").Select("", "", DataViewRowState.Added)))
 
         Dim gGUID As Guid = CType(dt.Rows(0)("GUID"), Guid)
         Assert.True(SelectCompany(frm, gGUID), "select")
@@ -176,8 +182,8 @@ Public Class CompanyAndClassificationTests
         Assert.Equal(Color.Red.ToArgb(), clrPreview.ToArgb())
         Dim r = fx.Query("SELECT b.GUID, b.Tipo, b.CI, b.Oggetto, b.ImageWD, b.ImageHG FROM fraBLOB b, Azienda a WHERE a.GUIDLogo = b.GUID AND a.GUID = @p0", gGUID).Rows(0)
         Assert.Equal("LOG", r("Tipo"))
-        Assert.Equal(800, CInt(r("ImageWD")))
-        Assert.Equal(600, CInt(r("ImageHG")))
+        Assert.Equal(393, CInt(r("ImageWD")))
+        Assert.Equal(158, CInt(r("ImageHG")))
         Dim cBlob As New Jallavik.Framework.Core.clBLOBMan
         Using img = cBlob.ConvertToImage(CType(r("Oggetto"), Byte()))
             Assert.Equal(New Size(393, 158), img.Size)
@@ -243,21 +249,24 @@ Public Class CompanyAndClassificationTests
         Dim frm = NewClass()
         Ui.Run(Sub()
                    Dim u = frm.uClass
+                   ' Only the states the CER's row names are offered.
                    u.txtCER.Text = "060101"
+                   Assert.Equal({"Liquido"}, u.comStatoFisicoCER.Items.Cast(Of String).ToArray())
                    Choose(u.comStatoFisicoCER, "Liquido")
                    Assert.Equal({"HP8 - Corrosivo"}, u.comCara.Items.Cast(Of String).ToArray())
+                   u.txtCER.Text = "150101"
                    Choose(u.comStatoFisicoCER, "Solido")
                    Assert.Equal(0, u.comCara.Items.Count)
                    Assert.False(u.comCara.Enabled)
                    Assert.False(u.lisCara.Enabled)
-                   u.txtCER.Text = "150110"
+                   u.txtCER.Text = "190813"
                    Choose(u.comStatoFisicoCER, "Fangoso")
-                   Assert.Equal({"HP3", "HP14"}, u.comCara.Items.Cast(Of String).Select(Function(s) s.Split(" "c)(0)).ToArray())
-                   Choose(u.comCara, "HP3 ")
-                   Assert.Equal({"1325", "1993"}, u.grdClasse.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(1).Value)).ToArray())
-                   u.lisCara.SetItemChecked(u.lisCara.Items.Cast(Of String).ToList().FindIndex(Function(s) s.StartsWith("HP14 ")), True)
-                   Assert.Equal("HP14&", frm.uInfo.CPSec)
-                   Assert.Equal("HP3", frm.uInfo.CP)
+                   Assert.Equal({"HP14"}, u.comCara.Items.Cast(Of String).Select(Function(s) s.Split(" "c)(0)).ToArray())
+                   Choose(u.comCara, "HP14 ")
+                   Assert.Equal({"3077", "3082"}, u.grdClasse.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(1).Value)).ToArray())
+                   u.lisCara.SetItemChecked(u.lisCara.Items.Cast(Of String).ToList().FindIndex(Function(s) s.StartsWith("HP3 ")), True)
+                   Assert.Equal("HP3&", frm.uInfo.CPSec)
+                   Assert.Equal("HP14", frm.uInfo.CP)
                    frm.Close()
                End Sub)
     End Sub
