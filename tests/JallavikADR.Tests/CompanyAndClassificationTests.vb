@@ -1,6 +1,6 @@
 Imports System.IO
 
-''' <summary>J32–J37: address book, company details, logo library, waste classification (guided and advanced), summary tooltips.</summary>
+''' <summary>Address book, company details, logo library, waste classification (guided and advanced), summary tooltips.</summary>
 <Collection("App")>
 Public Class CompanyAndClassificationTests
     Inherits WindowTests

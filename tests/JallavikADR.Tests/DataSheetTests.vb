@@ -1,7 +1,7 @@
 Imports System.IO
 Imports Jallavik.ADR.UI
 
-''' <summary>J38–J43: UN search and report, data sheet editor, translation, sheet prints, classification editor.</summary>
+''' <summary>UN search and report, data sheet editor, translation, sheet prints, classification editor.</summary>
 <Collection("App")>
 Public Class DataSheetTests
     Inherits WindowTests

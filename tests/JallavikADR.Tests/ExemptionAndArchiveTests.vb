@@ -1,7 +1,7 @@
 Imports System.IO
 Imports Jallavik.ADR.UI
 
-''' <summary>J44–J48, J52: exemption calculation and its add-line tool, archive actions, labels, company of a document, the data-maintenance tool.</summary>
+''' <summary>Exemption calculation and its add-line tool, archive actions, labels, company of a document, the data-maintenance tool.</summary>
 <Collection("App")>
 Public Class ExemptionAndArchiveTests
     Inherits WindowTests

@@ -3,7 +3,7 @@ Imports System.Reflection
 Imports System.Threading
 Imports Jallavik.ADR.UI
 
-''' <summary>J09–J31: the main window's own jobs (home, archive, search, view, windows, backup, reports, help, updates, licence, news, edit, hints).</summary>
+''' <summary>The main window's own jobs (home, archive, search, view, windows, backup, reports, help, updates, licence, news, edit, hints).</summary>
 <Collection("App")>
 Public Class MainWindowTests
     Inherits WindowTests

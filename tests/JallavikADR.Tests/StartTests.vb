@@ -15,7 +15,7 @@ Public Class StartApp
     End Function
 End Class
 
-''' <summary>J01–J08 and J49–J51: start-up, connection, licence, database version, login, console mode, language,
+''' <summary>Start-up, connection, licence, database version, login, console mode, language,
 ''' exit, database backup/restore, the main window's framework callbacks, the Bridge helpers.</summary>
 <Collection("App")>
 Public Class StartTests
