@@ -30,7 +30,7 @@ Partial Public Class frmIns
                     ' contains "Campo" are queued.
                     If Not row.IsNull(objColumn) And InStr(objColumn.ColumnName, "Campo") > 0 Then
 
-                        colValue = CStr(row(objColumn).ToString)
+                        colValue = row(objColumn).ToString
 
                         ' Any value containing "rtf" is skipped, including plain text that merely
                         ' contains those letters, so formatted texts are never sent and stay
@@ -45,14 +45,8 @@ Partial Public Class frmIns
 
                 Next
 
-                ' API de clTranslator
-                Dim objTrans As ITranslator = objClient
-
                 ' Llamado a la ventana de traductor
-                Dim frmTranslatorDialog As New frmTranslator(objTrans)
-                ' This is the same instance the dialog was built with; GetWord below reads from it
-                ' after the dialog closes.
-                objClient = objTrans
+                Dim frmTranslatorDialog As New frmTranslator(objClient)
                 With frmTranslatorDialog
                     ' Pasar parametros por defecto a la ventana
                     .LocaleIN = Locale  ' local por defecto
@@ -94,7 +88,7 @@ Partial Public Class frmIns
                                 ' obtener la traduccion existente para el texto
                                 If objColumn.ColumnName.Contains("Campo") Then
 
-                                    colValue = CStr(row(objColumn).ToString)
+                                    colValue = row(objColumn).ToString
 
                                     ' Si todavia no existe traduccion para la columna
                                     If InStr(colValue, "rtf") <= 0 AndAlso rowWord.IsNull(objColumn) Then
@@ -154,7 +148,7 @@ Partial Public Class frmIns
 
                         If Not rowSearch.IsNull(objColumn) And InStr(objColumn.ColumnName, "Campo") > 0 Then
 
-                            colValue = CStr(rowSearch(objColumn).ToString)
+                            colValue = rowSearch(objColumn).ToString
 
                             If InStr(colValue, "rtf") <= 0 Then
                                 objClient.SetWord(colValue)
@@ -167,12 +161,8 @@ Partial Public Class frmIns
 
             Next
 
-            ' API de clTranslator
-            Dim objTrans As ITranslator = objClient
-
             ' Llamado a la ventana de traductor
-            Dim frmTranslatorDialog As New frmTranslator(objTrans)
-            objClient = objTrans
+            Dim frmTranslatorDialog As New frmTranslator(objClient)
 
             With frmTranslatorDialog
                 ' Pasar parametros por defecto a la ventana
@@ -201,7 +191,7 @@ Partial Public Class frmIns
                                     ' obtener la traduccion existente para el texto
                                     If InStr(objColumn.ColumnName, "Campo") > 0 Then
 
-                                        colValue = CStr(rowSearch(objColumn).ToString)
+                                        colValue = rowSearch(objColumn).ToString
 
                                         ' Formatted texts are left null in the new row.
                                         If InStr(colValue, "rtf") <= 0 Then

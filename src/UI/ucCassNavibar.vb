@@ -528,7 +528,7 @@ Public Class ucCassNavibar
                 Dim bmp As New System.Drawing.Bitmap(24, 24, Imaging.PixelFormat.Format32bppPArgb)
                 Dim ico As New Icon(frm.Icon, bmp.Size)
 
-                Dim G As Graphics = Graphics.FromImage(CType(bmp, Image))
+                Dim G As Graphics = Graphics.FromImage(bmp)
                 Dim irDest As New Rectangle(0, 0, 24, 24)
 
                 G.FillRectangle(Brushes.White, irDest)

@@ -18,13 +18,13 @@ Namespace UI
 Public Class ucgrdCER
     'Int32 DefaultCostant
     Private Enum enGRDFilterMode
-        enFilter = CInt(0)
-        enFind = CInt(1)
+        enFilter = 0
+        enFind = 1
     End Enum
     ''' <summary>
     ''' Page size handed to clCache for each block of rows it loads.
     ''' </summary>
-    Private Const ROWSPERPAGE As Int32 = CInt(64)
+    Private Const ROWSPERPAGE As Int32 = 64
     ''' <summary>
     ''' Context filter prepended to every query; empty means no context restriction.
     ''' </summary>
@@ -457,13 +457,13 @@ Public Class ucgrdCER
                 ' 1 to 4 are CER, Classe, SottoClasse and Rifiuto, and 5 is ID.
                 objData = memoryCache.RetrieveElement(e.RowIndex, e.ColumnIndex + 1)
                 If objData Is Nothing Then
-                    objData = CObj(String.Empty)
+                    objData = String.Empty
                 End If
                 e.Value = objData
             End If
         Catch ex As Exception
             ' A row that cannot be fetched shows blank cells instead of interrupting the paint.
-            e.Value = CObj(String.Empty)
+            e.Value = String.Empty
         End Try
     End Sub
 

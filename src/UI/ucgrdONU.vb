@@ -16,13 +16,13 @@ Namespace UI
 Public Class ucgrdONU
     'Int32 DefaultCostant
     Private Enum enGRDFilterMode
-        enFilter = CInt(0)
-        enFind = CInt(1)
+        enFilter = 0
+        enFind = 1
     End Enum
     ''' <summary>
     ''' Page size handed to clCache for each block of rows it loads.
     ''' </summary>
-    Private Const ROWSPERPAGE As Int32 = CInt(64)
+    Private Const ROWSPERPAGE As Int32 = 64
     ''' <summary>
     ''' Fields read for each row: the 24 values of eAggiornaRiepilogo in its order, then the key ID, so
     ''' cache column n (1-based) is field n and ID is the last one.
@@ -467,13 +467,13 @@ Public Class ucgrdONU
                 ' Each grid column reads the cache column of its field (fields are 1-based).
                 objData = memoryCache.RetrieveElement(e.RowIndex, Array.IndexOf(vaFields, priField(grdList.Columns(e.ColumnIndex))) + 1)
                 If objData Is Nothing Then
-                    objData = CObj(String.Empty)
+                    objData = String.Empty
                 End If
                 e.Value = objData
             End If
         Catch ex As Exception
             ' A row that cannot be fetched shows blank cells instead of interrupting the paint.
-            e.Value = CObj(String.Empty)
+            e.Value = String.Empty
         End Try
     End Sub
 
