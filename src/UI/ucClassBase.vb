@@ -313,11 +313,11 @@ Public Class ucClassBase
                     ' States are offered only when the CER row has a physical state. Otherwise the
                     ' combo stays empty and disabled.
                     If rowCurrentCER IsNot Nothing AndAlso Not rowCurrentCER.IsStatoFisicoNull Then
-                        Dim Sep As String = rowCurrentCER.StatoFisico
+                        Dim sStatiFisiciCER As String = rowCurrentCER.StatoFisico
                         For Each tab1 As DataRow In BaseApp.Current.LocaleDataSet.Tables("adrStatoFisicoCER").Rows
                             Dim sDS As String = tab1("DS").ToString
                             ' Only the states whose letter appears in the CER row are offered.
-                            If sDS.Length > 0 AndAlso Sep.Contains(sDS.Substring(0, 1).ToUpper) Then
+                            If sDS.Length > 0 AndAlso sStatiFisiciCER.Contains(sDS.Substring(0, 1).ToUpper) Then
                                 comStatoFisicoCER.Items.Add(sDS)
                             End If
                         Next
