@@ -159,7 +159,7 @@ Partial Public Class mdiMain
             End If
         Catch Ex As Exception
             BaseApp.Current.GlobalLogger.Append(Ex)
-            BaseApp.Current.EventMan.Generate(151, Ex.Message)
+            BaseApp.Current.EventMan.Generate(150, Ex.Message)
             BaseApp.Current.EventMan.Display()
         End Try
     End Sub

@@ -469,6 +469,14 @@ Public Class StartTests
         Assert.Equal(0, Ui.Unused())
         Assert.Equal(1, fx.Query("SELECT COUNT(*) FROM Azienda WHERE GUID = @p0", coKept.GUID).Rows(0)(0))
         Assert.Equal(0, fx.Query("SELECT COUNT(*) FROM Azienda WHERE GUID = @p0", coLost.GUID).Rows(0)(0))
+        Dim i150 = EventCount(150), i151 = EventCount(151)
+        File.WriteAllText(sFile & ".txt", "not a backup")
+        Ui.Answer(DialogResult.Yes)
+        ChooseFile(frm.comOpenDB, sFile & ".txt")
+        Ui.Answer(DialogResult.OK)  ' 150: failed
+        Ui.Run(Sub() frm.RestoreDB())
+        Assert.Equal(0, Ui.Unused())
+        Assert.Equal({i150 + 1, i151}, {EventCount(150), EventCount(151)})
 
         Dim i140 = EventCount(140)
         Ui.Answer(DialogResult.Yes)
