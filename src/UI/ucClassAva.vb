@@ -441,7 +441,7 @@ Public Class ucClassAva
                 ''Ricerca
                 Dim gGUIDAzienda As Guid = My.Settings.AziendaCorrenteGUID
                 '''Imposto la gGUID Ricerca
-                If gGUIDRicerca = Guid.Empty Then gGUIDRicerca = Me.CreaRicerca
+                If gGUIDRicerca = Guid.Empty Then gGUIDRicerca = Me.CreaRicerca(CurrentCla.RowState = DataRowState.Detached)
                 ''Info base
                 Dim sCI As String = BaseApp.GetString("Rif.") & " "
                 Dim rowONU As adrfuDataSet.ONURow
